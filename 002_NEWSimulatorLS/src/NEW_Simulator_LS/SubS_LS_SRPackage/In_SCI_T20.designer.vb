@@ -1,0 +1,6 @@
+Namespace NEW_Simulator_LS.SubS_LS_SRPackage
+Partial Public Class In_SCI_T20
+    Inherits EULYNX_Profile.Controls.PulseButton.PulseButton
+
+End Class
+End Namespace

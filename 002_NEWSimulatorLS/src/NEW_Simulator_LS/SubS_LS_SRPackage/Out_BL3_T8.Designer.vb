@@ -1,0 +1,52 @@
+Imports System.ComponentModel
+Imports System.Net.Sockets
+Imports EULYNX_Profile
+Imports EULYNX_Profile.Data_Types
+Imports System.TimeSpan
+Imports SMSupport
+Imports SySimFWK
+
+Namespace NEW_Simulator_LS.SubS_LS_SRPackage
+<ToolboxItem(True)>
+Partial Public Class Out_BL3_T8
+  Inherits EULYNX_Profile.Controls.PulseIndicator.PulseIndicator
+  Implements OISimDevice
+#Region " Members "
+  Private _SySimTooltip As String = "Out_BL3_T8:PulseIndicator"
+  Private LastScanTime As TimeSpan
+#End Region
+#Region "Properties"
+  Protected WithEvents SimCore As SySimFWK.OSimDeviceCore
+  <CategoryAttribute("SySim"), DescriptionAttribute("Control Tooltip")>
+  Public Property SySimTooltip As String Implements OISimDevice.SySimTooltip
+    Get
+      Return _SySimTooltip
+    End Get
+    Set(value As String)
+      _SySimTooltip = value
+    End Set
+  End Property
+#End Region
+#Region "Methods"
+  Public Overridable Function GetSimCore() As SySimFWK.OSimDeviceCore Implements OISimDevice.GetSimCore
+    If SimCore Is Nothing Then
+      SimCore = New Out_BL3_T8_PulseIndicator_In_SubS_LS_SR("SubS_LS_SR.Out_BL3_T8", Me)
+      Dim cls_typ As Type = Me.GetType
+      Dim typ As Type = cls_typ.BaseType
+      While (Not typ Is Nothing)
+        Dim propinfo As Reflection.PropertyInfo = typ.GetProperty("SimCore", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.IgnoreCase)
+        If Not propinfo Is Nothing Then
+          propinfo.SetValue(Me, SimCore, Nothing)
+        End If
+        typ = typ.BaseType
+      End While
+      'Project Specific Data
+      inp = SimCore.GetInPorts("inp")
+    End If
+    Return SimCore
+  End Function
+
+#End Region
+
+End Class
+End Namespace

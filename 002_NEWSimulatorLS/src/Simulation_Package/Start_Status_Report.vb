@@ -1,0 +1,59 @@
+Namespace Simulation_Package
+''' <summary>
+''' Event message with no payload. Id must stay equal to the number passed to MyBase.New, because
+''' receivers select a handler by GetId.
+''' </summary>
+<[Serializable]> _
+Class Start_Status_Report
+Inherits Global.SMSupport.SMEventMessage
+Implements Global.SySimFWK.ICopyable
+Implements Global.SySimFWK.ITextable
+		
+		Public Const Id As Integer = 3
+	
+		Sub New()
+		MyBase.New(3, Nothing)
+		End Sub
+	
+		Public Overloads Overrides Function GetStudioId() As String
+			' Fixed identifier for this message type. Keep it unchanged so the message can still
+			' be matched to its model element.
+			Return "1e4ea2a0-1465-4c1a-af7e-2fb5fab8bb47"
+		End Function
+	
+		Public Overloads Overrides Function GetMessageName() As String
+			' Literal text, so renaming the class or namespace does not update it.
+			Return "Simulation_Package.Start_Status_Report"
+		End Function
+	
+		Public Overloads Overrides Function GetMessageKind() As Global.SMSupport.SMMessageType
+			Return Global.SMSupport.SMMessageType.EVENT
+		End Function
+	
+		Sub New(Sndr As Object)
+			MyBase.New(3, Sndr)
+		
+		End Sub
+	
+		Public Overridable Overloads Function Copy(POrigin As Global.SySimFWK.ICopyable) As Boolean Implements Global.SySimFWK.ICopyable.Copy
+			Dim RetValue As Boolean
+		
+			RetValue = False
+			If Not POrigin Is Nothing Then
+				Dim A As Start_Status_Report = CType(POrigin,Start_Status_Report)
+			End If
+			Return RetValue
+		End Function
+	
+		''' <summary>
+		''' Adds only brackets. With ShowContainment, "x" becomes "x()"; without it, Txt is left as
+		''' it was.
+		''' </summary>
+		Public Overridable Overloads Sub ToText(ByRef Txt As String, ShowContainment As Boolean) Implements Global.SySimFWK.ITextable.ToText
+			If ShowContainment Then Txt &= "("
+			If ShowContainment Then Txt &= ")"
+		End Sub
+	
+	
+End Class
+End Namespace

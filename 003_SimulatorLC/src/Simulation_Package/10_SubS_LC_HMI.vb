@@ -1,0 +1,12 @@
+#Region "Imports"
+
+
+Imports SMSupport
+
+
+#End Region
+
+
+Namespace Simulation_Package
+
+End Namespace ' End of Simulation_Package

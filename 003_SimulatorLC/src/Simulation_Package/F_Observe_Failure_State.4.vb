@@ -1,0 +1,10 @@
+Imports SySimFWK
+Imports SimSupport.SimPrimitives
+Imports SMSupport
+Namespace Simulation_Package
+Partial Public Class F_Observe_Failure_State
+    Inherits SMQueued
+
+
+End Class
+End Namespace

@@ -1,0 +1,59 @@
+Option Strict Off
+Option Explicit On
+
+Imports SySimFWK
+Imports SMSupport
+
+Namespace Simulation_Package
+<Serializable()> Friend Class MDM_Triggered_Reset
+    Inherits SMEventMessage
+    Implements ICopyable, ITextable
+
+
+    ''' <summary>
+    ''' Both constructors pass this to the base; the messages here use 0, 2, 3 and 5.
+    ''' </summary>
+    Public Const Id As Integer = 0
+
+    Public Sub New()
+        MyBase.New(Id)
+    End Sub
+    Public Overrides Function GetStudioId() as String
+        Return "00d06ee8-baf4-4b23-9d5a-05d4708efcf0"
+    End Function
+
+    Public Overrides Function GetMessageName() as String
+        ' Namespace-qualified class name; keep it in step with a rename.
+        Return "Simulation_Package.MDM_Triggered_Reset"
+     End Function
+
+    Public Overrides Function GetMessageKind() as SMMessageType
+        Return SMMessageType.SY_MSG_SIG
+    End Function
+
+    '/-----------------------------------
+
+    Public Sub New(Sndr as Object)
+        MyBase.New(Id, Sndr)
+    End Sub
+
+    ''' <summary>
+    ''' False on every path, null origin included; another type makes CType throw.
+    ''' </summary>
+    Public Overridable Function Copy( POrigin As ICopyable) As Boolean Implements ICopyable.Copy
+        Dim A As MDM_Triggered_Reset
+        Copy = False
+        if POrigin Is Nothing Then Exit Function
+        A = CType(POrigin, MDM_Triggered_Reset)
+    End Function
+
+    ''' <summary>
+    ''' Appends "()" only with ShowContainment; "X" becomes "X()".
+    ''' </summary>
+    Public Overridable Sub ToText(ByRef Txt As String, ShowContainment As Boolean) Implements ITextable.ToText
+        If ShowContainment Then Txt = Txt & "("
+        If ShowContainment Then Txt = Txt & ")"
+    End Sub
+
+End Class
+End Namespace

@@ -1,0 +1,135 @@
+Imports SySimFWK
+Imports EULYNX_Profile.Controls.PulseButton
+Imports EULYNX_Profile.Data_Types
+Imports SySimSupport.VBSimLibs.VBSimLibs
+
+Namespace Simulator_LC.SubS_LC_SRPackage
+
+    ''' <summary>
+    ''' Sim Device core of the control: creates its output port and binds it to the input ports of the static blocks.
+    ''' </summary>
+    Public Class In_S_SCI_LC_T3_PulseButton_In_SubS_LC_SR
+        Inherits OSimDeviceCore
+
+        Public Class OutputPort_outp
+            Inherits OOutputPort(Of PulsedOut)
+
+            ''' <summary>
+            ''' PortOwner must be an In_S_SCI_LC_T3. The PulseButton coming from the core
+            ''' constructor is narrowed at run time, and any other button throws
+            ''' InvalidCastException.
+            ''' </summary>
+            Public Sub New(N As String, Core As OSimDeviceCore, PortOwner As In_S_SCI_LC_T3)
+                MyBase.New(N, Core, PortOwner)
+
+
+            End Sub
+
+        End Class
+
+        ''' <summary>
+        ''' In this Constructor the Output Port is created.
+        ''' </summary>
+        Public Sub New(N As String, D As PulseButton)
+            MyBase.New(D, N) 'MUST be called first
+            SetStudioId("ddc44c96-5d7e-4404-aed7-e14d51654fc3")
+
+            'Output Ports creation. Violet strypes in the Studio:
+
+            Dim outp As Object = New OutputPort_outp("outp", Me, D)
+            ' The variable is typed Object, so SetStudioId is bound late, at run time.
+            outp.SetStudioId("8d293136-3fc5-43a5-9b00-76f27dac1244")
+        End Sub
+
+        ''' <summary>
+        ''' Connects Output and Input Port between two Simulator Devices
+        ''' </summary>
+        Public Overrides Sub Bind(ErrList As OErrorList)
+            Dim Temp As OSimDeviceCore = Nothing
+
+            ' Bind calls UnBind first, so repeated calls replace the connections instead of
+            ' stacking them.
+            UnBind() 'Disconnect everything, then build static connections:
+
+            ' All cores named Block4 are bound. If there are none, nothing is connected and the
+            ' loop simply ends.
+            For Each Temp In GetSimMaster.GetAllSimCoreNamed("SubS_LC_SR.Block4") 'bind to static block!
+                ' The input name is a plain string and must match the block's port exactly.
+                BindPort(Temp, "outp", "t3in_Cd_Local_Operation_Handover", ErrList)
+            Next
+
+
+        End Sub
+
+    End Class
+
+    ''' <summary>
+    ''' This Class is a SySim-Control (Device inheriting from a System.Windows.Forms.Control)
+    ''' This class contains the SimCore of the device used for simulation.
+    ''' </summary>
+    <System.ComponentModel.ToolboxItem(True)>
+    Public Class In_S_SCI_LC_T3 'inheriting from existing control with user interface
+
+        Inherits PulseButton
+        Implements OISimDevice
+
+        ''' <summary>
+        ''' Text format is &lt;device type&gt;:&lt;base control&gt;.
+        ''' </summary>
+        Private _SySimTooltip As String = "In_S_SCI_LC_T3:PulseButton" '<SyDeviceTypeName>:<OriginalDotNEtControl>
+
+        Private LastScanTime As TimeSpan
+
+        ''' <summary>
+        ''' The SimCore instance, created on the first call of GetSimCore
+        ''' </summary>
+        Protected WithEvents SimCore As OSimDeviceCore
+
+        ''' <summary>
+        ''' Gets/Sets the SySimToolTip property on the Control
+        ''' </summary>
+        <System.ComponentModel.Description("Control Tooltip"), System.ComponentModel.Category("SySim")>
+        Public Property SySimTooltip As String Implements OISimDevice.SySimTooltip
+            Get
+                Return _SySimTooltip
+            End Get
+
+            Set(value As String)
+                _SySimTooltip = value
+            End Set
+        End Property
+
+
+        ''' <summary>
+        ''' Returns the SimCore instance of this control, creating it on the first call
+        '''   and setting it on every base class that has a SimCore property.
+        ''' </summary>
+        Public Overridable Function GetSimCore() As OSimDeviceCore Implements OISimDevice.GetSimCore
+            If SimCore Is Nothing Then
+
+                ' Built only on the first call, and later calls return this same instance. The
+                ' port named outp exists only after this constructor runs, which is why the cast
+                ' below comes after it.
+                SimCore = New In_S_SCI_LC_T3_PulseButton_In_SubS_LC_SR("SubS_LC_SR.In_S_SCI_LC_T3", Me)
+
+                'The same control instance can therefore be binded for simulation to different SimCore instances
+                'BUT every control instance is always binded to its OWN SimCore instance !!
+                Dim T As Type = Me.GetType 'VB trick to retrieve base class
+                Dim myP As System.Reflection.PropertyInfo = Nothing
+                ' The loop stops at Object, whose BaseType is Nothing. Each base with a SimCore
+                ' property, in any case, gets the core.
+                Do Until T.BaseType Is Nothing
+                    myP = T.BaseType.GetProperty("SimCore", Reflection.BindingFlags.IgnoreCase Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic)
+                    If myP IsNot Nothing Then myP.SetValue(Me, SimCore, Nothing)
+                    T = T.BaseType
+                Loop
+
+                'map the output port ONLY after SimCore created !!!!
+                outp = CType(SimCore.GetOutPorts("outp"), OOutputPort(Of PulsedOut))
+
+            End If
+            Return SimCore
+        End Function
+
+    End Class
+End Namespace

@@ -1,0 +1,59 @@
+Namespace Simulator_LC.SubS_LC_SRPackage
+<System.ComponentModel.ToolboxItem(True)> _
+Partial Public Class Out_F_SCI_T12
+    Inherits EULYNX_Profile.Controls.PulseIndicator.PulseIndicator
+    Implements SySimFWK.OISimDevice
+
+    Protected WithEvents SimCore As SySimFWK.OSimDeviceCore
+    Private _SySimTooltip As String = "Out_F_SCI_T12:PulseIndicator"
+    <System.ComponentModel.Category("SySim"),
+     System.ComponentModel.Description("Control Tooltip")>
+    Public Property SySimTooltip As String
+        Get
+            Return _SySimTooltip
+        End Get
+        Set(value As String)
+            _SySimTooltip = value
+        End Set
+    End Property
+
+    Private LastScanTime As TimeSpan
+    Public Overridable Function GetSimCore() As SySimFWK.OSimDeviceCore Implements SySimFWK.OISimDevice.GetSimCore
+        If SimCore Is Nothing Then
+            SimCore = New Out_F_SCI_T12_PulseIndicator_In_SubS_LC_SR("SubS_LC_SR.Out_F_SCI_T12", Me)
+
+            'Port Definition
+            Dim myType As System.Type = Me.GetType
+            Dim myBaseType As System.Type = myType.BaseType
+            Do While Not myBaseType Is Nothing
+                Dim SimCorePI As System.Reflection.PropertyInfo = myBaseType.GetProperty("SimCore",
+                                                                                         System.Reflection.BindingFlags.Public Or
+                                                                                         System.Reflection.BindingFlags.NonPublic Or
+                                                                                         System.Reflection.BindingFlags.Instance Or
+                                                                                         System.Reflection.BindingFlags.IgnoreCase)
+                If Not SimCorePI Is Nothing Then
+                    SimCorePI.SetValue(Me, SimCore, Nothing)
+                End If
+                myBaseType = myBaseType.BaseType
+            Loop
+
+            inp = SimCore.GetInPorts("inp")
+        End If
+        Return SimCore
+    End Function
+
+    Public Sub OnAdvanceTo(ByVal Tm As TimeSpan) Handles SimCore.OnAdvanceTo
+        Dim Du As New SMSupport.Duration
+        Me.SMQueueStep(Tm, Du) 'SySimTime, Duration
+    End Sub
+
+    Public Sub OnSimulationStart() Handles SimCore.OnSimulationStart
+        Me.SMGInitialize(False)
+    End Sub
+
+    Public Sub OnSimulationEnd() Handles SimCore.OnSimulationEnd
+        Me.SMGTerminate()
+    End Sub
+
+End Class
+End Namespace

@@ -1,0 +1,6 @@
+Namespace Simulator_LC.SubS_LC_SRPackage
+Partial Class Out_S_SCI_LC_T5
+    Inherits EULYNX_Profile.Controls.PulseIndicator.PulseIndicator
+
+End Class
+End Namespace

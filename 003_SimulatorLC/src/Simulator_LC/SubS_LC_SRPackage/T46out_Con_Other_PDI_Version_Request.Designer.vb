@@ -1,0 +1,6 @@
+Namespace Simulator_LC.SubS_LC_SRPackage
+Partial Class T46out_Con_Other_PDI_Version_Request
+  Inherits EULYNX_Profile.Controls.PulseIndicator.PulseIndicator
+
+End Class
+End Namespace

@@ -1,0 +1,76 @@
+Imports SMSupport
+Imports SySimFWK
+
+Namespace Simulation_Package
+''' <summary>
+''' Event message without payload. Id 11 must match the number both constructors pass to the base
+''' class.
+''' </summary>
+<Serializable()> _
+Class Cd_Release_PDI_for_Maintenance
+    Inherits SMSupport.SMEventMessage
+    Implements SySimFWK.ICopyable
+    Implements SySimFWK.ITextable
+    Public Const Id As Integer = 11
+
+    ''' <summary>
+    ''' The sender is left as Nothing.
+    ''' </summary>
+    Public Sub New()
+        MyBase.New(11, Nothing)
+    End Sub
+
+    ''' <summary>
+    ''' Fixed per class and independent of the instance.
+    ''' </summary>
+    Public Overrides Function GetStudioId() As String
+        Return "3e43cdab-a35d-4ef9-b090-a453a6873278"
+    End Function
+
+    Public Overrides Function GetMessageName() As String
+        ' Namespace-qualified class name.
+        Return "Simulation_Package.Cd_Release_PDI_for_Maintenance"
+    End Function
+
+    Public Overrides Function GetMessageKind() As SMSupport.SMMessageType
+        Return SMMessageType.SM_EventMsg
+    End Function
+
+    Public Sub New(ByVal Sndr As Object)
+        MyBase.New(11, Sndr)
+    End Sub
+
+    ''' <summary>
+    ''' There is no payload, so the result is always False. An origin of another message type makes
+    ''' DirectCast throw.
+    ''' </summary>
+    Public Overridable Function Copy(ByVal POrigin As ICopyable) As Boolean Implements ICopyable.Copy
+
+        Dim Modified As Boolean = False
+
+        If POrigin IsNot Nothing Then
+
+            Dim Origin As Cd_Release_PDI_for_Maintenance = DirectCast(POrigin, Cd_Release_PDI_for_Maintenance)
+
+        End If
+
+        Return Modified
+
+    End Function
+
+    ''' <summary>
+    ''' Writes "()" with containment shown, and nothing otherwise.
+    ''' </summary>
+    Public Overridable Sub ToText(ByRef Txt As String, ByVal ShowContainment As Boolean) Implements ITextable.ToText
+        If ShowContainment Then
+            Txt = Txt & "("
+        End If
+
+
+        If ShowContainment Then
+            Txt = Txt & ")"
+        End If
+    End Sub
+
+End Class
+End Namespace

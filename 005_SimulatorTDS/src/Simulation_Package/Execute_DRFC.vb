@@ -1,0 +1,76 @@
+Imports SMSupport
+Imports SySimFWK
+
+Namespace Simulation_Package
+''' <summary>
+''' Event message without payload. Id 15 must match the number both constructors pass to the base
+''' class.
+''' </summary>
+<Serializable()> _
+Class Execute_DRFC
+    Inherits SMSupport.SMEventMessage
+    Implements SySimFWK.ICopyable
+    Implements SySimFWK.ITextable
+    Public Const Id As Integer = 15
+
+    ''' <summary>
+    ''' The sender is left as Nothing.
+    ''' </summary>
+    Public Sub New()
+        MyBase.New(15, Nothing)
+    End Sub
+
+    ''' <summary>
+    ''' Fixed per class, whatever the instance.
+    ''' </summary>
+    Public Overrides Function GetStudioId() As String
+        Return "4da595c8-87f7-46b9-b691-96d6f211c7b7"
+    End Function
+
+    Public Overrides Function GetMessageName() As String
+        ' Namespace-qualified class name.
+        Return "Simulation_Package.Execute_DRFC"
+    End Function
+
+    Public Overrides Function GetMessageKind() As SMSupport.SMMessageType
+        Return SMMessageType.SM_EventMsg
+    End Function
+
+    Public Sub New(ByVal Sndr As Object)
+        MyBase.New(15, Sndr)
+    End Sub
+
+    ''' <summary>
+    ''' There is no payload, so the result is always False. An origin of another type makes
+    ''' DirectCast throw.
+    ''' </summary>
+    Public Overridable Function Copy(ByVal POrigin As ICopyable) As Boolean Implements ICopyable.Copy
+
+        Dim Modified As Boolean = False
+
+        If POrigin IsNot Nothing Then
+
+            Dim Origin As Execute_DRFC = DirectCast(POrigin, Execute_DRFC)
+
+        End If
+
+        Return Modified
+
+    End Function
+
+    ''' <summary>
+    ''' Writes "()" with containment shown, and nothing otherwise.
+    ''' </summary>
+    Public Overridable Sub ToText(ByRef Txt As String, ByVal ShowContainment As Boolean) Implements ITextable.ToText
+        If ShowContainment Then
+            Txt = Txt & "("
+        End If
+
+
+        If ShowContainment Then
+            Txt = Txt & ")"
+        End If
+    End Sub
+
+End Class
+End Namespace

@@ -1,0 +1,8 @@
+Imports SMSupport
+
+Namespace Simulation_Package
+Partial Public Class F_Observe_TDP
+    Inherits SMQueued
+
+End Class
+End Namespace

@@ -1,0 +1,50 @@
+Option Strict On
+Imports System.Math
+Namespace Simulation_Package
+''' <summary>
+''' Has no fields, so every instance carries the same content.
+''' </summary>
+<Serializable()> _
+Public Class Request_Command_Rejected_ILS
+    Implements SySimFWK.IFlowSpecification, SySimFWK.ICopyable, SySimFWK.ITextable
+
+    Public Shared Operator <>(ByVal B As Request_Command_Rejected_ILS, ByVal A As Request_Command_Rejected_ILS) As Boolean
+        Return Not (A = B)
+    End Operator
+
+    ''' <summary>
+    ''' Always returns False; a POrigin of another type throws InvalidCastException at the
+    ''' DirectCast.
+    ''' </summary>
+    Public Overridable Function Copy(POrigin As SySimFWK.ICopyable) As Boolean Implements SySimFWK.ICopyable.Copy
+        Copy = False
+        If POrigin IsNot Nothing Then
+            Dim Origin As Request_Command_Rejected_ILS = DirectCast(POrigin,Request_Command_Rejected_ILS)
+        End If
+    End Function
+
+  
+    Public Overridable Sub ToText(ByRef Txt As String, ByVal ShowContainment As Boolean) Implements SySimFWK.ITextable.ToText
+        If ShowContainment Then Txt &= "("
+      
+        If ShowContainment Then Txt &= ")"
+    End Sub
+    ''' <summary>
+    ''' With nothing to compare, any two values, Nothing included, are equal, so &lt;&gt; always
+    ''' returns False.
+    ''' </summary>
+    Public Shared Operator =(ByVal B As Request_Command_Rejected_ILS, ByVal A As Request_Command_Rejected_ILS) As Boolean
+        Return True
+    End Operator
+    ''' <summary>
+    ''' Returns False whatever POrigin is; Conjugated is not read.
+    ''' </summary>
+    Public Function AssignFlow(POrigin As SySimFWK.IFlowSpecification, Conjugated As Boolean) As Boolean Implements SySimFWK.IFlowSpecification.AssignFlow
+        Dim result As Boolean = False
+        If POrigin IsNot Nothing Then
+            Dim Origin As Request_Command_Rejected_ILS = DirectCast(POrigin,Request_Command_Rejected_ILS)
+        End If
+        Return result
+    End Function
+End Class
+End Namespace

@@ -1,0 +1,76 @@
+Imports SMSupport
+Imports SySimFWK
+
+Namespace Simulation_Package
+''' <summary>
+''' Event message without payload. Id 6 must match the number both constructors pass to the base
+''' class.
+''' </summary>
+<Serializable()> _
+Class Request_Visual_Sweeping_Confirmation
+    Inherits SMSupport.SMEventMessage
+    Implements SySimFWK.ICopyable
+    Implements SySimFWK.ITextable
+    Public Const Id As Integer = 6
+
+    ''' <summary>
+    ''' The sender is left as Nothing.
+    ''' </summary>
+    Public Sub New()
+        MyBase.New(6, Nothing)
+    End Sub
+
+    ''' <summary>
+    ''' Fixed per class and independent of the instance.
+    ''' </summary>
+    Public Overrides Function GetStudioId() As String
+        Return "23330e0e-50ce-458e-93f3-b9c56d5cd8b1"
+    End Function
+
+    Public Overrides Function GetMessageName() As String
+        ' Namespace-qualified class name.
+        Return "Simulation_Package.Request_Visual_Sweeping_Confirmation"
+    End Function
+
+    Public Overrides Function GetMessageKind() As SMSupport.SMMessageType
+        Return SMMessageType.SM_EventMsg
+    End Function
+
+    Public Sub New(ByVal Sndr As Object)
+        MyBase.New(6, Sndr)
+    End Sub
+
+    ''' <summary>
+    ''' There is no payload, so the result is always False. An origin of another message type makes
+    ''' DirectCast throw.
+    ''' </summary>
+    Public Overridable Function Copy(ByVal POrigin As ICopyable) As Boolean Implements ICopyable.Copy
+
+        Dim Modified As Boolean = False
+
+        If POrigin IsNot Nothing Then
+
+            Dim Origin As Request_Visual_Sweeping_Confirmation = DirectCast(POrigin, Request_Visual_Sweeping_Confirmation)
+
+        End If
+
+        Return Modified
+
+    End Function
+
+    ''' <summary>
+    ''' Writes "()" with containment shown, and nothing otherwise.
+    ''' </summary>
+    Public Overridable Sub ToText(ByRef Txt As String, ByVal ShowContainment As Boolean) Implements ITextable.ToText
+        If ShowContainment Then
+            Txt = Txt & "("
+        End If
+
+
+        If ShowContainment Then
+            Txt = Txt & ")"
+        End If
+    End Sub
+
+End Class
+End Namespace

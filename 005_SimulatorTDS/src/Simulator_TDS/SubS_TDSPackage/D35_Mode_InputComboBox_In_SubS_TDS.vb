@@ -1,0 +1,54 @@
+Imports SySimFWK
+
+'Used needed namespaces
+Imports System.Xml.XPath
+Imports System.Xml.Serialization
+Imports SySimFWK.OTiming
+Imports SMSupport.ExtensionMethods
+Imports System.ComponentModel
+Imports SySimFWK.OSimMemberAttributes
+
+Namespace Simulator_TDS.SubS_TDSPackage
+
+<ToolboxItem(True)>
+Partial Public Class D35_Mode : Inherits EULYNX_Profile.Controls.InputComboBox.InputComboBox : Implements OISimDevice
+
+#Region "Dynamic Properties"
+#End Region
+
+	'------------------------------------------------------------
+	'Simulation Platform Core Properties, the following should
+	'not be modified manually, just respect the Region Names.
+	'------------------------------------------------------------
+
+
+#Region "Simulation Core Framework Properties"
+	<Category("SySim"),
+	Description("Control Tooltip")> Public Property SySimTooltip As String = "D35_Mode:InputComboBox"
+
+	Public Overridable Function GetSimCore() As OSimDeviceCore Implements OISimDevice.GetSimCore
+
+		If SimCore Is Nothing Then 'Connect SimC with D specific Device class
+			' Created once per control, and later calls return this same core. Its Bind links outp
+			' to D35in_Mode_Of_FC on every core named SubS_TDS.F9.
+			SimCore = New D35_Mode_InputComboBox_In_SubS_TDS("SubS_TDS.D35_Mode", Me)
+			'Force associated Control SimCore
+			Dim rType As Type = Me.GetType.BaseType
+			While Not rType Is Nothing
+				' Sets any SimCore property on each base type, public or not and ignoring case, so
+				' inherited combo box code shares this core.
+				Dim fControlSimCore As Reflection.PropertyInfo = rType.GetProperty("SimCore", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.IgnoreCase)
+				If Not fControlSimCore Is Nothing Then fControlSimCore.SetValue(Me, SimCore, Nothing)
+				rType = rType.BaseType
+			End While
+			' The port carries String, so the selected mode reaches F9 as text. Name and type must
+			' match the core constructor.
+			outp = CType(SimCore.GetOutPorts("outp"), OOutputPort(Of String))
+		End If
+		Return SimCore
+
+	End Function
+#End Region
+
+End Class
+End Namespace

@@ -1,0 +1,54 @@
+Imports SySimFWK
+
+'Used needed namespaces
+Imports System.Xml.XPath
+Imports System.Xml.Serialization
+Imports SySimFWK.OTiming
+Imports SMSupport.ExtensionMethods
+Imports System.ComponentModel
+Imports SySimFWK.OSimMemberAttributes
+
+Namespace Simulator_TDS.SubS_TDSPackage
+
+<ToolboxItem(True)>
+Partial Public Class D48 : Inherits EULYNX_Profile.Controls.BoolSlider.BoolSlider : Implements OISimDevice
+
+#Region "Dynamic Properties"
+#End Region
+
+	'------------------------------------------------------------
+	'Simulation Platform Core Properties, the following should
+	'not be modified manually, just respect the Region Names.
+	'------------------------------------------------------------
+
+
+#Region "Simulation Core Framework Properties"
+	<Category("SySim"),
+	Description("Control Tooltip")> Public Property SySimTooltip As String = "D48:BoolSlider"
+
+	Public Overridable Function GetSimCore() As OSimDeviceCore Implements OISimDevice.GetSimCore
+
+		If SimCore Is Nothing Then 'Connect SimC with D specific Device class
+			' Created once per control, and later calls return this same core. Its Bind links outp
+			' to D48in_Occupancy_Detected on every core named SubS_TDS.F11.
+			SimCore = New D48_BoolSlider_In_SubS_TDS("SubS_TDS.D48", Me)
+			'Force associated Control SimCore
+			Dim rType As Type = Me.GetType.BaseType
+			While Not rType Is Nothing
+				' Sets any SimCore property on each base type, public or not and ignoring case, so
+				' inherited slider code shares this core.
+				Dim fControlSimCore As Reflection.PropertyInfo = rType.GetProperty("SimCore", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.IgnoreCase)
+				If Not fControlSimCore Is Nothing Then fControlSimCore.SetValue(Me, SimCore, Nothing)
+				rType = rType.BaseType
+			End While
+			' The name "outp" and the Boolean type must match the port made in the core
+			' constructor.
+			outp = CType(SimCore.GetOutPorts("outp"), OOutputPort(Of Boolean))
+		End If
+		Return SimCore
+
+	End Function
+#End Region
+
+End Class
+End Namespace

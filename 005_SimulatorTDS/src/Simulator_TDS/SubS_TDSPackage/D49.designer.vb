@@ -1,0 +1,6 @@
+Namespace Simulator_TDS.SubS_TDSPackage
+Partial Class D49
+    Inherits EULYNX_Profile.Controls.BoolSlider.BoolSlider
+
+End Class
+End Namespace

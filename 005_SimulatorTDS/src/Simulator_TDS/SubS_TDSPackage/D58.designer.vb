@@ -1,0 +1,6 @@
+Namespace Simulator_TDS.SubS_TDSPackage
+Partial Class D58
+    Inherits EULYNX_Profile.Controls.InputIntegerBox.InputIntegerBox
+
+End Class
+End Namespace

@@ -1,0 +1,35 @@
+Imports EULYNX_Profile.Data_Types
+
+Namespace Simulator_TDS.SubS_TDSPackage
+Public Class Gen_T20N_PulseButton_In_SubS_TDS
+    Inherits SySimFWK.OSimDeviceCore
+
+    Public Overrides Sub Bind(ErrList As SySimFWK.OErrorList)
+        Dim otherSim As SySimFWK.OSimDeviceCore = Nothing
+
+        ' Clears earlier bindings first so each Bind starts from none.
+        MyBase.UnBind()
+        ' Same target port as Gen_T20, but on cores named SubS_TDS.F1gen; with none, no link is
+        ' made.
+        For Each otherSim In Me.GetSimMaster().GetAllSimCoreNamed("SubS_TDS.F1gen")
+            BindPort(otherSim, "outp", "T20in_Protocol_Error", ErrList)
+        Next
+
+    End Sub
+
+    Public Sub New(N As String, D As EULYNX_Profile.Controls.PulseButton.PulseButton)
+        MyBase.New(D, N)
+        MyBase.SetStudioId("d9dcaff0-c746-48e7-b76d-4890729f7606")
+        Dim port As Object = New OutputPort_outp("outp", Me, D)
+        port.SetStudioId("6a3cfbff-641e-48d2-959e-1445d824ebd7")
+    End Sub
+
+    Public Class OutputPort_outp
+        Inherits SySimFWK.OOutputPort(Of PulsedOut)
+
+        Public Sub New(N As String, Core As SySimFWK.OSimDeviceCore, PortOwner As Gen_T20N)
+            MyBase.New(N, Core, PortOwner)
+        End Sub
+    End Class
+End Class
+End Namespace

@@ -1,0 +1,6 @@
+Namespace Simulator_TDS.SubS_TDSPackage
+Partial Public Class Gen_T21
+    Inherits EULYNX_Profile.Controls.PulseButton.PulseButton
+
+End Class
+End Namespace

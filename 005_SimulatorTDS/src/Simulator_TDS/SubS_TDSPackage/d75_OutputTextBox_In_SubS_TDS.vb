@@ -1,0 +1,111 @@
+Option Explicit On
+
+#Region "Imports"
+Imports System.Drawing.Design
+Imports System.ComponentModel
+Imports SySimFWK
+Imports EULYNX_Profile.Controls.OutputTextBox
+Imports Simulator_TDS.SubS_TDSPackage.d75_OutputTextBox_In_SubS_TDS.InputPort_inp
+#End Region
+
+Namespace Simulator_TDS.SubS_TDSPackage
+
+#Region "d75_Core"
+
+    ''' <summary>
+    ''' Simulation core for the d75 text box. It owns one String input port, "inp", and no output
+    ''' port.
+    ''' </summary>
+    Public Class d75_OutputTextBox_In_SubS_TDS
+        Inherits OSimDeviceCore
+
+#Region "Ports Declarations"
+        ' input ports
+        Public Class InputPort_inp : Inherits OInputPort(Of String)
+            Public Sub New(ByVal N As String, ByVal Core As OSimDeviceCore, ByVal PortOwner As d75)
+                MyBase.New(N, Core, PortOwner)
+            End Sub
+        End Class
+#End Region
+
+#Region "Routes Declarations"
+#End Region
+
+#Region "Bindings"
+        ''' <summary>
+        ''' With no output port, this core binds nothing itself; Bind only clears earlier bindings.
+        ''' </summary>
+        Public Overrides Sub Bind(ErrList As OErrorList)
+            '
+            ' Removing Previous Bindings
+            '
+            UnBind()
+        End Sub
+#End Region
+
+#Region "Ctor"
+        Public Sub New(ByVal N As String, ByVal D As OutputTextBox)
+            MyBase.New(D, N)
+            SetStudioId("db8bcda8-0eb9-459c-b91b-f896352725a4")
+            ' The port is kept in no field; GetSimCore looks it up by the name "inp", so both
+            ' strings must match. D must be a d75 at run time.
+            With New InputPort_inp("inp", Me, D)
+                .SetStudioId("0632e8ee-49d0-4ac5-a9fd-c577e9ced560")
+            End With
+
+        End Sub
+
+#End Region
+
+    End Class
+#End Region
+
+#Region "Device"
+    <ToolboxItem(True)> Public Class d75
+        Inherits OutputTextBox
+        Implements OISimDevice
+        Protected WithEvents SimCore As OSimDeviceCore
+
+        <Category("SySim"), Description("Control Tooltip")>
+        Public Property SySimTooltip As String = "d75:OutputTextBox"
+
+#Region "Get Controller"
+        ''' <summary>
+        ''' Creates the core once, registered as "SubS_TDS.d75", and returns that same instance
+        ''' afterwards.
+        ''' </summary>
+        Public Overridable Function GetSimCore() As OSimDeviceCore Implements OISimDevice.GetSimCore
+            If SimCore Is Nothing Then
+                SimCore = New d75_OutputTextBox_In_SubS_TDS("SubS_TDS.d75", Me)
+                ''''''''
+                Dim t As Type = Me.GetType().BaseType
+                ' Sets every inherited property named SimCore, matched ignoring case, to this same
+                ' core.
+                Do While t IsNot Nothing
+                    Dim p As Reflection.PropertyInfo = t.GetProperty("SimCore",
+            System.Reflection.BindingFlags.Instance Or
+            System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.NonPublic Or
+            System.Reflection.BindingFlags.IgnoreCase)
+                    If p IsNot Nothing Then
+                        p.SetValue(Me, SimCore, Nothing)
+                    End If
+                    t = t.BaseType
+                Loop
+                'init port references
+                inp = CType(SimCore.GetInPorts("inp"), OInputPort(Of String))
+                ''''''''
+            End If
+            Return SimCore
+        End Function
+
+#End Region
+
+#Region "Ports References"
+        Private LastScanTime As TimeSpan
+
+#End Region
+
+    End Class
+#End Region
+
+End Namespace

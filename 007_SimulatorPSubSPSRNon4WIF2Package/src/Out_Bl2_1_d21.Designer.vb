@@ -1,0 +1,53 @@
+Imports SySimFWK
+
+Public Class Out_Bl2_1_d21_BoolIndicator_In_SubS_P_SR_Non_4W_IF_2
+    Inherits OSimDeviceCore
+
+    Public Overrides Sub Bind(ErrList As OErrorList)
+        Dim CommunicatingCore As OSimDeviceCore = Nothing
+        UnBind()
+
+    End Sub
+
+    Public Sub New(N As String, D As EULYNX_Profile.Controls.BoolIndicator.BoolIndicator)
+        MyBase.New(D, N)
+        Me.SetStudioId("2dc93681-1ab3-4128-8c47-3561af8cffd9")
+        Dim InPort As Object = New InputPort_inp("inp", Me, D)
+        InPort.SetStudioId("4dcd5294-465d-4716-919d-749fb139a55f")
+    End Sub
+
+    Public Class InputPort_inp
+        Inherits OInputPort(Of Boolean)
+
+        Public Sub New(N As String, Core As OSimDeviceCore, PortOwner As Out_Bl2_1_d21)
+            MyBase.New(N, Core, PortOwner)
+        End Sub
+    End Class
+End Class
+
+<ComponentModel.ToolboxItem(True)>
+Partial Public Class Out_Bl2_1_d21
+    Inherits EULYNX_Profile.Controls.BoolIndicator.BoolIndicator
+    Implements OISimDevice
+    Protected WithEvents SimCore As OSimDeviceCore
+    <ComponentModel.Category("SySim")>
+    <ComponentModel.Description("Control Tooltip")>
+    Public Property SySimTooltip As String = "Out_Bl2_1_d21:BoolIndicator"
+
+    Private LastScanTime As TimeSpan
+
+    Public Overridable Function GetSimCore() As OSimDeviceCore Implements OISimDevice.GetSimCore
+        If SimCore Is Nothing Then
+            SimCore = New Out_Bl2_1_d21_BoolIndicator_In_SubS_P_SR_Non_4W_IF_2("SubS_P_SR_Non_4W_IF_2.Out_Bl2_1_d21", Me)
+            Dim MyType As Type = Me.GetType()
+            Dim ct As Type = MyType.BaseType
+            While ct IsNot Nothing
+                Dim pce = ct.GetProperty("SimCore", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.IgnoreCase)
+                If pce IsNot Nothing Then pce.SetValue(Me, SimCore, Nothing)
+                ct = ct.BaseType
+            End While
+            inp = SimCore.GetInPorts("inp")
+        End If
+        Return SimCore
+    End Function
+End Class

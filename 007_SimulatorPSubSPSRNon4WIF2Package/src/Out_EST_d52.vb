@@ -1,0 +1,90 @@
+Imports SySimFWK
+Imports EULYNX_Profile.Data_Types
+Imports SMSupport
+
+'SMGEnd
+
+Public Class Out_EST_d52_OutputTextBox_In_SubS_P_SR_Non_4W_IF_2
+    Inherits SySimFWK.OSimDeviceCore
+    ' This class binds the device to the environment and thus must be created once parent core is created
+    Public Sub New(ByVal N As String, ByVal D As EULYNX_Profile.Controls.OutputTextBox.OutputTextBox)
+        ' Call the constructor of the base class with the proper core type
+        MyBase.New(D, N)
+        ' D is later passed where an Out_EST_d52 is expected, so at run time it must be one. Any
+        ' other OutputTextBox fails that conversion with an InvalidCastException.
+        Me.SetStudioId("111374ee-b77f-483c-9b49-67fc785243fe")
+        ' Create instances of the supported input ports
+        Dim inp As Object = New InputPort_inp("inp", Me, D)
+        ' inp is typed As Object, so this call is bound late at run time and relies on Option
+        ' Strict Off.
+        inp.SetStudioId("47cca550-9d1d-4b5b-a7b6-f1b3ac0802d9")
+        'SMGStart
+    End Sub
+    Public Class InputPort_inp
+        Inherits SySimFWK.OInputPort(Of String)
+        Public Sub New(N As String, Core As OSimDeviceCore, PortOwner As Out_EST_d52)
+            MyBase.New(N, Core, PortOwner)
+            ' Define the bindings to Out Code
+            'SMGEnd
+        End Sub
+    End Class
+
+    Public Overrides Sub Bind(ErrList As OErrorList)
+        Dim Port As OSimDeviceCore = Nothing
+        ' Bind / Connect to internal ports of the parent and / or to the virtual ports
+        'SMGStart
+        MyBase.UnBind()
+    End Sub
+End Class
+<System.ComponentModel.ToolboxItem(True)>
+Public Class Out_EST_d52
+    Inherits EULYNX_Profile.Controls.OutputTextBox.OutputTextBox
+    Implements SySimFWK.OISimDevice
+
+    Protected WithEvents SimCore As OSimDeviceCore
+
+    ' Define Tooltip for the device
+    Private _SySimTooltip As String = "Out_EST_d52:OutputTextBox"
+    <System.ComponentModel.Category("SySim"), System.ComponentModel.Description("Control Tooltip")>
+    Public Property SySimTooltip() As String
+        Get
+            Return _SySimTooltip
+        End Get
+        Set(ByVal value As String)
+            _SySimTooltip = value
+        End Set
+    End Property
+
+    ' Place holder for the device's core SMG state 
+    Private LastScanTime As TimeSpan
+
+    ''' <summary>
+    ''' The core is built on the first call only. Later calls return the same instance.
+    ''' </summary>
+    Public Overridable Function GetSimCore() As OSimDeviceCore Implements OISimDevice.GetSimCore
+        If SimCore Is Nothing Then
+            ' Create the device's core class
+            SimCore = New Out_EST_d52_OutputTextBox_In_SubS_P_SR_Non_4W_IF_2("SubS_P_SR_Non_4W_IF_2.Out_EST_d52", Me)
+            'Set the SimCore property on the base classes of this control via reflection.
+            Dim Type = Me.GetType()
+            ' Each ancestor type that declares a SimCore property, public or not and in any letter
+            ' case, receives this same core.
+            Dim BaseType = Type.BaseType
+            Do Until BaseType Is Nothing
+                Dim MyPropInfo = BaseType.GetProperty("SimCore", System.Reflection.BindingFlags.IgnoreCase Or
+                                                   System.Reflection.BindingFlags.Instance Or
+                                                   System.Reflection.BindingFlags.Public Or
+                                                   System.Reflection.BindingFlags.NonPublic)
+                If MyPropInfo IsNot Nothing Then MyPropInfo.SetValue(Me, SimCore, Nothing)
+                BaseType = BaseType.BaseType
+            Loop
+
+            ' This must come after the core exists, because the core constructor creates the port.
+            ' The key must match the name "inp" given there.
+            Me.inp = SimCore.GetInPorts("inp")
+
+        End If
+        Return SimCore
+    End Function
+End Class
+'SMGEnd

@@ -1,0 +1,54 @@
+Imports System.Drawing.Design
+Imports System.Windows.Forms
+
+Imports SMSupport
+Imports SySimFWK
+Imports Generic_Field_Element_System_Simulator_NEW.GenericFieldElementSubsystemNewPackage
+Imports EULYNX_Profile.Data_Types
+Imports EULYNX_Profile.Controls.PulseButton
+
+Namespace Generic_Field_Element_System_Simulator_NEW.GenericFieldElementSubsystemNewPackage
+''' <summary>
+''' Core for the triggered-reset button. Its core name must match the one Hilfe1.GetSimCore creates,
+''' and the target port name must match a Hilfe1 port.
+''' </summary>
+Public Class HilfMDM_Triggered_Reset_PulseButton_In_GenericFieldElementSubsystemNew
+    Inherits SySimFWK.OSimDeviceCore
+
+    Public Overrides Sub Bind(ErrList As SySimFWK.OErrorList)
+        Dim SimCore As SySimFWK.OSimDeviceCore = Nothing
+
+        UnBind
+
+        For Each SimCore In GetSimMaster.GetAllSimCoreNamed("GenericFieldElementSubsystemNew.Hilfe1")
+            ' Binds outp to the Hilfe1 input with the same name. Renaming either side leaves this
+            ' button unbound.
+            BindPort(SimCore, "outp", "HilfMDM_Triggered_Reset", ErrList)
+        Next
+    End Sub
+
+    Public Class OutputPort_outp : Inherits SySimFWK.OOutputPort(Of EULYNX_Profile.Data_Types.PulsedOut)
+        Public Sub New(N As String, Core As SySimFWK.OSimDeviceCore, PortOwner As HilfMDM_Triggered_Reset)
+            MyBase.New(N, Core, PortOwner)
+
+        End Sub
+    End Class
+
+    ''' <summary>
+    ''' The port constructor takes the control as HilfMDM_Triggered_Reset, so the control passed in
+    ''' must be of that type.
+    ''' </summary>
+    Public Sub New(N As String, D As EULYNX_Profile.Controls.PulseButton.PulseButton)
+        MyBase.New(D, N)
+        SetStudioId("3d2e77bc-8d43-4d40-b1c2-1108abc67b4e")
+
+        ' Create and Add all the ports to the parent DeviceInstance
+
+        Dim OutPort As Object
+        OutPort = New OutputPort_outp("outp", Me, D) : OutPort.SetStudioId("a07ce5bc-a063-4bac-bb4f-b67548ba05dc")
+    End Sub
+
+End Class
+
+
+End Namespace

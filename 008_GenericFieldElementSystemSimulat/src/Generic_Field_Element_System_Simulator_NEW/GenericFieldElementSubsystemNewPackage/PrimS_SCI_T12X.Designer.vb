@@ -1,0 +1,45 @@
+Imports System.ComponentModel
+Imports SySimFWK
+Namespace Generic_Field_Element_System_Simulator_NEW.GenericFieldElementSubsystemNewPackage
+<Global.System.ComponentModel.ToolboxItem(True)> _
+Partial Public Class PrimS_SCI_T12X
+    Inherits EULYNX_Profile.Controls.PulseIndicator.PulseIndicator
+    Implements SySimFWK.OISimDevice
+    #Region " SySim Designer Code"
+    Protected WithEvents SimCore As SySimFWK.OSimDeviceCore
+    Private _SySimTooltip As String = "PrimS_SCI_T12X:PulseIndicator"
+    <Category("SySim"), Description("Control Tooltip")> _
+    Property SySimTooltip() As String
+        Get
+            Return Me._SySimTooltip
+        End Get
+        Set(ByVal value As String)
+            Me._SySimTooltip = value
+        End Set
+    End Property
+    Public Overridable Function GetSimCore() As SySimFWK.OSimDeviceCore Implements SySimFWK.OISimDevice.GetSimCore
+        If SimCore Is Nothing Then
+            Me.SimCore = New PrimS_SCI_T12X_PulseIndicator_In_GenericFieldElementSubsystemNew("GenericFieldElementSubsystemNew.PrimS_SCI_T12X", Me)
+            Dim T As Type = Me.GetType()
+            Dim BT As Type = T.BaseType
+
+            Do While BT IsNot Nothing
+                Dim CoreField As Reflection.PropertyInfo = BT.GetProperty("SimCore", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.IgnoreCase)
+
+                If CoreField IsNot Nothing Then
+                    CoreField.SetValue(Me, SimCore, Nothing)
+                End If
+
+                BT = BT.BaseType
+            Loop
+            Me.inp = Me.SimCore.GetInPorts("inp")
+
+        End If
+        Return Me.SimCore
+    End Function
+
+
+    #End Region
+
+End Class
+End Namespace

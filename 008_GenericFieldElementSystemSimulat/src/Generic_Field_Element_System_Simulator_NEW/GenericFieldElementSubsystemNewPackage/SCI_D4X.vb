@@ -1,0 +1,52 @@
+Imports System.ComponentModel
+Imports SySimFWK
+
+
+Namespace Generic_Field_Element_System_Simulator_NEW.GenericFieldElementSubsystemNewPackage
+<ToolboxItem(True)>
+Public Class SCI_D4X
+    Inherits EULYNX_Profile.Controls.InputTextBox.InputTextBox
+    Implements OISimDevice
+
+    Protected WithEvents SimCore As OSimDeviceCore
+    Private _SySimTooltip As String = "SCI_D4X:InputTextBox"
+    Private LastScanTime As TimeSpan
+
+    <Category("SySim")>
+    <Description("Control Tooltip")>
+    Public Property SySimTooltip As String Implements OISimDevice.SySimTooltip
+        Get
+            Return _SySimTooltip
+        End Get
+        Set(value As String)
+            _SySimTooltip = value
+        End Set
+    End Property
+
+    Public Overridable Function GetSimCore() As OSimDeviceCore Implements OISimDevice.GetSimCore
+        If SimCore Is Nothing Then
+            ' Created on the first call only, and later calls return the same core.
+            ' GetAllSimCoreNamed lookups match this name.
+            SimCore = New SCI_D4X_InputTextBox_In_GenericFieldElementSubsystemNew("GenericFieldElementSubsystemNew.SCI_D4X", Me)
+
+            Dim Sc = Me.GetType
+            Dim BaseTp As Type = Sc.BaseType
+            While BaseTp IsNot Nothing
+                ' Points any base type's SimCore property at this same core, matching the name
+                ' case-insensitively. A read-only match would make SetValue throw.
+                Dim Prop = BaseTp.GetProperty("SimCore", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance Or
+                                              Reflection.BindingFlags.Public Or Reflection.BindingFlags.IgnoreCase)
+                If Prop IsNot Nothing Then Prop.SetValue(Me, SimCore, Nothing)
+                BaseTp = BaseTp.BaseType
+            End While
+
+            ' The core's constructor creates this port, so the lookup finds it here.
+            outp = SimCore.GetOutPorts("outp")
+        End If
+
+        Return SimCore
+    End Function
+
+
+End Class
+End Namespace

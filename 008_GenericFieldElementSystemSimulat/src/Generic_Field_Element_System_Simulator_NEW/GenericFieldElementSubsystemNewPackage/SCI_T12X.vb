@@ -1,0 +1,68 @@
+Imports System.ComponentModel
+Imports SySimFWK
+
+
+Namespace Generic_Field_Element_System_Simulator_NEW.GenericFieldElementSubsystemNewPackage
+<ToolboxItem(True)>
+Public Class SCI_T12X
+    Inherits EULYNX_Profile.Controls.PulseIndicator.PulseIndicator
+    Implements OISimDevice
+
+    Protected WithEvents SimCore As OSimDeviceCore
+    Private _SySimTooltip As String = "SCI_T12X:PulseIndicator"
+    Private LastScanTime As TimeSpan
+
+    <Category("SySim")>
+    <Description("Control Tooltip")>
+    Public Property SySimTooltip As String Implements OISimDevice.SySimTooltip
+        Get
+            Return _SySimTooltip
+        End Get
+        Set(value As String)
+            _SySimTooltip = value
+        End Set
+    End Property
+
+    Public Overridable Function GetSimCore() As OSimDeviceCore Implements OISimDevice.GetSimCore
+        If SimCore Is Nothing Then
+            ' Created on the first call only. Assigning the WithEvents field attaches the Handles
+            ' methods below, so no simulation events arrive before this call. GetAllSimCoreNamed
+            ' lookups match this name.
+            SimCore = New SCI_T12X_PulseIndicator_In_GenericFieldElementSubsystemNew("GenericFieldElementSubsystemNew.SCI_T12X", Me)
+
+            Dim Sc = Me.GetType
+            Dim BaseTp As Type = Sc.BaseType
+            While BaseTp IsNot Nothing
+                ' Points any base type's SimCore property at this same core, matching the name
+                ' case-insensitively. A read-only match would make SetValue throw.
+                Dim Prop = BaseTp.GetProperty("SimCore", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance Or
+                                              Reflection.BindingFlags.Public Or Reflection.BindingFlags.IgnoreCase)
+                If Prop IsNot Nothing Then Prop.SetValue(Me, SimCore, Nothing)
+                BaseTp = BaseTp.BaseType
+            End While
+
+            ' Uses GetInPorts because this core's only port is an input, created by its
+            ' constructor.
+            inp = SimCore.GetInPorts("inp")
+        End If
+
+        Return SimCore
+    End Function
+
+
+    Public Sub OnAdvanceTo(ByVal Tm As TimeSpan) Handles SimCore.OnAdvanceTo
+        Call SMQueueStep(Tm, New SMSupport.Duration)
+    End Sub
+
+    ' Simulation start
+    Public Sub OnSimulationStart() Handles SimCore.OnSimulationStart
+        Call SMGInitialize(False)
+    End Sub
+
+    ' Simulation end
+    Public Sub OnSimulationEnd() Handles SimCore.OnSimulationEnd
+        Call SMGTerminate()
+    End Sub
+
+End Class
+End Namespace

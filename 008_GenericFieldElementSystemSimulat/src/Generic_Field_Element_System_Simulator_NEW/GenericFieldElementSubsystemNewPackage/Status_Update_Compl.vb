@@ -1,0 +1,49 @@
+Imports SySimFWK
+Imports EULYNX_Profile.Data_Types
+Imports System.ComponentModel
+
+
+Namespace Generic_Field_Element_System_Simulator_NEW.GenericFieldElementSubsystemNewPackage
+<ToolboxItem(True)> _
+Public Class Status_Update_Compl
+	Inherits EULYNX_Profile.Controls.PulseButton.PulseButton
+	Implements OISimDevice
+
+    Protected WithEvents SimCore As OSimDeviceCore
+
+    Public Sub New()
+        SySimTooltip = "Status_Update_Compl:PulseButton"
+    End Sub
+
+    Private LastScanTime As TimeSpan
+
+    <CategoryAttribute("SySim"), DescriptionAttribute("Control Tooltip")> _
+    Public Property SySimTooltip As String Implements OISimDevice.SySimTooltip
+
+    ''' <summary>
+    ''' Builds the core on the first call only; later calls return the same instance.
+    ''' </summary>
+    Public Overridable Function GetSimCore() As OSimDeviceCore Implements OISimDevice.GetSimCore
+        If SimCore Is Nothing Then
+                SimCore = New Status_Update_Compl_PulseButton_In_GenericFieldElementSubsystemNew("GenericFieldElementSubsystemNew.Status_Update_Compl", Me)
+                'Override generated partial SimCore property at runtime
+                Dim FT As System.Type = Me.GetType
+                ' Walks up from the base type and points every SimCore property found, of any
+                ' visibility and letter case, at this same core.
+                Dim FBT As System.Type = FT.BaseType
+                While Not FBT Is Nothing
+                    Dim FP As System.Reflection.PropertyInfo = FBT.GetProperty("SimCore", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.IgnoreCase)
+                    If FP IsNot Nothing Then
+                        FP.SetValue(Me, SimCore, Nothing)
+                    End If
+                    FBT = FBT.BaseType
+                End While
+
+                ' "outp" must match the port name given in the core's constructor.
+                Me.outp = SimCore.GetOutPorts("outp")
+        End If
+        Return SimCore
+    End Function
+
+End Class
+End Namespace

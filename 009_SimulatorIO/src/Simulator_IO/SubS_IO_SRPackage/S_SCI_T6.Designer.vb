@@ -1,0 +1,9 @@
+Imports EULYNX_Profile.Controls.PulseIndicator
+
+Namespace Simulator_IO.SubS_IO_SRPackage
+Partial Public Class S_SCI_T6
+    Inherits PulseIndicator
+
+End Class
+
+End Namespace
