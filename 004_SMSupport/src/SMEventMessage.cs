@@ -8,4 +8,11 @@ public abstract class SMEventMessage : SMMessage
     public SMEventMessage(int PId, object Snd) : base(PId, (Snd))
     {
     }
+
+    /// <summary>
+    /// A message whose sender is set later (SetSender) or not at all.
+    /// </summary>
+    public SMEventMessage(int PId) : base(PId, null)
+    {
+    }
 }

@@ -2,7 +2,16 @@ namespace SMSupport;
 
 public enum SMMessageType
 {
-    Operation, OpaqueEvent, SignalEvent
+    Operation, OpaqueEvent, SignalEvent,
+    // the kinds that the generated messages of the simulators return
+    alarm, ClassFO, Command, DataMessage, DATA_MSG, Defined_Communication, eControl, EmptyMessage,
+    ErrorMessage, ERROR_MSG, EVENT, EventMessage, EventWM, Event_, Event_message, Event_Type, fault,
+    InputSignal, Internal, Message, Msg_Reporting, Msg_Suicidal, NoResponse, Occurence, Output,
+    OutputMessage, Pseudo_State, P_InternalMsg, Q_InternalMsg, Reply, REQUEST, Response,
+    SendReceiveReply, Signal, SignalStatus, SMCommand, SMErrorKind, SMIndication, SMMessageAlarm,
+    SMMessageIndication, SMMessageKind, SMMessageType_Event, SMMessageType_Request, SMVBEvent,
+    SMVBPrivateEvent, SM_EventMsg, SpontaneousMessage, State, SY_MSG_SIG, Telegram, Triggered,
+    User_Message
 }
 
 /// <summary>

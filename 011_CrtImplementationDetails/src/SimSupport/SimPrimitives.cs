@@ -19,7 +19,47 @@ namespace SimSupport {
 			TRANSITION,
 			SEVENT,
 			CREATE,
-			DESTROY
+			DESTROY,
+			// the names that the generated state machines of the simulators notify with
+			Action, ActionExecuted, ActionText, BeginTransition, Behaviour, Completing, Constructor,
+			CPxNotifyCreate, CPxNotifyEnter, CPxNotifyExit, CPxNotifyRaise, CREATED, Debug, Default,
+			DefaultEntered, DefaultExited, Do, DoEnter, DoExit, DoRegister, DoTransition, EInitialize,
+			ENotify, ENotifyEnter, ENotifyExit, Enter, Entered, EnterHierarchy, Entering, EnterState,
+			ENTER_SCLASS, ENTER_SSTATE, ENTER_STATE, Entry, EnumEnterState, EnumExitState, EnumInjectEvent,
+			EnumSendEvent, EstablishAssociation, EventSend, EvRTSInitializeModule, Exit, Exited, Exiting,
+			ExitState, EXIT_SSTATE, EXIT_STATE, FiredTransition, FlowIntoState, FlowOutOfState,
+			GlobalInitialization, I, Info, Init, InitContext, INITIALIZE, InitializeStart, Initializing,
+			Inject, InjectEvent, Internal, IsRtsObjectConstructionEnd, IsRtsTransitionTaken, LeaveState,
+			LOG_SEQUENCE, ltEnterComponent, ltEnterState, ltExitState, ltTransStart, NotifyAction, NotifyCD,
+			NotifyClassDefinition, NotifyCreate, NotifyEnter, NotifyEnterState, NotifyEntry,
+			NotifyEnumCreate, NotifyEnumEnterState, NotifyEnumExitState, NotifyEnumTransition,
+			NotifyEnum_Entry, NotifyEnum_Exit, NotifyEnum_QueueCreate, NotifyEnum_Transition, NotifyEvent,
+			NotifyExecute, NotifyExecuteTransition, NotifyExit, NotifyExitState, NotifyExt, NotifyingNow,
+			NotifyingSync, NotifyInitialization, NotifyInitialState, notifyInject, NotifyInstantiation,
+			NotifyOO, NotifyPM, NotifyPO, NotifyRegister, NotifySimInitialize, NotifySO,
+			NotifyStateEntryBegin, NotifyStateExitBegin, NotifyTransition, NotifyTransitionBegin,
+			Notify_EnterState, Notify_EnterTransition, Notify_ExitState, NtfcnsmClassEntered,
+			NtfcnsmStateEntered, NtfcnsmStateExited, NtfcnsmTransitionFired, NtyCreateInstance,
+			NtyEnterState, NtyExitState, NtyTransition, Null, OnEnter, OnExit, OnStart, PostCheck, R,
+			Register, RtsActionNotifyEnum, RtsCall, RtsClassAttributes, RtsClassCreated, RtsCreateObject,
+			RtsEnter, RtsEnterNotifyEnum, RtsEnterState, RtsENTER_BASIC_STATE, RtsEXECUTE_TRANSITION,
+			RtsExit, RtsExitNotifyEnum, RtsExitState, RtsEXIT_BASIC_STATE, RtsInitialization,
+			RtsInjectedEvent, RtsInjection, RtsNotifyAction, RtsNotifyActionEnter, RtsNotifyBegin,
+			RtsNotifyClassInstanceBegin, RtsNotifyEnd, RtsNotifyEnterState, RtsNotifyEnum_CLASS_CREATED,
+			RtsNotifyEnum_ENTER, RtsNotifyEnum_ENTER_STATE, RtsNotifyEnum_EXIT, RtsNotifyEnum_EXIT_STATE,
+			RtsNotifyEnum_INJECT, RtsNotifyEnum_TRANS, RtsNotifyEnum_TRANSITION, RtsNotifyEvent,
+			RtsNotifyExitState, RtsNotifyRegistration, RtsNotifySimInitialize, RtsNotifyState,
+			RtsNotifyStateEnter, RtsNotifyStateExit, RtsNotifyTransition, RtsNotify_Enter,
+			RtsNotify_EnterState, RtsNotify_Exit, RtsNotify_ExitState, RtsNotify_InitialAction,
+			RtsNotify_Register, RtsNotify_Transition, RtsNotify_TransitionAction, RtsOperationEnter,
+			RtsOperationExit, RtsOperationStep, RtsPreDefault, RtsPreSaveState, RtsRegisterNotifyEnum,
+			RtsREGISTER_TARGET_OBJECT, RtsRunToCompletionStep, RtsStartTransition, RtsState, RtsState_Enter,
+			RtsState_Exit, RtsTakeTransitionAction, RtsTransition, RtsTransitions, RtsTransitionsObserver,
+			RunToCompletion, RunToCompletionStep, S, SimNotifyActivity, SimNotifyActivityEnd,
+			SimNotifyAtomicEntry, SimNotifySetAttribute, SingleStep, SMInitialize, StartProcedural,
+			StateEnter, STATEENTERED, StateExit, STATEEXITED, Step, Synchronous_Instance_Creation, T,
+			TargetStateTaken, TraceEnter, TransitionEnd, TransitionTaken, TRANSITIONTRIGGERED, _dEnter,
+			_dExit, _dInitialize, _dInternalTransition
 		};
 
 
@@ -88,6 +128,56 @@ namespace SimSupport {
 		
 		static private bool SimInitializeDone = false;
 		static private bool SimAnimationActive = false;
+		static private String SimModelId = null;
+
+		/// <summary>
+		/// Called by every state machine before it notifies; only the first call does the work.
+		/// </summary>
+		public static void SimInitialize()
+		{
+			if (SimInitializeDone)
+				return;
+			SimInitializeDone = true;
+		}
+
+		public static void SimSetModelId(String ModelId)
+		{
+			SimModelId = ModelId;
+		}
+
+		private static SimInstanceRecord GetOrCreateRecord(Object Obj)
+		{
+			SimInstanceRecord Rec = null;
+			if (!Instances.TryGetValue(Obj, out Rec))
+			{
+				Rec = new SimInstanceRecord(Obj);
+				Instances.Add(Obj, Rec);
+				InstancesById.Add(Rec.GetInstanceId(), Rec);
+			}
+			return Rec;
+		}
+
+		/// <summary>
+		/// Tells the animation side what a state machine did (entered, exited, took a transition ...).
+		/// The animation side is the native half, which is gone (see Module1), and SimAnimationActive
+		/// is never set, so there is nobody to tell.
+		/// </summary>
+		public static void RtsNotify(Object Obj, NotifyEnum What, String Guid, ValueType Value = null, String Text = null)
+		{
+		}
+
+		/// <summary>
+		/// Registers the instance with its inject / get / set callbacks, so that InjectFromC,
+		/// GetAttributeFromC and SetAttributeFromC reach it by its id, then notifies as RtsNotify does.
+		/// </summary>
+		public static void RtsNotifySynchronous(Object Obj, NotifyEnum What, String Guid, ValueType Value, String Text, DInjectEvent Inject, DGetAttribute AtrGet, DSetAttribute AtrSet)
+		{
+			SimInstanceRecord Rec = GetOrCreateRecord(Obj);
+			Rec.Inject = Inject;
+			Rec.AtrGet = AtrGet;
+			Rec.AtrSet = AtrSet;
+			RtsNotify(Obj, What, Guid, Value, Text);
+		}
 		public static void RtsUnregister(Object Obj)
 		{
 			SimInstanceRecord Rec; ;
