@@ -11,7 +11,7 @@ Partial Public Class EST_T2X
     Private LastScanTime As TimeSpan
 
     <ComponentModel.Category("SySim"), ComponentModel.Description("Control Tooltip")>
-    Public Property SySimTooltip As String Implements OISimDevice.SySimTooltip
+    Public Property SySimTooltip As String
         Get
             Return _SySimTooltip
         End Get

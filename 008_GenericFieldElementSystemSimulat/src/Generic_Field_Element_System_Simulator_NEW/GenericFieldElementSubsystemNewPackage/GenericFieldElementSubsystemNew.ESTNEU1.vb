@@ -222,7 +222,7 @@ Public Class ESTNEU1
 
     Private _SySimTooltip As String = "ESTNEU1:F_EST_EfeS"
 
-    <Category("SySim"), Description("Control Tooltip")> Public Property SySimTooltip() As String Implements OISimDevice.SySimTooltip
+    <Category("SySim"), Description("Control Tooltip")> Public Property SySimTooltip() As String
         Get
             Return _SySimTooltip
         End Get

@@ -60,7 +60,7 @@ Public Class EST_T5X
 
     Private _SySimTooltip As String = "EST_T5X:PulseButton"
 
-    <Category("SySim"), Description("Control Tooltip")> Public Property SySimTooltip() As String Implements OISimDevice.SySimTooltip
+    <Category("SySim"), Description("Control Tooltip")> Public Property SySimTooltip() As String
         Get
             Return _SySimTooltip
         End Get

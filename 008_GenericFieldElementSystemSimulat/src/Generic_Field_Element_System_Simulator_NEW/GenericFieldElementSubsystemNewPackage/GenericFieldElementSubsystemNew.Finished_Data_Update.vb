@@ -59,7 +59,7 @@ Public Class Finished_Data_Update
 
     Private _SySimTooltip As String = "Finished_Data_Update:PulseButton"
 
-    <Category("SySim"), Description("Control Tooltip")> Public Property SySimTooltip() As String Implements OISimDevice.SySimTooltip
+    <Category("SySim"), Description("Control Tooltip")> Public Property SySimTooltip() As String
         Get
             Return _SySimTooltip
         End Get

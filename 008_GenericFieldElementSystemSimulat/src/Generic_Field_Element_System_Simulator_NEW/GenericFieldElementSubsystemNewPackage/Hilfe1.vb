@@ -14,7 +14,7 @@ Namespace Generic_Field_Element_System_Simulator_NEW.GenericFieldElementSubsyste
     Implements SySimFWK.OISimDevice
 
     <Category("SySim"), Description("Control Tooltip")>
-    Public Property SySimTooltip As String = "Hilfe1:Hilfsblock" Implements SySimFWK.OISimDevice.SySimTooltip
+    Public Property SySimTooltip As String = "Hilfe1:Hilfsblock"
     Protected WithEvents SimCore As SySimFWK.OSimDeviceCore
 
     Private LastScanTime As TimeSpan

@@ -31,7 +31,7 @@ Public Class Hilfe1_Hilfsblock_In_GenericFieldElementSubsystemNew
         Next
     End Sub
 
-    Public Class InputOutputPort_F_Specific : Inherits SySimFWK.OInputOutputPort(Of EULYNX_Profile.Data_Types.F_SCI_Specific)
+    Public Class InputOutputPort_F_Specific : Inherits SySimFWK.OInputOutputPort(Of F_SCI_Specific)
         Public Sub New(N As String, Core As SySimFWK.OSimDeviceCore, PortOwner As Hilfe1)
             MyBase.New(N, Core, PortOwner)
 
@@ -80,7 +80,7 @@ Public Class Hilfe1_Hilfsblock_In_GenericFieldElementSubsystemNew
         End Sub
     End Class
 
-    Public Class InputOutputPort_SMI_Gen : Inherits SySimFWK.OInputOutputPort(Of EULYNX_Profile.Data_Types.EST_SMI_GEN)
+    Public Class InputOutputPort_SMI_Gen : Inherits SySimFWK.OInputOutputPort(Of EST_SMI_GEN)
         Public Sub New(N As String, Core As SySimFWK.OSimDeviceCore, PortOwner As Hilfe1)
             MyBase.New(N, Core, PortOwner)
 

@@ -16,7 +16,7 @@ Namespace Generic_Field_Element_System_Simulator_NEW.GenericFieldElementSubsyste
     Implements SySimFWK.OISimDevice
 
     <Category("SySim"), Description("Control Tooltip")>
-    Public Property SySimTooltip As String = "MDM_Maintenance_Commanded:PulseButton" Implements SySimFWK.OISimDevice.SySimTooltip
+    Public Property SySimTooltip As String = "MDM_Maintenance_Commanded:PulseButton"
     Protected WithEvents SimCore As SySimFWK.OSimDeviceCore
 
     Private LastScanTime As TimeSpan

@@ -16,7 +16,7 @@ Namespace Generic_Field_Element_System_Simulator_NEW.GenericFieldElementSubsyste
     Implements SySimFWK.OISimDevice
 
     <Category("SySim"), Description("Control Tooltip")>
-    Public Property SySimTooltip As String = "PrimD39in_Con_Last_PDI_Version:BoolSlider" Implements SySimFWK.OISimDevice.SySimTooltip
+    Public Property SySimTooltip As String = "PrimD39in_Con_Last_PDI_Version:BoolSlider"
     Protected WithEvents SimCore As SySimFWK.OSimDeviceCore
 
     Private LastScanTime As TimeSpan

@@ -14,7 +14,7 @@ Public Class SCI_D50X
 
     <Category("SySim")>
     <Description("Control Tooltip")>
-    Public Property SySimTooltip As String Implements OISimDevice.SySimTooltip
+    Public Property SySimTooltip As String
         Get
             Return _SySimTooltip
         End Get

@@ -16,7 +16,7 @@ Public Class SCI_Prim_Neu
 
     <Category("SySim"),
     Description("Control Tooltip")>
-    Public Property SySimTooltip As String Implements OISimDevice.SySimTooltip
+    Public Property SySimTooltip As String
 
     ''' <summary>
     ''' Creates the core on the first call and returns that same instance afterwards. The port

@@ -16,7 +16,7 @@ Public Class SCI_Sec_NEU
 
     <Category("SySim"),
     Description("Control Tooltip")>
-    Public Property SySimTooltip As String Implements OISimDevice.SySimTooltip
+    Public Property SySimTooltip As String
 
     ''' <summary>
     ''' Creates the core once and reuses it. The port fields are only filled on the first call.

@@ -18,7 +18,7 @@ Public Class SCP_disconnected
     Private LastScanTime As TimeSpan
 
     <CategoryAttribute("SySim"), DescriptionAttribute("Control Tooltip")> _
-    Public Property SySimTooltip As String Implements OISimDevice.SySimTooltip
+    Public Property SySimTooltip As String
 
     ''' <summary>
     ''' Builds the core on the first call only; later calls return the same instance.

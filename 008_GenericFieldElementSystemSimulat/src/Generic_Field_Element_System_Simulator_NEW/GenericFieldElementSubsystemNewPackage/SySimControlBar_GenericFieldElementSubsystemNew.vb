@@ -7,7 +7,7 @@ Namespace Generic_Field_Element_System_Simulator_NEW.GenericFieldElementSubsyste
 ''' Adds no members; all behaviour comes from the shared SySimControlBar base.
 ''' </summary>
 Public Class SySimControlBar_GenericFieldElementSubsystemNew
-    Inherits Generic_Field_Element_System_Simulator_NEW.PredefinedControls.SySimControlBar
+    Inherits Global.PredefinedControls.SySimControlBar
 End Class
 #End Region
 End Namespace
