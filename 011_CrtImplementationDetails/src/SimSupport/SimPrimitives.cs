@@ -162,7 +162,7 @@ namespace SimSupport {
 		/// The animation side is the native half, which is gone (see Module1), and SimAnimationActive
 		/// is never set, so there is nobody to tell.
 		/// </summary>
-		public static void RtsNotify(Object Obj, NotifyEnum What, String Guid, ValueType Value = null, String Text = null)
+		public static void RtsNotify(Object Obj, NotifyEnum What, String WithState, ValueType NewState = null, String WithName = null)
 		{
 		}
 
@@ -170,13 +170,13 @@ namespace SimSupport {
 		/// Registers the instance with its inject / get / set callbacks, so that InjectFromC,
 		/// GetAttributeFromC and SetAttributeFromC reach it by its id, then notifies as RtsNotify does.
 		/// </summary>
-		public static void RtsNotifySynchronous(Object Obj, NotifyEnum What, String Guid, ValueType Value, String Text, DInjectEvent Inject, DGetAttribute AtrGet, DSetAttribute AtrSet)
+		public static void RtsNotifySynchronous(Object Obj, NotifyEnum What, String WithState, ValueType NewState, String WithName, DInjectEvent InjectDelagate, DGetAttribute AttributeDelegate, DSetAttribute SetAttributeDelegate)
 		{
 			SimInstanceRecord Rec = GetOrCreateRecord(Obj);
-			Rec.Inject = Inject;
-			Rec.AtrGet = AtrGet;
-			Rec.AtrSet = AtrSet;
-			RtsNotify(Obj, What, Guid, Value, Text);
+			Rec.Inject = InjectDelagate;
+			Rec.AtrGet = AttributeDelegate;
+			Rec.AtrSet = SetAttributeDelegate;
+			RtsNotify(Obj, What, WithState, NewState, WithName);
 		}
 		public static void RtsUnregister(Object Obj)
 		{
