@@ -17,7 +17,7 @@ Imports EULYNX_Profile.Port_Types
 ''' </summary>
 <ToolboxItem(False)> _
 Public Class S_SCI_Adj_Sec
-  Inherits SMQueued
+  Implements SMQueued
 
 
   ''' <summary>
@@ -100,8 +100,8 @@ Public Class S_SCI_Adj_Sec
     ''' </summary>
     Private Mem_PDI_Version As String
 
-    Protected P1inout As SySimFWK.OInputOutputPort(Of EULYNX_Profile.Port_Types.PDI_GEN_ADJ)
-    Protected p2inout As SySimFWK.OInputOutputPort(Of EULYNX_Profile.Port_Types.SCI_AdjS_Sec_Specific)
+    Protected P1inout As SySimFWK.OInputOutputPort(Of PDI_GEN_ADJ)
+    Protected p2inout As SySimFWK.OInputOutputPort(Of SCI_AdjS_Sec_Specific)
 
     Protected d60_PDI_Close_Reason As SySimFWK.OOutputPort(Of System.String)
 
@@ -340,9 +340,10 @@ Public Class S_SCI_Adj_Sec
     SimCore.EnterState("612d40dd-0432-4f1a-8ab7-2904a322ceb7", "ACTIVE::ESTABLISHED")
     RtsCurrent_ACTIVE = RtsS_SCI_Adj_SecACTIVE_States.RtsS_SCI_Adj_SecACTIVE_States_ESTABLISHED
     D50out_PDI_Connection_State.SetValue("ESTABLISHED")
-    ' PDI_Connection_Established is sent on every entry into ESTABLISHED, after D50 shows
-    ' ESTABLISHED.
+    ' PDI_Connection_Established is sent and T11out pulses on every entry into ESTABLISHED, after
+    ' D50 shows ESTABLISHED.
     Me.p2inout.SendEvent(New PDI_Connection_Established)
+    T11out_PDI_Connection_Established.SetValue(True)
 
   End Sub
 
@@ -471,9 +472,10 @@ Private Sub RtsExit_ESTABLISHED()
     Case RtsS_SCI_Adj_SecACTIVE_States.RtsS_SCI_Adj_SecACTIVE_States_ESTABLISHED
       RtsNotify(Me, NotifyEnum.Notify_ExitState, "612d40dd-0432-4f1a-8ab7-2904a322ceb7", 0, NullString)
       RtsExitSSOf_ESTABLISHED()
-      ' This is sent after the exit notification and bookkeeping, and before the outer
-      ' transition's actions and the next state's entry.
+      ' This is sent, and T17out pulses, after the exit notification and bookkeeping, and before
+      ' the outer transition's actions and the next state's entry.
       Me.p2inout.SendEvent(New PDI_Connection_Closed)
+      T17out_PDI_Connection_Closed.SetValue(True)
   End Select
 
 End Sub
@@ -1579,7 +1581,7 @@ End Sub
   End Sub
 
     
-  Public Overridable Overloads Function GetQueue() As SMQueue
+  Public Overridable Overloads Function GetQueue() As SMQueue Implements SMQueued.GetQueue
     Return TheQueue
   End Function
   

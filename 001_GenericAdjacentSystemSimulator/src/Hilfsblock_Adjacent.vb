@@ -1,7 +1,7 @@
 Imports SMSupport
 <System.ComponentModel.ToolboxItem(False)>
 Public Class Hilfsblock_Adjacent
-    Inherits SMQueued
+    Implements SMQueued
     ''' <summary>
     ''' The enum's first member is zero, so until SMGInitialize runs this field reads as Atomic
     ''' State, not NotIn.
@@ -241,7 +241,7 @@ Public Class Hilfsblock_Adjacent
         T1in_Sec_Status_Report_Completed.Mask(What)
         T2in_Prim_Status_Report_Completed.Mask(What)
     End Sub
-    Public Overridable Function GetQueue() As SMSupport.SMQueue
+    Public Overridable Function GetQueue() As SMSupport.SMQueue Implements SMSupport.SMQueued.GetQueue
         Return Me.TheQueue
     End Function
     Protected Class Hilfsblock_AdjacentSMQueue

@@ -11,7 +11,7 @@ Imports SU = SimSupport.SimPrimitives
 ''' </summary>
 <ToolboxItem(False)>
 Public Class S_SCI_Adj_Prim
-    Inherits SMQueued
+    Implements SMQueued
 
     ''' <summary>
     ''' One current-state variable per region. A NotIn value means the region is not active.
@@ -1567,7 +1567,7 @@ Public Class S_SCI_Adj_Prim
     ''' </summary>
     Private TheQueue As S_SCI_Adj_PrimSMQueue = New S_SCI_Adj_PrimSMQueue
 
-    Public Overridable Function GetQueue() As SMQueue
+    Public Overridable Function GetQueue() As SMQueue Implements SMQueued.GetQueue
         Return TheQueue
     End Function
 

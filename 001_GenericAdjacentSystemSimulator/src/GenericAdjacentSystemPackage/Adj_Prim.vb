@@ -223,7 +223,7 @@ Public Partial Class Adj_Prim
 
     <System.ComponentModel.Category("SySim")> _
     <System.ComponentModel.Description("Control Tooltip")> _
-    Public Property SySimTooltip As String Implements OISimDevice.SySimTooltip
+    Public Property SySimTooltip As String
 
     Public Overridable Function GetSimCore() As OSimDeviceCore Implements OISimDevice.GetSimCore
         'This function provides the simulation engine with access to the simulation object that

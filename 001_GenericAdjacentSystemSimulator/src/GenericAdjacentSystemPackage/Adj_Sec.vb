@@ -227,7 +227,7 @@ Namespace GenericAdjacentSystemPackage
         Private LastScanTime As TimeSpan
 
         <System.ComponentModel.CategoryAttribute("SySim"), System.ComponentModel.Description("Control Tooltip")>
-        Public Property SySimTooltip As String Implements SySimFWK.OISimDevice.SySimTooltip
+        Public Property SySimTooltip As String
             Get
                 Return _SySimTooltip
             End Get

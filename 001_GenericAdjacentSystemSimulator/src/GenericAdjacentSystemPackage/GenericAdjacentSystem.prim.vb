@@ -31,7 +31,7 @@ Namespace GenericAdjacentSystemPackage
         ''' Creates the core and resolves its ports only on the first call. Later calls return the
         ''' same core, so the cached port fields always belong to it.
         ''' </summary>
-        Public Overridable Function GetSimCore() As OSimDeviceCore
+        Public Overridable Function GetSimCore() As OSimDeviceCore Implements OISimDevice.GetSimCore
             If SimCore Is Nothing Then
                 ' Assigning the WithEvents field attaches the Handles methods below, so this block
                 ' receives no simulation events until GetSimCore has been called once. Other cores
@@ -150,7 +150,7 @@ Namespace GenericAdjacentSystemPackage
         <Category("SySim"), Description("Control Tooltip")>
         Public Property SySimTooltip As String
         Dim LastScanTime As TimeSpan
-        Public Overridable Function GetSimCore() As OSimDeviceCore
+        Public Overridable Function GetSimCore() As OSimDeviceCore Implements OISimDevice.GetSimCore
             If SimCore Is Nothing Then
                 SimCore = New SCI_Prim_D2X_InputIntegerBox_In_GenericAdjacentSystem("GenericAdjacentSystem.SCI_Prim_D2X", Me)
                 Dim ty = Me.GetType.BaseType
@@ -211,7 +211,7 @@ Namespace GenericAdjacentSystemPackage
         <Category("SySim"), Description("Control Tooltip")>
         Public Property SySimTooltip As String
         Dim LastScanTime As TimeSpan
-        Public Overridable Function GetSimCore() As OSimDeviceCore
+        Public Overridable Function GetSimCore() As OSimDeviceCore Implements OISimDevice.GetSimCore
             If SimCore Is Nothing Then
                 SimCore = New SCI_Prim_D3X_InputTextBox_In_GenericAdjacentSystem("GenericAdjacentSystem.SCI_Prim_D3X", Me)
                 Dim ty = Me.GetType.BaseType
@@ -270,7 +270,7 @@ Namespace GenericAdjacentSystemPackage
         <Category("SySim"), Description("Control Tooltip")>
         Public Property SySimTooltip As String
         Dim LastScanTime As TimeSpan
-        Public Overridable Function GetSimCore() As OSimDeviceCore
+        Public Overridable Function GetSimCore() As OSimDeviceCore Implements OISimDevice.GetSimCore
             If SimCore Is Nothing Then
                 SimCore = New SCI_Prim_D4X_InputTextBox_In_GenericAdjacentSystem("GenericAdjacentSystem.SCI_Prim_D4X", Me)
                 Dim ty = Me.GetType.BaseType
@@ -331,7 +331,7 @@ Namespace GenericAdjacentSystemPackage
         <Category("SySim"), Description("Control Tooltip")>
         Public Property SySimTooltip As String
         Dim LastScanTime As TimeSpan
-        Public Overridable Function GetSimCore() As OSimDeviceCore
+        Public Overridable Function GetSimCore() As OSimDeviceCore Implements OISimDevice.GetSimCore
             If SimCore Is Nothing Then
                 SimCore = New SCI_Prim_D50X_OutputTextBox_In_GenericAdjacentSystem("GenericAdjacentSystem.SCI_Prim_D50X", Me)
                 Dim ty = Me.GetType.BaseType
@@ -393,7 +393,7 @@ Namespace GenericAdjacentSystemPackage
         <Category("SySim"), Description("Control Tooltip")>
         Public Property SySimTooltip As String
         Dim LastScanTime As TimeSpan
-        Public Overridable Function GetSimCore() As OSimDeviceCore
+        Public Overridable Function GetSimCore() As OSimDeviceCore Implements OISimDevice.GetSimCore
             If SimCore Is Nothing Then
                 SimCore = New SCI_Prim_T20X_PulseButton_In_GenericAdjacentSystem("GenericAdjacentSystem.SCI_Prim_T20X", Me)
                 Dim ty = Me.GetType.BaseType
@@ -453,7 +453,7 @@ Namespace GenericAdjacentSystemPackage
         <Category("SySim"), Description("Control Tooltip")>
         Public Property SySimTooltip As String
         Dim LastScanTime As TimeSpan
-        Public Overridable Function GetSimCore() As OSimDeviceCore
+        Public Overridable Function GetSimCore() As OSimDeviceCore Implements OISimDevice.GetSimCore
             If SimCore Is Nothing Then
                 SimCore = New SCI_Prim_T21X_PulseButton_In_GenericAdjacentSystem("GenericAdjacentSystem.SCI_Prim_T21X", Me)
                 Dim ty = Me.GetType.BaseType

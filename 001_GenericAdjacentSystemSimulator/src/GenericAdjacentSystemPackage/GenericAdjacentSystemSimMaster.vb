@@ -236,7 +236,7 @@ End Class
 ''' Window-specific subclass of the framework control bar; it adds no members of its own.
 ''' </summary>
 Public Class SySimControlBar_GenericAdjacentSystem
-Inherits SySimFWK.PredefinedControls.SySimControlBar
+Inherits PredefinedControls.SySimControlBar
 
 
 End Class
