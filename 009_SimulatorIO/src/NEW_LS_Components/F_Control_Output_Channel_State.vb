@@ -13,7 +13,7 @@ Namespace NEW_LS_Components
     ''' RunChangeEvents, delays and flash phases by timers in SMStep.
     ''' </summary>
     <ToolboxItem(False)> Public Class F_Control_Output_Channel_State
-        Inherits SMSupport.SMQueued
+        Implements SMSupport.SMQueued
 
 #Region "State Chart Variables"
         'Input Ports Declaration
@@ -221,7 +221,7 @@ Namespace NEW_LS_Components
         ''' </summary>
         Public Sub bc1_Flashing_On_Cycle()
             Dim StartTrigger As Boolean = False
-            SMSupport.RtsLock(RtsBusy)
+            SMSupport.RtsBase.RtsLock(RtsBusy)
             bc1_Flashing_On_Cycle_In_F_Control_Output_Channel_State(StartTrigger)
             StartTrigger = True
             ' The first pass of RtsRunToCompletion runs with StartTrigger set to True. Each pass
@@ -231,7 +231,7 @@ Namespace NEW_LS_Components
             While StartTrigger
                 RtsRunToCompletion(StartTrigger)
             End While
-            SMSupport.RtsUnlock(RtsBusy)
+            SMSupport.RtsBase.RtsUnlock(RtsBusy)
         End Sub
         ''' <summary>
         ''' Applies the off-phase effect of flashing. Same locking and run-to-completion as
@@ -239,13 +239,13 @@ Namespace NEW_LS_Components
         ''' </summary>
         Public Sub bc2_Flashing_Off_Cycle()
             Dim StartTrigger As Boolean = False
-            SMSupport.RtsLock(RtsBusy)
+            SMSupport.RtsBase.RtsLock(RtsBusy)
             bc2_Flashing_Off_Cycle_In_F_Control_Output_Channel_State(StartTrigger)
             StartTrigger = True
             While StartTrigger
                 RtsRunToCompletion(StartTrigger)
             End While
-            SMSupport.RtsUnlock(RtsBusy)
+            SMSupport.RtsBase.RtsUnlock(RtsBusy)
         End Sub
 
 #End Region
@@ -658,92 +658,92 @@ Namespace NEW_LS_Components
             ' The timer is stopped before the lock is taken, so it cannot be reported as elapsed
             ' again while its handler runs. The handler and the run-to-completion loop then run
             ' with RtsBusy held.
-            SMSupport.RtsStopTimer(RtsAttON_CYCLE_Timer1)
+            SMSupport.RtsBase.RtsStopTimer(RtsAttON_CYCLE_Timer1)
             Dim StartTrigger As Boolean = False
-            SMSupport.RtsLock(RtsBusy)
+            SMSupport.RtsBase.RtsLock(RtsBusy)
             RtsON_CYCLE_Timer1_In_F_Control_Output_Channel_State(StartTrigger)
             StartTrigger = True
             While StartTrigger
                 RtsRunToCompletion(StartTrigger)
             End While
-            SMSupport.RtsUnlock(RtsBusy)
+            SMSupport.RtsBase.RtsUnlock(RtsBusy)
         End Sub
         Private Sub RtsOFF_CYCLE_Timer1()
-            SMSupport.RtsStopTimer(RtsAttOFF_CYCLE_Timer1)
+            SMSupport.RtsBase.RtsStopTimer(RtsAttOFF_CYCLE_Timer1)
             Dim StartTrigger As Boolean = False
-            SMSupport.RtsLock(RtsBusy)
+            SMSupport.RtsBase.RtsLock(RtsBusy)
             RtsOFF_CYCLE_Timer1_In_F_Control_Output_Channel_State(StartTrigger)
             StartTrigger = True
             While StartTrigger
                 RtsRunToCompletion(StartTrigger)
             End While
-            SMSupport.RtsUnlock(RtsBusy)
+            SMSupport.RtsBase.RtsUnlock(RtsBusy)
         End Sub
         Private Sub RtsWAITING_TO_SWITCH_OFF_AFTER_DELAY_Timer1()
-            SMSupport.RtsStopTimer(RtsAttWAITING_TO_SWITCH_OFF_AFTER_DELAY_Timer1)
+            SMSupport.RtsBase.RtsStopTimer(RtsAttWAITING_TO_SWITCH_OFF_AFTER_DELAY_Timer1)
             Dim StartTrigger As Boolean = False
-            SMSupport.RtsLock(RtsBusy)
+            SMSupport.RtsBase.RtsLock(RtsBusy)
             RtsWAITING_TO_SWITCH_OFF_AFTER_DELAY_Timer1_In_F_Control_Output_Channel_State(StartTrigger)
             StartTrigger = True
             While StartTrigger
                 RtsRunToCompletion(StartTrigger)
             End While
-            SMSupport.RtsUnlock(RtsBusy)
+            SMSupport.RtsBase.RtsUnlock(RtsBusy)
         End Sub
         Private Sub RtsWAITING_TO_SWITCH_ON_AFTER_DELAY_Timer1()
-            SMSupport.RtsStopTimer(RtsAttWAITING_TO_SWITCH_ON_AFTER_DELAY_Timer1)
+            SMSupport.RtsBase.RtsStopTimer(RtsAttWAITING_TO_SWITCH_ON_AFTER_DELAY_Timer1)
             Dim StartTrigger As Boolean = False
-            SMSupport.RtsLock(RtsBusy)
+            SMSupport.RtsBase.RtsLock(RtsBusy)
             RtsWAITING_TO_SWITCH_ON_AFTER_DELAY_Timer1_In_F_Control_Output_Channel_State(StartTrigger)
             StartTrigger = True
             While StartTrigger
                 RtsRunToCompletion(StartTrigger)
             End While
-            SMSupport.RtsUnlock(RtsBusy)
+            SMSupport.RtsBase.RtsUnlock(RtsBusy)
         End Sub
         Private Sub RtsWAITING_TO_SWITCH_OFF_AFTER_DELAY_E_Timer1()
-            SMSupport.RtsStopTimer(RtsAttWAITING_TO_SWITCH_OFF_AFTER_DELAY_E_Timer1)
+            SMSupport.RtsBase.RtsStopTimer(RtsAttWAITING_TO_SWITCH_OFF_AFTER_DELAY_E_Timer1)
             Dim StartTrigger As Boolean = False
-            SMSupport.RtsLock(RtsBusy)
+            SMSupport.RtsBase.RtsLock(RtsBusy)
             RtsWAITING_TO_SWITCH_OFF_AFTER_DELAY_E_Timer1_In_F_Control_Output_Channel_State(StartTrigger)
             StartTrigger = True
             While StartTrigger
                 RtsRunToCompletion(StartTrigger)
             End While
-            SMSupport.RtsUnlock(RtsBusy)
+            SMSupport.RtsBase.RtsUnlock(RtsBusy)
         End Sub
         Private Sub RtsWAITING_TO_SWITCH_OFF_AFTER_DELAY_A_Timer1()
-            SMSupport.RtsStopTimer(RtsAttWAITING_TO_SWITCH_OFF_AFTER_DELAY_A_Timer1)
+            SMSupport.RtsBase.RtsStopTimer(RtsAttWAITING_TO_SWITCH_OFF_AFTER_DELAY_A_Timer1)
             Dim StartTrigger As Boolean = False
-            SMSupport.RtsLock(RtsBusy)
+            SMSupport.RtsBase.RtsLock(RtsBusy)
             RtsWAITING_TO_SWITCH_OFF_AFTER_DELAY_A_Timer1_In_F_Control_Output_Channel_State(StartTrigger)
             StartTrigger = True
             While StartTrigger
                 RtsRunToCompletion(StartTrigger)
             End While
-            SMSupport.RtsUnlock(RtsBusy)
+            SMSupport.RtsBase.RtsUnlock(RtsBusy)
         End Sub
         Private Sub RtsWAITING_TO_SWITCH_ON_AFTER_DELAY_A_Timer1()
-            SMSupport.RtsStopTimer(RtsAttWAITING_TO_SWITCH_ON_AFTER_DELAY_A_Timer1)
+            SMSupport.RtsBase.RtsStopTimer(RtsAttWAITING_TO_SWITCH_ON_AFTER_DELAY_A_Timer1)
             Dim StartTrigger As Boolean = False
-            SMSupport.RtsLock(RtsBusy)
+            SMSupport.RtsBase.RtsLock(RtsBusy)
             RtsWAITING_TO_SWITCH_ON_AFTER_DELAY_A_Timer1_In_F_Control_Output_Channel_State(StartTrigger)
             StartTrigger = True
             While StartTrigger
                 RtsRunToCompletion(StartTrigger)
             End While
-            SMSupport.RtsUnlock(RtsBusy)
+            SMSupport.RtsBase.RtsUnlock(RtsBusy)
         End Sub
         Private Sub RtsWAITING_TO_SWITCH_ON_AFTER_DELAY_E_Timer1()
-            SMSupport.RtsStopTimer(RtsAttWAITING_TO_SWITCH_ON_AFTER_DELAY_E_Timer1)
+            SMSupport.RtsBase.RtsStopTimer(RtsAttWAITING_TO_SWITCH_ON_AFTER_DELAY_E_Timer1)
             Dim StartTrigger As Boolean = False
-            SMSupport.RtsLock(RtsBusy)
+            SMSupport.RtsBase.RtsLock(RtsBusy)
             RtsWAITING_TO_SWITCH_ON_AFTER_DELAY_E_Timer1_In_F_Control_Output_Channel_State(StartTrigger)
             StartTrigger = True
             While StartTrigger
                 RtsRunToCompletion(StartTrigger)
             End While
-            SMSupport.RtsUnlock(RtsBusy)
+            SMSupport.RtsBase.RtsUnlock(RtsBusy)
         End Sub
         Private Sub RtsON_CYCLE_Timer1_In_F_Control_Output_Channel_State(ByRef RetValue As Boolean)
             Dim Trigger As Boolean
@@ -1307,14 +1307,14 @@ Namespace NEW_LS_Components
                 Call RtsExitSSOf_ON_CYCLE()
                 ' Stopping the phase timer on exit keeps an expiry from an old phase from reaching
                 ' a later state.
-                SMSupport.RtsStopTimer(RtsAttON_CYCLE_Timer1)
+                SMSupport.RtsBase.RtsStopTimer(RtsAttON_CYCLE_Timer1)
             End If
         End Sub
         Private Sub RtsExit_OFF_CYCLE()
             If RtsCurrent_CONTROLLING_FLASHING_CYCLE = RtsF_Control_Output_Channel_StateCONTROLLING_FLASHING_CYCLE_States.RtsF_Control_Output_Channel_StateCONTROLLING_FLASHING_CYCLE_States_OFF_CYCLE Then
                 SimSupport.SimPrimitives.RtsNotify(Me, SimSupport.SimPrimitives.NotifyEnum.NotifyExit, "a2e31c8c-27e9-4c5d-b92e-14971e505bf8", 0, SimSupport.SimPrimitives.NullString)
                 Call RtsExitSSOf_OFF_CYCLE()
-                SMSupport.RtsStopTimer(RtsAttOFF_CYCLE_Timer1)
+                SMSupport.RtsBase.RtsStopTimer(RtsAttOFF_CYCLE_Timer1)
             End If
         End Sub
         Private Sub RtsExit_ROC_SWITCHED_OFF()
@@ -1336,14 +1336,14 @@ Namespace NEW_LS_Components
                 ' Leaving a delay state early, for example through a shutdown edge, must cancel
                 ' its pending delay. Otherwise the expiry could switch the output after the
                 ' override.
-                SMSupport.RtsStopTimer(RtsAttWAITING_TO_SWITCH_OFF_AFTER_DELAY_Timer1)
+                SMSupport.RtsBase.RtsStopTimer(RtsAttWAITING_TO_SWITCH_OFF_AFTER_DELAY_Timer1)
             End If
         End Sub
         Private Sub RtsExit_WAITING_TO_SWITCH_ON_AFTER_DELAY()
             If RtsCurrent_SWITCHING_ROC = RtsF_Control_Output_Channel_StateSWITCHING_ROC_States.RtsF_Control_Output_Channel_StateSWITCHING_ROC_States_WAITING_TO_SWITCH_ON_AFTER_DELAY Then
                 SimSupport.SimPrimitives.RtsNotify(Me, SimSupport.SimPrimitives.NotifyEnum.NotifyExit, "5a2dc894-7f23-4cc4-bebb-b0ba06e6060f", 0, SimSupport.SimPrimitives.NullString)
                 Call RtsExitSSOf_WAITING_TO_SWITCH_ON_AFTER_DELAY()
-                SMSupport.RtsStopTimer(RtsAttWAITING_TO_SWITCH_ON_AFTER_DELAY_Timer1)
+                SMSupport.RtsBase.RtsStopTimer(RtsAttWAITING_TO_SWITCH_ON_AFTER_DELAY_Timer1)
             End If
         End Sub
         Private Sub RtsExit_CHANNEL_CONFIGURATION()
@@ -1386,28 +1386,28 @@ Namespace NEW_LS_Components
             If RtsCurrent_SWITCHING_VOC = RtsF_Control_Output_Channel_StateSWITCHING_VOC_States.RtsF_Control_Output_Channel_StateSWITCHING_VOC_States_WAITING_TO_SWITCH_OFF_AFTER_DELAY_E Then
                 SimSupport.SimPrimitives.RtsNotify(Me, SimSupport.SimPrimitives.NotifyEnum.NotifyExit, "7b996239-f5d9-45e3-87cd-87f905bb0ff2", 0, SimSupport.SimPrimitives.NullString)
                 Call RtsExitSSOf_WAITING_TO_SWITCH_OFF_AFTER_DELAY_E()
-                SMSupport.RtsStopTimer(RtsAttWAITING_TO_SWITCH_OFF_AFTER_DELAY_E_Timer1)
+                SMSupport.RtsBase.RtsStopTimer(RtsAttWAITING_TO_SWITCH_OFF_AFTER_DELAY_E_Timer1)
             End If
         End Sub
         Private Sub RtsExit_WAITING_TO_SWITCH_OFF_AFTER_DELAY_A()
             If RtsCurrent_SWITCHING_VOC = RtsF_Control_Output_Channel_StateSWITCHING_VOC_States.RtsF_Control_Output_Channel_StateSWITCHING_VOC_States_WAITING_TO_SWITCH_OFF_AFTER_DELAY_A Then
                 SimSupport.SimPrimitives.RtsNotify(Me, SimSupport.SimPrimitives.NotifyEnum.NotifyExit, "846d922e-55d9-4b2c-890f-ae255a7e1387", 0, SimSupport.SimPrimitives.NullString)
                 Call RtsExitSSOf_WAITING_TO_SWITCH_OFF_AFTER_DELAY_A()
-                SMSupport.RtsStopTimer(RtsAttWAITING_TO_SWITCH_OFF_AFTER_DELAY_A_Timer1)
+                SMSupport.RtsBase.RtsStopTimer(RtsAttWAITING_TO_SWITCH_OFF_AFTER_DELAY_A_Timer1)
             End If
         End Sub
         Private Sub RtsExit_WAITING_TO_SWITCH_ON_AFTER_DELAY_A()
             If RtsCurrent_SWITCHING_VOC = RtsF_Control_Output_Channel_StateSWITCHING_VOC_States.RtsF_Control_Output_Channel_StateSWITCHING_VOC_States_WAITING_TO_SWITCH_ON_AFTER_DELAY_A Then
                 SimSupport.SimPrimitives.RtsNotify(Me, SimSupport.SimPrimitives.NotifyEnum.NotifyExit, "8f102711-caa2-41e6-bff5-1bff8a64ed6b", 0, SimSupport.SimPrimitives.NullString)
                 Call RtsExitSSOf_WAITING_TO_SWITCH_ON_AFTER_DELAY_A()
-                SMSupport.RtsStopTimer(RtsAttWAITING_TO_SWITCH_ON_AFTER_DELAY_A_Timer1)
+                SMSupport.RtsBase.RtsStopTimer(RtsAttWAITING_TO_SWITCH_ON_AFTER_DELAY_A_Timer1)
             End If
         End Sub
         Private Sub RtsExit_WAITING_TO_SWITCH_ON_AFTER_DELAY_E()
             If RtsCurrent_SWITCHING_VOC = RtsF_Control_Output_Channel_StateSWITCHING_VOC_States.RtsF_Control_Output_Channel_StateSWITCHING_VOC_States_WAITING_TO_SWITCH_ON_AFTER_DELAY_E Then
                 SimSupport.SimPrimitives.RtsNotify(Me, SimSupport.SimPrimitives.NotifyEnum.NotifyExit, "fca89226-0ff4-4e28-a53c-42ad91ece3b5", 0, SimSupport.SimPrimitives.NullString)
                 Call RtsExitSSOf_WAITING_TO_SWITCH_ON_AFTER_DELAY_E()
-                SMSupport.RtsStopTimer(RtsAttWAITING_TO_SWITCH_ON_AFTER_DELAY_E_Timer1)
+                SMSupport.RtsBase.RtsStopTimer(RtsAttWAITING_TO_SWITCH_ON_AFTER_DELAY_E_Timer1)
             End If
         End Sub
 #End Region
@@ -1426,25 +1426,25 @@ Namespace NEW_LS_Components
             ' Registers the shared callbacks through which attributes are read and written by
             ' name. This happens before RtsBusy is created.
             SimSupport.SimPrimitives.RtsNotifySynchronous(Me, SimSupport.SimPrimitives.NotifyEnum.NotifyInitialization, "ef630396-01ec-497e-b001-396f3f9b3ba3", 0, SimSupport.SimPrimitives.NullString, AddressOf RtsInjectEvent, AddressOf RtsGetAttributeValue, AddressOf RtsSetAttributeValue)
-            Call SMSupport.RtsCreateSemaphore(RtsBusy)
+            Call SMSupport.RtsBase.RtsCreateSemaphore(RtsBusy)
             ' The lock is held while timers are created and region variables set, so no step can
             ' see a half-initialised machine.
-            SMSupport.RtsLock(RtsBusy)
-            Call SMSupport.RtsCreateTimer(RtsAttON_CYCLE_Timer1)
-            Call SMSupport.RtsCreateTimer(RtsAttOFF_CYCLE_Timer1)
-            Call SMSupport.RtsCreateTimer(RtsAttWAITING_TO_SWITCH_OFF_AFTER_DELAY_Timer1)
-            Call SMSupport.RtsCreateTimer(RtsAttWAITING_TO_SWITCH_ON_AFTER_DELAY_Timer1)
-            Call SMSupport.RtsCreateTimer(RtsAttWAITING_TO_SWITCH_OFF_AFTER_DELAY_E_Timer1)
-            Call SMSupport.RtsCreateTimer(RtsAttWAITING_TO_SWITCH_OFF_AFTER_DELAY_A_Timer1)
-            Call SMSupport.RtsCreateTimer(RtsAttWAITING_TO_SWITCH_ON_AFTER_DELAY_A_Timer1)
-            Call SMSupport.RtsCreateTimer(RtsAttWAITING_TO_SWITCH_ON_AFTER_DELAY_E_Timer1)
+            SMSupport.RtsBase.RtsLock(RtsBusy)
+            Call SMSupport.RtsBase.RtsCreateTimer(RtsAttON_CYCLE_Timer1)
+            Call SMSupport.RtsBase.RtsCreateTimer(RtsAttOFF_CYCLE_Timer1)
+            Call SMSupport.RtsBase.RtsCreateTimer(RtsAttWAITING_TO_SWITCH_OFF_AFTER_DELAY_Timer1)
+            Call SMSupport.RtsBase.RtsCreateTimer(RtsAttWAITING_TO_SWITCH_ON_AFTER_DELAY_Timer1)
+            Call SMSupport.RtsBase.RtsCreateTimer(RtsAttWAITING_TO_SWITCH_OFF_AFTER_DELAY_E_Timer1)
+            Call SMSupport.RtsBase.RtsCreateTimer(RtsAttWAITING_TO_SWITCH_OFF_AFTER_DELAY_A_Timer1)
+            Call SMSupport.RtsBase.RtsCreateTimer(RtsAttWAITING_TO_SWITCH_ON_AFTER_DELAY_A_Timer1)
+            Call SMSupport.RtsBase.RtsCreateTimer(RtsAttWAITING_TO_SWITCH_ON_AFTER_DELAY_E_Timer1)
             ' All four region variables start at NotIn. RtsRunToCompletion tests the top one to
             ' perform the initial entry, and the other three match no transition until then.
             RtsCurrent_F_Control_Output_Channel_State = RtsF_Control_Output_Channel_State_States.RtsF_Control_Output_Channel_State_States_NotIn_F_Control_Output_Channel_State
             RtsCurrent_CONTROLLING_FLASHING_CYCLE = RtsF_Control_Output_Channel_StateCONTROLLING_FLASHING_CYCLE_States.RtsF_Control_Output_Channel_StateCONTROLLING_FLASHING_CYCLE_States_NotIn_CONTROLLING_FLASHING_CYCLE
             RtsCurrent_SWITCHING_ROC = RtsF_Control_Output_Channel_StateSWITCHING_ROC_States.RtsF_Control_Output_Channel_StateSWITCHING_ROC_States_NotIn_SWITCHING_ROC
             RtsCurrent_SWITCHING_VOC = RtsF_Control_Output_Channel_StateSWITCHING_VOC_States.RtsF_Control_Output_Channel_StateSWITCHING_VOC_States_NotIn_SWITCHING_VOC
-            SMSupport.RtsUnlock(RtsBusy)
+            SMSupport.RtsBase.RtsUnlock(RtsBusy)
         End Sub
         Public Sub SMGTerminate()
             ' Only unregisters from the notification service; timers and port state are left as
@@ -1480,7 +1480,7 @@ Namespace NEW_LS_Components
             ' percentage. For a period of 1000 and a duty of 30, the timer gets 1000 × 0.30 = 300.
             ' The product is Integer times Double, so fractional results reach the timer
             ' unrounded.
-            SMSupport.RtsStartTimer(RtsAttON_CYCLE_Timer1, D19in_Con_t_Flash_Period.GetLatchedValue * (D18in_Con_t_Flash_Duty_Cycle.GetLatchedValue * 0.01), CurrentTime)
+            SMSupport.RtsBase.RtsStartTimer(RtsAttON_CYCLE_Timer1, D19in_Con_t_Flash_Period.GetLatchedValue * (D18in_Con_t_Flash_Duty_Cycle.GetLatchedValue * 0.01), CurrentTime)
         End Sub
 
         Private Sub RtsEnter_OFF_CYCLE()
@@ -1493,7 +1493,7 @@ Namespace NEW_LS_Components
             ' Off-phase length is the rest of the period. For a period of 1000 and a duty of 30,
             ' 1000 × (1 − 0.30) = 700, and the two phases add up to the period. A duty of 0 gives
             ' a zero-length on phase, and a duty of 100 gives a zero-length off phase.
-            SMSupport.RtsStartTimer(RtsAttOFF_CYCLE_Timer1, D19in_Con_t_Flash_Period.GetLatchedValue * (1 - D18in_Con_t_Flash_Duty_Cycle.GetLatchedValue * 0.01), CurrentTime)
+            SMSupport.RtsBase.RtsStartTimer(RtsAttOFF_CYCLE_Timer1, D19in_Con_t_Flash_Period.GetLatchedValue * (1 - D18in_Con_t_Flash_Duty_Cycle.GetLatchedValue * 0.01), CurrentTime)
         End Sub
 
         Private Sub RtsEnter_ROC_SWITCHED_OFF()
@@ -1525,7 +1525,7 @@ Namespace NEW_LS_Components
             RtsCurrent_SWITCHING_ROC = RtsF_Control_Output_Channel_StateSWITCHING_ROC_States.RtsF_Control_Output_Channel_StateSWITCHING_ROC_States_WAITING_TO_SWITCH_OFF_AFTER_DELAY
             ' The delay is the raw Integer from the OFF-delay input, read when the state is
             ' entered. A change to that input during the delay does not affect the running timer.
-            SMSupport.RtsStartTimer(RtsAttWAITING_TO_SWITCH_OFF_AFTER_DELAY_Timer1, D6in_Con_t_Activation_Delay_OFF.GetLatchedValue, CurrentTime)
+            SMSupport.RtsBase.RtsStartTimer(RtsAttWAITING_TO_SWITCH_OFF_AFTER_DELAY_Timer1, D6in_Con_t_Activation_Delay_OFF.GetLatchedValue, CurrentTime)
         End Sub
 
         Private Sub RtsEnter_WAITING_TO_SWITCH_ON_AFTER_DELAY()
@@ -1536,7 +1536,7 @@ Namespace NEW_LS_Components
             SimCore.EnterState("5a2dc894-7f23-4cc4-bebb-b0ba06e6060f", "SETTING_PHYSICAL_OUTPUT_CHANNEL_STATES::SWITCHING_ROC::WAITING_TO_SWITCH_ON_AFTER_DELAY")
             RtsCurrent_SWITCHING_ROC = RtsF_Control_Output_Channel_StateSWITCHING_ROC_States.RtsF_Control_Output_Channel_StateSWITCHING_ROC_States_WAITING_TO_SWITCH_ON_AFTER_DELAY
             ' The ON-delay input is read once, when the delay starts.
-            SMSupport.RtsStartTimer(RtsAttWAITING_TO_SWITCH_ON_AFTER_DELAY_Timer1, D5in_Con_t_Activation_Delay_ON.GetLatchedValue, CurrentTime)
+            SMSupport.RtsBase.RtsStartTimer(RtsAttWAITING_TO_SWITCH_ON_AFTER_DELAY_Timer1, D5in_Con_t_Activation_Delay_ON.GetLatchedValue, CurrentTime)
         End Sub
 
         Private Sub RtsEnter_CHANNEL_CONFIGURATION()
@@ -1604,7 +1604,7 @@ Namespace NEW_LS_Components
             RtsCurrent_SWITCHING_VOC = RtsF_Control_Output_Channel_StateSWITCHING_VOC_States.RtsF_Control_Output_Channel_StateSWITCHING_VOC_States_WAITING_TO_SWITCH_OFF_AFTER_DELAY_E
             ' Uses the same OFF-delay input as the main output's switch-off, so both outputs
             ' change at the same step when they switch together.
-            SMSupport.RtsStartTimer(RtsAttWAITING_TO_SWITCH_OFF_AFTER_DELAY_E_Timer1, D6in_Con_t_Activation_Delay_OFF.GetLatchedValue, CurrentTime)
+            SMSupport.RtsBase.RtsStartTimer(RtsAttWAITING_TO_SWITCH_OFF_AFTER_DELAY_E_Timer1, D6in_Con_t_Activation_Delay_OFF.GetLatchedValue, CurrentTime)
         End Sub
 
         Private Sub RtsEnter_WAITING_TO_SWITCH_OFF_AFTER_DELAY_A()
@@ -1616,7 +1616,7 @@ Namespace NEW_LS_Components
             RtsCurrent_SWITCHING_VOC = RtsF_Control_Output_Channel_StateSWITCHING_VOC_States.RtsF_Control_Output_Channel_StateSWITCHING_VOC_States_WAITING_TO_SWITCH_OFF_AFTER_DELAY_A
             ' Antivalent switch-on of the second output is timed by the OFF delay, because it
             ' follows the main output's switch-off.
-            SMSupport.RtsStartTimer(RtsAttWAITING_TO_SWITCH_OFF_AFTER_DELAY_A_Timer1, D6in_Con_t_Activation_Delay_OFF.GetLatchedValue, CurrentTime)
+            SMSupport.RtsBase.RtsStartTimer(RtsAttWAITING_TO_SWITCH_OFF_AFTER_DELAY_A_Timer1, D6in_Con_t_Activation_Delay_OFF.GetLatchedValue, CurrentTime)
         End Sub
 
         Private Sub RtsEnter_WAITING_TO_SWITCH_ON_AFTER_DELAY_A()
@@ -1628,7 +1628,7 @@ Namespace NEW_LS_Components
             RtsCurrent_SWITCHING_VOC = RtsF_Control_Output_Channel_StateSWITCHING_VOC_States.RtsF_Control_Output_Channel_StateSWITCHING_VOC_States_WAITING_TO_SWITCH_ON_AFTER_DELAY_A
             ' Antivalent switch-off of the second output is timed by the ON delay, because it
             ' follows the main output's switch-on.
-            SMSupport.RtsStartTimer(RtsAttWAITING_TO_SWITCH_ON_AFTER_DELAY_A_Timer1, D5in_Con_t_Activation_Delay_ON.GetLatchedValue, CurrentTime)
+            SMSupport.RtsBase.RtsStartTimer(RtsAttWAITING_TO_SWITCH_ON_AFTER_DELAY_A_Timer1, D5in_Con_t_Activation_Delay_ON.GetLatchedValue, CurrentTime)
         End Sub
 
         Private Sub RtsEnter_WAITING_TO_SWITCH_ON_AFTER_DELAY_E()
@@ -1638,7 +1638,7 @@ Namespace NEW_LS_Components
             SimSupport.SimPrimitives.RtsNotify(Me, SimSupport.SimPrimitives.NotifyEnum.NotifyEntry, "fca89226-0ff4-4e28-a53c-42ad91ece3b5", 0, SimSupport.SimPrimitives.NullString)
             SimCore.EnterState("fca89226-0ff4-4e28-a53c-42ad91ece3b5", "SETTING_PHYSICAL_OUTPUT_CHANNEL_STATES::SWITCHING_VOC::WAITING_TO_SWITCH_ON_AFTER_DELAY_E")
             RtsCurrent_SWITCHING_VOC = RtsF_Control_Output_Channel_StateSWITCHING_VOC_States.RtsF_Control_Output_Channel_StateSWITCHING_VOC_States_WAITING_TO_SWITCH_ON_AFTER_DELAY_E
-            SMSupport.RtsStartTimer(RtsAttWAITING_TO_SWITCH_ON_AFTER_DELAY_E_Timer1, D5in_Con_t_Activation_Delay_ON.GetLatchedValue, CurrentTime)
+            SMSupport.RtsBase.RtsStartTimer(RtsAttWAITING_TO_SWITCH_ON_AFTER_DELAY_E_Timer1, D5in_Con_t_Activation_Delay_ON.GetLatchedValue, CurrentTime)
         End Sub
 
 
@@ -2691,7 +2691,7 @@ Namespace NEW_LS_Components
         ''' Overridable so a derived class can supply another queue. SMQueueStep dispatches through
         ''' this call, not through TheQueue directly.
         ''' </summary>
-        Public Overridable Function GetQueue() As SMQueue
+        Public Overridable Function GetQueue() As SMQueue Implements SMSupport.SMQueued.GetQueue
             Return TheQueue
         End Function
 

@@ -7,7 +7,7 @@ Imports SMSupport.RtsBase
 
 Namespace NEW_LS_Components
 <System.ComponentModel.ToolboxItem(False)> Public Class F_Control_Safe_State_Of_All_Physical_Output_Channel
-    Inherits SMSupport.SMQueued
+    Implements SMSupport.SMQueued
     Public Enum RtsF_Control_Safe_State_Of_All_Physical_Output_Channel_States As Integer
         RtsF_Control_Safe_State_Of_All_Physical_Output_Channel_States_NOT_SWITCHED_OFF_ALL_PHYSICAL_OUTPUT_CHANNEL
         RtsF_Control_Safe_State_Of_All_Physical_Output_Channel_States_SWITCHED_OFF_ALL_PHYSICAL_OUTPUT_CHANNEL
@@ -600,7 +600,7 @@ RestartNM0:
         End Sub
     End Class
     Private TheQueue As New F_Control_Safe_State_Of_All_Physical_Output_ChannelSMQueue
-    Public Overridable Function GetQueue() As SMSupport.SMQueue
+    Public Overridable Function GetQueue() As SMSupport.SMQueue Implements SMSupport.SMQueued.GetQueue
         Return TheQueue
     End Function
 

@@ -3,7 +3,7 @@ Imports SMSupport
 
 Namespace NEW_LS_Components
 Partial Public Class F_Detect_Input_Channel_State
-    Inherits SMQueued
+    Implements SMQueued
 
     ' This partial class implements the Rts.. functions.
 

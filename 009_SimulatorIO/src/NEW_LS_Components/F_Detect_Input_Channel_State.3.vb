@@ -9,7 +9,7 @@ Imports SMSupport.RtsBase
 Imports VBSimLibs
 Namespace NEW_LS_Components
 Partial Public Class F_Detect_Input_Channel_State
-	Inherits SMQueued
+	Implements SMQueued
 
     Private Sub RtsExit_OPERATIONL_DISTURBED()
         ' Each exit routine acts only when its own sub-state is current. Calling it in any other

@@ -7,7 +7,7 @@ Imports SySimFWK
 
 Namespace NEW_LS_Components
 Partial Public Class F_Detect_Input_Channel_State
-    Inherits SMQueued
+    Implements SMQueued
 
 
     ''' <summary>

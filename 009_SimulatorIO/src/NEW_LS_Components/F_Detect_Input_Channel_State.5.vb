@@ -4,7 +4,7 @@ Imports VBSimLibs
 
 Namespace NEW_LS_Components
 Partial Public Class F_Detect_Input_Channel_State
-Inherits SMQueued
+Implements SMQueued
 
 	''' <summary>
 	''' Exits the equivalent-channel region. It records the region's own id, exits whichever

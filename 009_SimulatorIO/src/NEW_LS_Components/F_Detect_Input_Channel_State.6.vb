@@ -5,7 +5,7 @@ Option Explicit On
 Namespace NEW_LS_Components
 Partial Public Class F_Detect_Input_Channel_State
 
-    Inherits SMSupport.SMQueued
+    Implements SMSupport.SMQueued
 
     ''' <summary>
     ''' Runs one change-event cycle for the two channels D11in_State_RIC and D22in_State_VIC. It

@@ -2,7 +2,7 @@ Option Strict Off
 Option Explicit On
 Namespace NEW_LS_Components
 Partial Public Class F_Detect_Input_Channel_State
-    Inherits SMSupport.SMQueued
+    Implements SMSupport.SMQueued
 
 #Region "support for triggers in chart definition of (sub)state #1(s)"
 
@@ -70,7 +70,7 @@ Partial Public Class F_Detect_Input_Channel_State
         D55in_Con_t_Message_Delay_Time_OFF.Mask(What)
         D6in_Con_tmax_Switching_Period.Mask(What)
     End Sub
-    Public Overridable Function GetQueue() As SMSupport.SMQueue
+    Public Overridable Function GetQueue() As SMSupport.SMQueue Implements SMSupport.SMQueued.GetQueue
         Return TheQueue
     End Function
 

@@ -3,12 +3,8 @@ Imports SySimFWK
 Imports NEW_LS_Components
 Namespace NEW_LS_Components
 Partial Public Class F_Detect_Input_Channel_State
-    Inherits SMSupport.SMQueued
+    Implements SMSupport.SMQueued
 
-    ''' <summary>
-    ''' The SimCore of this component.
-    ''' </summary>
-    Private Property SimCore As SySimFWK.OSimDeviceCore
 
 #Region "RTS members"
 
@@ -57,7 +53,7 @@ Partial Public Class F_Detect_Input_Channel_State
         SimSupport.SimPrimitives.SimSetModelId("72b7a6a5-4c11-4047-95fc-1c6bb5e49aba")
         SimSupport.SimPrimitives.SimInitialize()
         CurrentTime = Nothing
-        SimSupport.SimPrimitives.RtsNotifySynchronous(Me, SimSupport.SimPrimitives.NotifyEnum.Register, "782e9e29-0b60-427e-9a2e-eb3b44b64f6a", 0, SimSupport.SimPrimitives.NullString, AddressOf RtsInjectEvent, AddressOf RtsGetAttribute, AddressOf RtsSetAttribute)
+        SimSupport.SimPrimitives.RtsNotifySynchronous(Me, SimSupport.SimPrimitives.NotifyEnum.Register, "782e9e29-0b60-427e-9a2e-eb3b44b64f6a", 0, SimSupport.SimPrimitives.NullString, AddressOf RtsInjectEvent, AddressOf RtsGetAttributeValue, AddressOf RtsSetAttributeValue)
         SMSupport.RtsBase.RtsCreateSemaphore(RtsBusy)
         SMSupport.RtsBase.RtsLock(RtsBusy)
         SMSupport.RtsBase.RtsCreateTimer(RtsAttSWITCHED_ON_Timer1)

@@ -7,7 +7,7 @@ Imports SysimProjectBase
 Namespace NEW_LS_Components
 <System.ComponentModel.ToolboxItem(False)>
 Partial Public Class F_Detect_Input_Channel_State
-Inherits SMQueued
+Implements SMQueued
 #Region "State machine(s)"
 #Region "F_Detect_Input_Channel_State machine"
 #End Region

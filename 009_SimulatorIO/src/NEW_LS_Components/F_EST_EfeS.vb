@@ -4,7 +4,7 @@ Namespace NEW_LS_Components
 <ToolboxItem(False)> _
 Public Class F_EST_EfeS
 
-  Inherits SMSupport.SMQueued
+  Implements SMSupport.SMQueued
   ''' <summary>
   ''' NotIn_F_EST_EfeS marks the machine before its initial transition; SMGInitialize sets it.
   ''' </summary>
@@ -1702,7 +1702,7 @@ Public Class F_EST_EfeS
   ''' SMQueueStep dispatches from whatever this returns, so an override replaces TheQueue for
   ''' dispatch.
   ''' </summary>
-  Public Overridable Function GetQueue() As SMSupport.SMQueue
+  Public Overridable Function GetQueue() As SMSupport.SMQueue Implements SMSupport.SMQueued.GetQueue
     Return TheQueue
   End Function
   Public Class TypeConverter

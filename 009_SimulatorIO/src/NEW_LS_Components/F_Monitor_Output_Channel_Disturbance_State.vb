@@ -10,7 +10,7 @@ Namespace NEW_LS_Components
 ''' </summary>
 <System.ComponentModel.ToolboxItemAttribute(False)> _
 Public Class F_Monitor_Output_Channel_Disturbance_State
-    Inherits SMQueued
+    Implements SMQueued
     Protected d9out_Monitored_Disturbance_State As SySimFWK.OOutputPort(Of String)
     ''' <summary>
     ''' NotIn means not yet started. The first run-to-completion always leaves it.
@@ -437,7 +437,7 @@ Public Class F_Monitor_Output_Channel_Disturbance_State
         D8in_Con_Monitored.Mask(What)
     End Sub
 
-    Public Overridable Function GetQueue() As SMQueue
+    Public Overridable Function GetQueue() As SMQueue Implements SMSupport.SMQueued.GetQueue
         Return (TheQueue)
     End Function
 

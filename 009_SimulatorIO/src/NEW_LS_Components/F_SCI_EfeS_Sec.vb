@@ -12,7 +12,7 @@ Namespace NEW_LS_Components
 ''' </summary>
 <System.ComponentModel.ToolboxItem(False)>
 Public Class F_SCI_EfeS_Sec
-    Inherits SMQueued
+    Implements SMQueued
 
     '****************************************************************
     ' Runtime fields
@@ -1867,7 +1867,7 @@ Public Class F_SCI_EfeS_Sec
     ''' SMQueueStep dispatches from whatever queue this returns, so an override replaces the message
     ''' source.
     ''' </summary>
-    Public Overridable Function GetQueue() As SMQueue
+    Public Overridable Function GetQueue() As SMQueue Implements SMSupport.SMQueued.GetQueue
         Return TheQueue
     End Function
 

@@ -10,7 +10,7 @@ Namespace NEW_LS_Components
 ''' </summary>
 <System.ComponentModel.ToolboxItem(false)> _
 Public Class F_SCI_IO_Receive
-    Inherits SMQueued
+    Implements SMQueued
 
 #Region "Declarations"
     Private RtsCurrent_F_SCI_IO_Receive As RtsF_SCI_IO_Receive_States
@@ -921,7 +921,7 @@ Private WithEvents SimCore As SySimFWK.OSimDeviceCore
 
 
 #Region "Get Queue"
-    Public Overridable Function GetQueue() As SMQueue
+    Public Overridable Function GetQueue() As SMQueue Implements SMSupport.SMQueued.GetQueue
         Return Me.TheQueue
     End Function
 

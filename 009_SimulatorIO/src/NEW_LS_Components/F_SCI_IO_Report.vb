@@ -14,7 +14,7 @@ Namespace NEW_LS_Components
 ''' goes out on p3inout.
 ''' </summary>
 <System.ComponentModel.ToolboxItem(False)> Public Class F_SCI_IO_Report
-    Inherits SMQueued
+    Implements SMQueued
     ''' <summary>
     ''' Sends the output-channel pair and records it as last reported. Only the four combinations of
     ''' Not_Physically_Disturbed and Physically_Disturbed produce a report. Any other value on
@@ -1106,7 +1106,7 @@ d7in_Detected_Input_Channel_StateN.Mask(What)
 d9in_Monitored_Output_Channel_Disturbance_State1.Mask(What)
 d9in_Monitored_Output_Channel_Disturbance_StateN.Mask(What)
 End Sub
-Public Overridable Function GetQueue() As SMQueue
+Public Overridable Function GetQueue() As SMQueue Implements SMSupport.SMQueued.GetQueue
 GetQueue = TheQueue
 End Function
 Protected Class F_SCI_IO_ReportSMQueue

@@ -6,7 +6,7 @@ Namespace NEW_LS_Components
 ''' but the containment brackets.
 ''' </summary>
 <Serializable> Public Class F_SCI_Specific
-    Implements IFlowSpecification
+    Implements IFlowSpecification, ICopyable, ITextable
 
     Public Shared Operator <>(ByVal B As F_SCI_Specific, ByVal A As F_SCI_Specific) As Boolean
         Return Not (A = B)

@@ -13,7 +13,7 @@ Namespace NEW_LS_Components
 ''' SMStep.
 ''' </summary>
 <System.ComponentModel.ToolboxItem(False)> Public Class S_SCI_EfeS_Prim
-    Inherits SMSupport.SMQueued
+    Implements SMSupport.SMQueued
 
     ''' <summary>
     ''' This is the sender of the message being dispatched. DispatchOne sets it before each receiver
@@ -2415,7 +2415,7 @@ Namespace NEW_LS_Components
     ''' Each instance owns its queue, and GetQueue is overridable.
     ''' </summary>
     Dim TheQueue As New S_SCI_EfeS_PrimSMQueue
-    Overridable Function GetQueue() As SMSupport.SMQueue
+    Overridable Function GetQueue() As SMSupport.SMQueue Implements SMSupport.SMQueued.GetQueue
         Return Me.TheQueue
     End Function
     Protected Class S_SCI_EfeS_PrimSMQueue : Inherits SMSupport.SMQueue
@@ -2432,32 +2432,32 @@ Namespace NEW_LS_Components
 
             Select Case Msg.GetId
 
-                Case MsgEnum.PDI_Not_Available
+                Case Msg_PDI_Not_Available.Id
                     Dim CastMsg As Msg_PDI_Not_Available = DirectCast(Msg, Msg_PDI_Not_Available)
                     ThisInstance.RtsMsg_PDI_Not_Available()
                     Return
 
-                Case MsgEnum.Reset_PDI
+                Case Msg_Reset_PDI.Id
                     Dim CastMsg As Msg_Reset_PDI = DirectCast(Msg, Msg_Reset_PDI)
                     ThisInstance.RtsMsg_Reset_PDI(CastMsg.ReportedResetReason)
                     Return
 
-                Case MsgEnum.PDI_Version_Check
+                Case Msg_PDI_Version_Check.Id
                     Dim CastMsg As Msg_PDI_Version_Check = DirectCast(Msg, Msg_PDI_Version_Check)
                     ThisInstance.RtsMsg_PDI_Version_Check(CastMsg.Result, CastMsg.ChecksumData, CastMsg.PDIVersion)
                     Return
 
-                Case MsgEnum.Start_Initialisation
+                Case Msg_Start_Initialisation.Id
                     Dim CastMsg As Msg_Start_Initialisation = DirectCast(Msg, Msg_Start_Initialisation)
                     ThisInstance.RtsMsg_Start_Initialisation()
                     Return
 
-                Case MsgEnum.Initialisation_Completed
+                Case Msg_Initialisation_Completed.Id
                     Dim CastMsg As Msg_Initialisation_Completed = DirectCast(Msg, Msg_Initialisation_Completed)
                     ThisInstance.RtsMsg_Initialisation_Completed()
                     Return
 
-                Case MsgEnum.PDI_Available
+                Case Msg_PDI_Available.Id
                     Dim CastMsg As Msg_PDI_Available = DirectCast(Msg, Msg_PDI_Available)
                     ThisInstance.RtsMsg_PDI_Available()
 

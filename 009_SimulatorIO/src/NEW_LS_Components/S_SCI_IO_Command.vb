@@ -11,7 +11,7 @@ Imports VBSimLibs
 Namespace NEW_LS_Components
 <System.ComponentModel.ToolboxItem(False)> _
 Public Class S_SCI_IO_Command
-	Inherits SMQueued
+	Implements SMQueued
 	
 	Protected Class S_SCI_IO_CommandSMQueue
 		Inherits SMQueue
@@ -563,7 +563,7 @@ Public Class S_SCI_IO_Command
 		T30in_New_Output_Channel_State_Required.Mask(What)
 	End Sub
 	
-	Public Overridable Function GetQueue() As SMQueue
+	Public Overridable Function GetQueue() As SMQueue Implements SMSupport.SMQueued.GetQueue
 		Return TheQueue
 	End Function
 	

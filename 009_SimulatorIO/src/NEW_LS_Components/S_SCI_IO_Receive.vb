@@ -10,7 +10,7 @@ Namespace NEW_LS_Components
 ''' output ports.
 ''' </summary>
 <System.ComponentModel.ToolboxItem(False)> Public Class S_SCI_IO_Receive
-    Inherits SMSupport.SMQueued
+    Implements SMSupport.SMQueued
 
     ''' <summary>
     ''' All three current-state fields start at NotIn, set in SMGInitialize. The top field leaves
@@ -839,7 +839,7 @@ Namespace NEW_LS_Components
     ''' </summary>
     Private TheQueue As New S_SCI_IO_ReceiveSMQueue
 
-    Public Overridable Function GetQueue() As SMSupport.SMQueue
+    Public Overridable Function GetQueue() As SMSupport.SMQueue Implements SMSupport.SMQueued.GetQueue
 
         Return TheQueue
 

@@ -1358,7 +1358,7 @@ Partial Class SubS_IO_SRForm
         Me.Label79.Size = New System.Drawing.Size(323, 78)
         Me.Label79.TabIndex = 41
         Me.Label79.Text = "To setup the EfeS into OPERATIONAL press the following buttons:" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "T1in_Power_On" &
-    "_Detected" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "T2in_Power_Off_Detected" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "T4in_Booted" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "T5in_SCP_Co" &
+    "_Detected" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "T4in_Booted" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "T5in_SCP_Co" &
     "nnection_Established" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "T49in_Enable_Or_Connect_PDI_EfeS"
         '
         'GroupBox9
@@ -1817,7 +1817,7 @@ Partial Class SubS_IO_SRForm
         Me.S_SCI_T221.Size = New System.Drawing.Size(50, 23)
         Me.S_SCI_T221.SySimTooltip = "S_SCI_T22:PulseButton"
         Me.S_SCI_T221.TabIndex = 23
-        Me.S_SCI_T221.Text = "22"
+        Me.S_SCI_T221.Text = "T22"
         Me.S_SCI_T221.UseVisualStyleBackColor = True
         '
         'S_SCI_T211

@@ -103,7 +103,7 @@ Public Class Block0
     Private _SySimTooltip As String = "Block0:F_Control_Safe_State_Of_All_Physical_Output_Channel"
     <System.ComponentModel.Category("SySim")>
     <System.ComponentModel.Description("Control Tooltip")>
-    Public Property SySimTooltip() As String Implements OISimDevice.SySimTooltip
+    Public Property SySimTooltip() As String
         Get
             Return _SySimTooltip
         End Get

@@ -119,7 +119,7 @@ Public Class Block10
     Private _SySimTooltip As String = "Block10:S_SCI_IO_Receive"
     <System.ComponentModel.Category("SySim")>
     <System.ComponentModel.Description("Control Tooltip")>
-    Public Property SySimTooltip() As String Implements OISimDevice.SySimTooltip
+    Public Property SySimTooltip() As String
         Get
             Return _SySimTooltip
         End Get

@@ -105,7 +105,7 @@ Public Class Block8
     Implements SySimFWK.OISimDevice
     Protected WithEvents SimCore As Global.SySimFWK.OSimDeviceCore
     <CategoryAttribute("SySim"), DescriptionAttribute("Control Tooltip")> Property SySimTooltip As String = "Block8:F_Detect_Input_Channel_State"
-    Public Overridable Function GetSimCore() As Global.SySimFWK.OSimDeviceCore
+    Public Overridable Function GetSimCore() As Global.SySimFWK.OSimDeviceCore Implements Global.SySimFWK.OISimDevice.GetSimCore
         ' Built once on the first call. The three Handles SimCore subs below attach only when this
         ' assignment runs, so no step, start or end event reaches the block before the first
         ' GetSimCore call.

@@ -50,7 +50,7 @@ Public Class Checksum_Used
     Implements SySimFWK.OISimDevice
     Protected WithEvents SimCore As Global.SySimFWK.OSimDeviceCore
     <CategoryAttribute("SySim"), DescriptionAttribute("Control Tooltip")> Property SySimTooltip As String = "Checksum_Used:BoolSlider"
-    Public Overridable Function GetSimCore() As Global.SySimFWK.OSimDeviceCore
+    Public Overridable Function GetSimCore() As Global.SySimFWK.OSimDeviceCore Implements Global.SySimFWK.OISimDevice.GetSimCore
         ' Built once on the first call. Assigning the WithEvents field attaches any Handles
         ' SimCore handlers.
         If Me.SimCore Is Nothing Then

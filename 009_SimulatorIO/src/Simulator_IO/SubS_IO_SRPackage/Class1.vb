@@ -27,7 +27,7 @@ Public Class S_IO_DT4_2
     ''' </summary>
     <System.ComponentModel.Category("SySim")>
     <System.ComponentModel.Description("Control Tooltip")>
-    Public Property SySimTooltip As String Implements SySimFWK.OISimDevice.SySimTooltip
+    Public Property SySimTooltip As String
         Get
             Return _SySimTooltip
         End Get
@@ -191,7 +191,7 @@ Public Class S_IO_T1
 
     <System.ComponentModel.Category("SySim")>
     <System.ComponentModel.Description("Control Tooltip")>
-    Public Property SySimTooltip As String Implements SySimFWK.OISimDevice.SySimTooltip
+    Public Property SySimTooltip As String
         Get
             Return _SySimTooltip
         End Get
@@ -330,7 +330,7 @@ Public Class S_IO_T2
 
     <System.ComponentModel.Category("SySim")>
     <System.ComponentModel.Description("Control Tooltip")>
-    Public Property SySimTooltip As String Implements SySimFWK.OISimDevice.SySimTooltip
+    Public Property SySimTooltip As String
         Get
             Return _SySimTooltip
         End Get
@@ -456,7 +456,7 @@ Public Class S_IO_T4
 
     <System.ComponentModel.Category("SySim")>
     <System.ComponentModel.Description("Control Tooltip")>
-    Public Property SySimTooltip As String Implements SySimFWK.OISimDevice.SySimTooltip
+    Public Property SySimTooltip As String
         Get
             Return _SySimTooltip
         End Get
@@ -586,7 +586,7 @@ Public Class S_SCI_D3
 
     <System.ComponentModel.Category("SySim")>
     <System.ComponentModel.Description("Control Tooltip")>
-    Public Property SySimTooltip As String Implements SySimFWK.OISimDevice.SySimTooltip
+    Public Property SySimTooltip As String
         Get
             Return _SySimTooltip
         End Get
@@ -711,7 +711,7 @@ Public Class S_SCI_D39_New
 
     <System.ComponentModel.Category("SySim")>
     <System.ComponentModel.Description("Control Tooltip")>
-    Public Property SySimTooltip As String Implements SySimFWK.OISimDevice.SySimTooltip
+    Public Property SySimTooltip As String
         Get
             Return _SySimTooltip
         End Get
@@ -837,7 +837,7 @@ Public Class S_SCI_D2
 
     <System.ComponentModel.Category("SySim")>
     <System.ComponentModel.Description("Control Tooltip")>
-    Public Property SySimTooltip As String Implements SySimFWK.OISimDevice.SySimTooltip
+    Public Property SySimTooltip As String
         Get
             Return _SySimTooltip
         End Get

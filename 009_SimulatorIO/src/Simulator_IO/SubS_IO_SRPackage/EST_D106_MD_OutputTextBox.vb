@@ -48,7 +48,7 @@ Public Class EST_D52_SubSTD
     Implements SySimFWK.OISimDevice
     Protected WithEvents SimCore As Global.SySimFWK.OSimDeviceCore
     <CategoryAttribute("SySim"), DescriptionAttribute("Control Tooltip")> Property SySimTooltip As String = "EST_D52_SubSTD:OutputTextBox"
-    Public Overridable Function GetSimCore() As Global.SySimFWK.OSimDeviceCore
+    Public Overridable Function GetSimCore() As Global.SySimFWK.OSimDeviceCore Implements Global.SySimFWK.OISimDevice.GetSimCore
         ' The core is created on the first call only. Later calls return the same instance.
         If Me.SimCore Is Nothing Then
             Me.SimCore = New EST_D52_SubSTD_OutputTextBox_In_SubS_IO_SR("SubS_IO_SR.EST_D52_SubSTD", Me)

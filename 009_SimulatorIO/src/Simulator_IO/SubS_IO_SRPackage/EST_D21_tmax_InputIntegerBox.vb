@@ -47,7 +47,7 @@ Public Class EST_D21_tmax
     Implements SySimFWK.OISimDevice
     Protected WithEvents SimCore As Global.SySimFWK.OSimDeviceCore
     <CategoryAttribute("SySim"), DescriptionAttribute("Control Tooltip")> Property SySimTooltip As String = "EST_D21_tmax:InputIntegerBox"
-    Public Overridable Function GetSimCore() As Global.SySimFWK.OSimDeviceCore
+    Public Overridable Function GetSimCore() As Global.SySimFWK.OSimDeviceCore Implements Global.SySimFWK.OISimDevice.GetSimCore
         ' Built once on the first call. Assigning the WithEvents field is what attaches any
         ' Handles SimCore handlers.
         If Me.SimCore Is Nothing Then

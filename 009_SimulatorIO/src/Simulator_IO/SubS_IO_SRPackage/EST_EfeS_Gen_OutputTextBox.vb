@@ -49,7 +49,7 @@ Public Class EST_EfeS_Gen
     Implements SySimFWK.OISimDevice
     Protected WithEvents SimCore As Global.SySimFWK.OSimDeviceCore
     <CategoryAttribute("SySim"), DescriptionAttribute("Control Tooltip")> Property SySimTooltip As String = "EST_EfeS_Gen:OutputTextBox"
-    Public Overridable Function GetSimCore() As Global.SySimFWK.OSimDeviceCore
+    Public Overridable Function GetSimCore() As Global.SySimFWK.OSimDeviceCore Implements Global.SySimFWK.OISimDevice.GetSimCore
         ' The core is created on the first call only. Later calls return the same instance.
         If Me.SimCore Is Nothing Then
             Me.SimCore = New EST_EfeS_Gen_OutputTextBox_In_SubS_IO_SR("SubS_IO_SR.EST_EfeS_Gen", Me)

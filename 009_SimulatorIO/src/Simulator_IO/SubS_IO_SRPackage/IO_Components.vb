@@ -85,7 +85,7 @@ Namespace Simulator_IO.SubS_IO_SRPackage
     End Sub
 
     Private _SySimTooltip As String = "SCI_T14X:PulseIndicator"
-    <System.ComponentModel.Description("Control Tooltip")> <System.ComponentModel.Category("SySim")> Public Property SySimTooltip As String Implements OISimDevice.SySimTooltip
+    <System.ComponentModel.Description("Control Tooltip")> <System.ComponentModel.Category("SySim")> Public Property SySimTooltip As String
       Get
         Return _SySimTooltip
       End Get
@@ -182,7 +182,7 @@ Namespace Simulator_IO.SubS_IO_SRPackage
     End Sub
 
     Private _SySimTooltip As String = "SCI_T15X:PulseIndicator"
-    <System.ComponentModel.Description("Control Tooltip")> <System.ComponentModel.Category("SySim")> Public Property SySimTooltip As String Implements OISimDevice.SySimTooltip
+    <System.ComponentModel.Description("Control Tooltip")> <System.ComponentModel.Category("SySim")> Public Property SySimTooltip As String
       Get
         Return _SySimTooltip
       End Get
@@ -272,7 +272,7 @@ Namespace Simulator_IO.SubS_IO_SRPackage
 
 
     Private _SySimTooltip As String = "SCI_T20X:PulseButton"
-    <System.ComponentModel.Description("Control Tooltip")> <System.ComponentModel.Category("SySim")> Public Property SySimTooltip As String Implements OISimDevice.SySimTooltip
+    <System.ComponentModel.Description("Control Tooltip")> <System.ComponentModel.Category("SySim")> Public Property SySimTooltip As String
       Get
         Return _SySimTooltip
       End Get
@@ -349,7 +349,7 @@ Namespace Simulator_IO.SubS_IO_SRPackage
 
 
     Private _SySimTooltip As String = "SCI_T21X:PulseButton"
-    <System.ComponentModel.Description("Control Tooltip")> <System.ComponentModel.Category("SySim")> Public Property SySimTooltip As String Implements OISimDevice.SySimTooltip
+    <System.ComponentModel.Description("Control Tooltip")> <System.ComponentModel.Category("SySim")> Public Property SySimTooltip As String
       Get
         Return _SySimTooltip
       End Get
@@ -425,7 +425,7 @@ Namespace Simulator_IO.SubS_IO_SRPackage
 
 
     Private _SySimTooltip As String = "SCI_T22X:PulseButton"
-    <System.ComponentModel.Description("Control Tooltip")> <System.ComponentModel.Category("SySim")> Public Property SySimTooltip As String Implements OISimDevice.SySimTooltip
+    <System.ComponentModel.Description("Control Tooltip")> <System.ComponentModel.Category("SySim")> Public Property SySimTooltip As String
       Get
         Return _SySimTooltip
       End Get
@@ -506,7 +506,7 @@ Namespace Simulator_IO.SubS_IO_SRPackage
 
 
     Private _SySimTooltip As String = "SCI_T5X:PulseButton"
-    <System.ComponentModel.Description("Control Tooltip")> <System.ComponentModel.Category("SySim")> Public Property SySimTooltip As String Implements OISimDevice.SySimTooltip
+    <System.ComponentModel.Description("Control Tooltip")> <System.ComponentModel.Category("SySim")> Public Property SySimTooltip As String
       Get
         Return _SySimTooltip
       End Get
@@ -586,7 +586,7 @@ Namespace Simulator_IO.SubS_IO_SRPackage
 
 
     Private _SySimTooltip As String = "SCP_Disconnected:PulseButton"
-    <System.ComponentModel.Description("Control Tooltip")> <System.ComponentModel.Category("SySim")> Public Property SySimTooltip As String Implements OISimDevice.SySimTooltip
+    <System.ComponentModel.Description("Control Tooltip")> <System.ComponentModel.Category("SySim")> Public Property SySimTooltip As String
       Get
         Return _SySimTooltip
       End Get

@@ -53,6 +53,7 @@ Public Class In_BL6_D6
 End Class
 
 
+#If False Then ' repeat core: the one that binds is in In_BL6_D6_InputIntegerBox_In_SubS_IO_SR.vb
 Public Class In_BL6_D6_InputIntegerBox_In_SubS_IO_SR
     Inherits SySimFWK.OSimDeviceCore
     Public Sub New(ByVal N As String, D As EULYNX_Profile.Controls.InputIntegerBox.InputIntegerBox)
@@ -85,4 +86,5 @@ Public Class In_BL6_D6_InputIntegerBox_In_SubS_IO_SR
         End Sub
     End Class
 End Class
+#End If
 End Namespace

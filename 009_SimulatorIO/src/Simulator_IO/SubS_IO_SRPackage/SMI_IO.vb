@@ -143,7 +143,7 @@ Namespace Simulator_IO.SubS_IO_SRPackage
         ''' </summary>
         <Category("SySim")> _
         <Description("Control Tooltip")> _
-        Public Property SySimTooltip As String = "SMI_IO:Hilfsblock" Implements SySimFWK.OISimDevice.SySimTooltip
+        Public Property SySimTooltip As String = "SMI_IO:Hilfsblock"
 
         ''' <summary>
         ''' The Core of the Simulation Device

@@ -73,7 +73,7 @@ Namespace Simulator_IO.SubS_IO_SRPackage
         ''' </summary>
         <Category("SySim")> _
         <Description("Control Tooltip")> _
-        Public Property SySimTooltip As String = "SMI_T11X:PulseButton" Implements SySimFWK.OISimDevice.SySimTooltip
+        Public Property SySimTooltip As String = "SMI_T11X:PulseButton"
 
         ''' <summary>
         ''' The Core of the Simulation Device

@@ -71,7 +71,7 @@ Namespace Simulator_IO.SubS_IO_SRPackage
         ''' </summary>
         <Category("SySim")> _
         <Description("Control Tooltip")> _
-        Public Property SySimTooltip As String = "SMI_T19X:PulseIndicator" Implements SySimFWK.OISimDevice.SySimTooltip
+        Public Property SySimTooltip As String = "SMI_T19X:PulseIndicator"
 
         ''' <summary>
         ''' The Core of the Simulation Device

@@ -20,7 +20,7 @@ Public Class S_SCI_D4
     Private LastScanTime As TimeSpan
 
     <Category("SySim"), Description("Control Tooltip")>
-    Public Property SySimTooltip() As String Implements OISimDevice.SySimTooltip
+    Public Property SySimTooltip() As String
         Get
             Return _SySimTooltip
         End Get
@@ -54,6 +54,7 @@ Public Class S_SCI_D4
     End Function
 End Class
 
+#If False Then ' repeat core: the one that binds is in Class1.vb
 Public Class S_SCI_D4_InputTextBox_In_SubS_IO_SR
     Inherits OSimDeviceCore
 
@@ -83,4 +84,5 @@ Public Class S_SCI_D4_InputTextBox_In_SubS_IO_SR
     End Class
 
 End Class
+#End If
 End Namespace

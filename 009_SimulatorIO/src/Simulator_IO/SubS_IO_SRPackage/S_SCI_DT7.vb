@@ -20,7 +20,7 @@ Public Class S_SCI_DT7
     Private LastScanTime As TimeSpan
 
     <Category("SySim"), Description("Control Tooltip")>
-    Public Property SySimTooltip() As String Implements OISimDevice.SySimTooltip
+    Public Property SySimTooltip() As String
         Get
             Return _SySimTooltip
         End Get

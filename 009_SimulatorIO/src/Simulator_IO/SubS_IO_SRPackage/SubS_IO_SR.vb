@@ -24,7 +24,7 @@ Namespace Simulator_IO.SubS_IO_SRPackage
         ''' </summary>
         Private _SySimTooltip As String = "Out_BL1_1_DT300_1:OutputTextBox"
         <Category("SySim"), Description("Control Tooltip")> _
-        Public Property SySimTooltip() As String Implements OISimDevice.SySimTooltip
+        Public Property SySimTooltip() As String
             Get
                 Return _SySimTooltip
             End Get
@@ -83,7 +83,7 @@ Namespace Simulator_IO.SubS_IO_SRPackage
 #Region "SySimTooltip"
         Private _SySimTooltip As String = "Out_BL1_1_DT300_2:OutputTextBox"
         <Category("SySim"), Description("Control Tooltip")> _
-        Public Property SySimTooltip() As String Implements OISimDevice.SySimTooltip
+        Public Property SySimTooltip() As String
             Get
                 Return _SySimTooltip
             End Get
@@ -130,7 +130,7 @@ Namespace Simulator_IO.SubS_IO_SRPackage
 #Region "SySimTooltip"
         Private _SySimTooltip As String = "Out_BL1_1_T300:PulseIndicator"
         <Category("SySim"), Description("Control Tooltip")> _
-        Public Property SySimTooltip() As String Implements OISimDevice.SySimTooltip
+        Public Property SySimTooltip() As String
             Get
                 Return _SySimTooltip
             End Get
@@ -201,7 +201,7 @@ Namespace Simulator_IO.SubS_IO_SRPackage
 #Region "SySimTooltip"
         Private _SySimTooltip As String = "Out_BL1_DT100_1:OutputTextBox"
         <Category("SySim"), Description("Control Tooltip")> _
-        Public Property SySimTooltip() As String Implements OISimDevice.SySimTooltip
+        Public Property SySimTooltip() As String
             Get
                 Return _SySimTooltip
             End Get
@@ -247,7 +247,7 @@ Namespace Simulator_IO.SubS_IO_SRPackage
 #Region "SySimTooltip"
         Private _SySimTooltip As String = "Out_BL1_DT100_2:OutputTextBox"
         <Category("SySim"), Description("Control Tooltip")> _
-        Public Property SySimTooltip() As String Implements OISimDevice.SySimTooltip
+        Public Property SySimTooltip() As String
             Get
                 Return _SySimTooltip
             End Get
@@ -293,7 +293,7 @@ Namespace Simulator_IO.SubS_IO_SRPackage
 #Region "SySimTooltip"
         Private _SySimTooltip As String = "Out_BL1_DT200_1:OutputTextBox"
         <Category("SySim"), Description("Control Tooltip")> _
-        Public Property SySimTooltip() As String Implements OISimDevice.SySimTooltip
+        Public Property SySimTooltip() As String
             Get
                 Return _SySimTooltip
             End Get
@@ -339,7 +339,7 @@ Namespace Simulator_IO.SubS_IO_SRPackage
 #Region "SySimTooltip"
         Private _SySimTooltip As String = "Out_BL1_DT200_2:OutputTextBox"
         <Category("SySim"), Description("Control Tooltip")> _
-        Public Property SySimTooltip() As String Implements OISimDevice.SySimTooltip
+        Public Property SySimTooltip() As String
             Get
                 Return _SySimTooltip
             End Get
@@ -385,7 +385,7 @@ Namespace Simulator_IO.SubS_IO_SRPackage
 #Region "SySimTooltip"
         Private _SySimTooltip As String = "Out_BL1_DT400_1:OutputTextBox"
         <Category("SySim"), Description("Control Tooltip")> _
-        Public Property SySimTooltip() As String Implements OISimDevice.SySimTooltip
+        Public Property SySimTooltip() As String
             Get
                 Return _SySimTooltip
             End Get

@@ -1,0 +1,99 @@
+Public Class ChannelTests
+
+    <Fact>
+    Public Sub CommandSwitchesChannelsAfterTheirDelays()
+        Using S As New SimDriver()
+            S.Establish()
+            S.SetText("In_BL1_DT300_11", "Switched_On")
+            S.SetText("In_BL1_DT300_21", "Switched_On")
+            S.Press("In_BL1_T3001", 10)
+            Assert.Equal("Switched_Off", S.Text("Out_BL5_D11"))
+            S.Step(15)
+            Assert.Equal("Switched_On", S.Text("Out_BL5_D11"))
+            Assert.Equal("Not_Configured", S.Text("Out_BL5_D21"))
+            Assert.Equal("Switched_On", S.Text("Out_BL6_D11"))
+            Assert.Equal("Switched_Off", S.Text("Out_BL6_D21"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CommandIsNotSentBeforeEstablished()
+        Using S As New SimDriver()
+            S.StartPaused()
+            S.Step(2)
+            S.Press("EsT_T1X1")
+            S.Press("EsT_T4X1")
+            S.SetText("In_BL1_DT300_11", "Switched_On")
+            S.Press("In_BL1_T3001", 30)
+            Assert.Equal("Switched_Off", S.Text("Out_BL5_D11"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub FlashingNeedsConFlashing()
+        Using S As New SimDriver()
+            S.Establish()
+            S.SetText("In_BL1_DT300_11", "Flashing")
+            S.Press("In_BL1_T3001", 30)
+            Assert.Equal("Switched_Off", S.Text("Out_BL5_D11"))
+            S.Slide("In_BL1_D24_1", 1)
+            S.Press("In_BL1_T3001")
+            Assert.Equal("Switched_On", S.Text("Out_BL5_D11"))
+            Dim Steps = 0
+            Do While S.Text("Out_BL5_D11") = "Switched_On" AndAlso Steps < 40
+                S.Step()
+                Steps += 1
+            Loop
+            Assert.Equal("Switched_Off", S.Text("Out_BL5_D11"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ChannelNActivationDelayOffIsConfigured()
+        Using S As New SimDriver()
+            S.SetText("In_BL6_D63", "300")
+            S.Establish()
+            S.SetText("In_BL1_DT300_21", "Switched_On")
+            S.Press("In_BL1_T3001", 25)
+            Assert.Equal("Switched_On", S.Text("Out_BL6_D11"))
+            S.SetText("In_BL1_DT300_21", "Switched_Off")
+            S.Press("In_BL1_T3001", 10)
+            Assert.Equal("Switched_Off", S.Text("Out_BL6_D11"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub MonitoredDisturbanceIsReportedAndSwitchesTheChannelOff()
+        Using S As New SimDriver()
+            S.Establish()
+            S.SetText("In_BL1_DT300_11", "Switched_On")
+            S.Press("In_BL1_T3001", 25)
+            S.Slide("In_BL5__D111", 1)
+            S.Step(5)
+            Assert.Equal("Not_Physically_Disturbed", S.Text("S_IO_DT2_11"))
+            S.Slide("In_BL5_D31", 1)
+            S.Step(5)
+            Assert.Equal("Physically_Disturbed", S.Text("S_IO_DT2_11"))
+            Assert.Equal("Switched_Off", S.Text("Out_BL5_D11"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub InputChannelStateIsReportedOnlyWhenEstablished()
+        Using S As New SimDriver()
+            S.StartPaused()
+            S.Step(25)
+            Assert.Equal("Unknown", S.Text("S_IO_DT1_11"))
+        End Using
+        Using S As New SimDriver()
+            S.Establish()
+            Assert.Equal("Switched_On", S.Text("S_IO_DT1_11"))
+            S.SetText("Out_BL7_D12", "OFF")
+            S.Step(10)
+            Assert.Equal("Switched_On", S.Text("S_IO_DT1_11"))
+            S.Step(20)
+            Assert.Equal("Switched_Off", S.Text("S_IO_DT1_11"))
+        End Using
+    End Sub
+
+End Class
