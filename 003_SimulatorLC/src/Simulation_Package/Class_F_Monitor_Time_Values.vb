@@ -10,7 +10,7 @@ Namespace Simulation_Package
 ''' </summary>
 <System.ComponentModel.ToolboxItem(False)>
 Public Class F_Monitor_Time_Values
-Inherits SMSupport.SMQueued
+Implements SMSupport.SMQueued
 
 Enum RtsF_Monitor_Time_Values_States
 RtsF_Monitor_Time_Values_States_FALLBACKMODE
@@ -966,7 +966,7 @@ Public Function DecrementInPorts() As Boolean
     Public Class TypeConverter
     Inherits SMSupport.TypeConverterBase
     End Class
-    Public Overridable Function GetQueue() As SMSupport.SMQueue
+    Public Overridable Function GetQueue() As SMSupport.SMQueue Implements SMQueued.GetQueue
         Return TheQueue
     End Function
     Protected Class F_Monitor_Time_ValuesSMQueue

@@ -6,7 +6,7 @@ Namespace Simulation_Package
 ''' </summary>
 <System.ComponentModel.ToolboxItem(False)> _
 Public Class F_Control_Local_Operation
-  Inherits SMSupport.SMQueued
+  Implements SMSupport.SMQueued
   ''' <summary>
   ''' One state variable for the parent and one for each region. A region holds its NotIn value
   ''' while it is not active.
@@ -1305,7 +1305,7 @@ Public Class F_Control_Local_Operation
   ''' SMQueueStep reaches the queue only through this method, so an override changes which queue is
   ''' dispatched.
   ''' </summary>
-  Overridable Function GetQueue() As SMSupport.SMQueue
+  Overridable Function GetQueue() As SMSupport.SMQueue Implements SMQueued.GetQueue
     Return TheQueue
   End Function
 

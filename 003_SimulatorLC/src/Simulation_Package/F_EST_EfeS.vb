@@ -15,7 +15,7 @@ Namespace Simulation_Package
 ''' current-state field, with a NotIn value for when that level is not active.
 ''' </summary>
 <System.ComponentModel.ToolboxItem(False)> Public Class F_EST_EfeS
-   Inherits SMSupport.SMQueued
+   Implements SMSupport.SMQueued
    ''' <summary>
    ''' NotIn_F_EST_EfeS is the value before the initial transition has run. RtsRunToCompletion takes
    ''' the initial transition only from this value.
@@ -118,7 +118,7 @@ Namespace Simulation_Package
    ''' Overridable so a derived class can supply its own queue. SMQueueStep dispatches through this
    ''' call, not through TheQueue directly.
    ''' </summary>
-   Public Overridable Function GetQueue() As SMSupport.SMQueue
+   Public Overridable Function GetQueue() As SMSupport.SMQueue Implements SMQueued.GetQueue
       Return TheQueue
    End Function
 

@@ -10,7 +10,7 @@ Imports TypeConverter = SMSupport.TypeConverterBase
 Namespace Simulation_Package
 <System.ComponentModel.ToolboxItem(False)> 
 Public Class F_Observe_Detection_Element
-	Inherits SMQueued
+	Implements SMQueued
 
 	Public Enum RtsF_Observe_Detection_Element_States
 		RtsF_Observe_Detection_Element_States_OCCUPIED
@@ -668,7 +668,7 @@ Public Class F_Observe_Detection_Element
 		D118in_Con_Use_Detection_Element.Mask(What)
 	End Sub
 
-	Public Overridable Function GetQueue() As SMQueue
+	Public Overridable Function GetQueue() As SMQueue Implements SMQueued.GetQueue
 		Return TheQueue
 	End Function
 

@@ -4,7 +4,7 @@ Imports SimSupport.SimPrimitives
 Imports SMSupport
 Namespace Simulation_Package
 Partial Public Class F_Observe_Failure_State
-    Inherits SMQueued
+    Implements SMQueued
 
     ''' <summary>
     ''' TTL is always 10000.0 whatever the input; only CurrentTime takes the caller's value.
@@ -411,7 +411,7 @@ Partial Public Class F_Observe_Failure_State
 
     Private TheQueue As F_Observe_Failure_StateSMQueue = New F_Observe_Failure_StateSMQueue
 
-    Public Overridable Function GetQueue() As SMQueue
+    Public Overridable Function GetQueue() As SMQueue Implements SMQueued.GetQueue
         GetQueue = TheQueue
     End Function
 

@@ -3,7 +3,7 @@ Imports SimSupport.SimPrimitives
 Imports SMSupport
 Namespace Simulation_Package
 Partial Public Class F_Observe_Failure_State
-    Inherits SMQueued
+    Implements SMQueued
 
 
 End Class

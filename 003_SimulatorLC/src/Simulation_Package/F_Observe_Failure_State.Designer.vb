@@ -7,7 +7,7 @@ Imports SimSupport.SimPrimitives
 Imports SMSupport
 Namespace Simulation_Package
 Partial Public Class F_Observe_Failure_State
-    Inherits SMQueued
+    Implements SMQueued
     ' Outer references
     Protected d61out_LC_Failure_Status As SySimFWK.OOutputPort(Of String)
     Protected d74in_LCPF_Failure_State As SySimFWK.OInputPort(Of String)

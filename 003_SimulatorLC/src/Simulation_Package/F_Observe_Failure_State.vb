@@ -8,7 +8,7 @@ Imports SMSupport
 Namespace Simulation_Package
 <System.ComponentModel.ToolboxItem(False)>
 Partial Public Class F_Observe_Failure_State
-    Inherits SMQueued
+    Implements SMQueued
 
     '
     ' RTSMonitor State information

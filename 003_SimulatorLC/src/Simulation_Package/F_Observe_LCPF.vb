@@ -366,7 +366,7 @@ Public Class F_Observe_LCPF
     ''' notification hands the framework the three Shared attribute and event handlers. SMStarted,
     ''' the ChgFlgLast values and OperatedStates are not reset here.
     ''' </summary>
-    Public Sub SMGInitialize(Optional SingleStep As Boolean = False) Implements SMQueued.SMGInitialize
+    Public Sub SMGInitialize(Optional SingleStep As Boolean = False)
         SimSetModelId("72b7a6a5-4c11-4047-95fc-1c6bb5e49aba")
         SimInitialize
         CurrentTime = New Time
@@ -384,7 +384,7 @@ Public Class F_Observe_LCPF
     ''' <summary>
     ''' Only unregisters the instance. The state fields and output ports keep their last values.
     ''' </summary>
-    Public Sub SMGTerminate() Implements SMQueued.SMGTerminate
+    Public Sub SMGTerminate()
         RtsUnregister(Me)
     End Sub
 
@@ -812,13 +812,13 @@ Public Class F_Observe_LCPF
     ''' Does nothing but record the new time and report a fixed TTL of 10000.0, whatever state is
     ''' active.
     ''' </summary>
-    Public Sub SMStep(ByVal NewCurrentTime As SMSupport.Time, ByRef TTL As SMSupport.Duration) Implements SMQueued.SMStep
+    Public Sub SMStep(ByVal NewCurrentTime As SMSupport.Time, ByRef TTL As SMSupport.Duration)
         Dim NewTTL As Duration = 10000.0
         CurrentTime = NewCurrentTime
         TTL = NewTTL
     End Sub
 
-    Public Sub SMQueueStep(ByVal CurrentTime As SMSupport.Time, ByRef TTL As SMSupport.Duration) Implements SMQueued.SMQueueStep
+    Public Sub SMQueueStep(ByVal CurrentTime As SMSupport.Time, ByRef TTL As SMSupport.Duration)
         ' First call only: runs the default entry. ChangeEventsActive is left False, so
         ' SenseTrigger refuses every trigger and the loop makes exactly two calls. The first
         ' enters the default states and returns True; the second finds OBSERVE_LCPF active and

@@ -9,7 +9,7 @@ Imports EULYNX_Profile.Data_Types
 Namespace Simulation_Package
 <ToolboxItem(False)>
 Public Class F_SCI_EfeS_Sec
-    Inherits SMQueued
+    Implements SMQueued
 
     ''' <summary>
     ''' Each NotIn value marks a level that is not active. A level holds it at start and again after
@@ -2245,7 +2245,7 @@ Public Class F_SCI_EfeS_Sec
 
     End Sub
 
-    Public Overridable Function GetQueue() As SMQueue
+    Public Overridable Function GetQueue() As SMQueue Implements SMQueued.GetQueue
 
         Return TheQueue
 

@@ -8,7 +8,7 @@ Imports EULYNX_Profile.Data_Types
 Namespace Simulation_Package
 <System.ComponentModel.ToolboxItem(False)> _
   Public Class F_SCI_LC_Receive
-  Inherits SMQueued
+  Implements SMQueued
 
 
   #Region "State Objects"
@@ -1397,7 +1397,7 @@ Namespace Simulation_Package
   ''' SMQueueStep dispatches commands through this method, so an override replaces the queue used
   ''' for them.
   ''' </summary>
-  Public Overridable Function GetQueue() As SMQueue
+  Public Overridable Function GetQueue() As SMQueue Implements SMQueued.GetQueue
     Return TheQueue
   End Function
 

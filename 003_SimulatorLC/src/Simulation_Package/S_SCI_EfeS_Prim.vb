@@ -14,7 +14,7 @@ Namespace Simulation_Package
 ''' except ACTIVE and ESTABLISHING writes its name to d50 on entry.
 ''' </summary>
 <System.ComponentModel.ToolboxItem(False)> Public Class S_SCI_EfeS_Prim
-	Inherits SMQueued
+	Implements SMQueued
 
 #Region "Queue Management"
 	Protected Class S_SCI_EfeS_PrimSMQueue
@@ -28,22 +28,22 @@ Namespace Simulation_Package
 			Dim tar As S_SCI_EfeS_Prim = Target
 			tar.Sender = Msg.GetSender
 			Select Case Msg.GetId
-				Case 20
+				Case 22
 					Dim LocalMsg As Msg_PDI_Version_Check = Msg
 					tar.RtsMsg_PDI_Version_Check(LocalMsg.Result, LocalMsg.ChecksumData, LocalMsg.PDIVersion)
-				Case 25
+				Case 27
 					Dim LocalMsg As Msg_PDI_Available = Msg
 					tar.RtsMsg_PDI_Available()
-				Case 10
+				Case 11
 					Dim LocalMsg As Msg_Start_Initialisation = Msg
 					tar.RtsMsg_Start_Initialisation()
-				Case 14
+				Case 15
 					Dim LocalMsg As Msg_Reset_PDI = Msg
 					tar.RtsMsg_Reset_PDI(LocalMsg.ReportedResetReason)
-				Case 17
+				Case 18
 					Dim LocalMsg As Msg_Initialisation_Completed = Msg
 					tar.RtsMsg_Initialisation_Completed()
-				Case 27
+				Case 29
 					Dim LocalMsg As Msg_PDI_Not_Available = Msg
 					tar.RtsMsg_PDI_Not_Available()
 			End Select
@@ -54,7 +54,7 @@ Namespace Simulation_Package
 
 	Private TheQueue As New S_SCI_EfeS_PrimSMQueue()
 
-	Public Overridable Function GetQueue() As SMQueue
+	Public Overridable Function GetQueue() As SMQueue Implements SMQueued.GetQueue
 		GetQueue = TheQueue
 	End Function
 

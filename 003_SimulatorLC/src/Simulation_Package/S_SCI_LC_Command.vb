@@ -10,7 +10,7 @@ Namespace Simulation_Package
 ''' </summary>
 <ToolboxItem(False)> _
 Public Class S_SCI_LC_Command
-Inherits SMQueued
+Implements SMQueued
     Private RtsCurrent_S_SCI_LC_Command As RtsS_SCI_LC_Command_States
     Private RtsBusy As RtsSemaphore
     ''' <summary>
@@ -543,7 +543,7 @@ Inherits SMQueued
         t3in_Cd_Local_Operation_Handover.Mask(What)
         t4in_Cd_Isolate_LC.Mask(What)
     End Sub
-    Public Overridable Function GetQueue() As SMQueue
+    Public Overridable Function GetQueue() As SMQueue Implements SMQueued.GetQueue
         Return TheQueue
     End Function
     Protected Class S_SCI_LC_CommandSMQueue

@@ -12,7 +12,7 @@ Namespace Simulation_Package
 ''' </summary>
 <ToolboxItem(False)>
 Public Class S_SCI_LC_Receive
-    Inherits SMQueued
+    Implements SMQueued
 
     ''' <summary>
     ''' NotIn is the value set by SMGInitialize, and RECEIVING_LC_REPORTS is the only state the
@@ -764,7 +764,7 @@ Public Class S_SCI_LC_Receive
 
     'Retrieve the queue
     ''' <returns>The queue</returns>
-    Public Overridable Overloads Function GetQueue() As SMQueue
+    Public Overridable Overloads Function GetQueue() As SMQueue Implements SMQueued.GetQueue
         ' The same queue instance is returned on every call, and SMQueueStep empties it each step.
         Return TheQueue
     End Function

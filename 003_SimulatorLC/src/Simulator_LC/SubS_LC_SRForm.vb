@@ -306,5 +306,21 @@ Partial Public Class SubS_LC_SRForm
     Private SimMaster As SubS_LC_SRPackage.SubS_LC_SRSimMaster
 #End Region
 
+    Public Sub New()
+        InitializeComponent()
+        TheToolTip = New ToolTip
+        ' Build, CompleteBuild, Bind and Check must stay in this order.
+        SimMaster = New SubS_LC_SRPackage.SubS_LC_SRSimMaster(Me)
+        SimMaster.Build()
+        SimMaster.CompleteBuild()
+        SimMaster.Bind()
+        SimMaster.Check()
+        ApplyStyles("SubS_LC_SR")
+    End Sub
+
+    Public Function GetTheToolTip() As ToolTip
+        Return TheToolTip
+    End Function
+
 End Class
 End Namespace

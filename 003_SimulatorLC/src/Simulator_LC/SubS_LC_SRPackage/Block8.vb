@@ -119,7 +119,7 @@ Public Class Block8
 	Implements  SySimFWK.OISimDevice
 #Region "OISimDevice"
 	<Category("SySim"), Description("Control Tooltip")> _
-	Public Property SySimTooltip As String = "Block8:F_Observe_Failure_State" Implements SySimFWK.OISimDevice.SySimTooltip
+	Public Property SySimTooltip As String = "Block8:F_Observe_Failure_State"
 	''' <summary>
 	''' Handlers marked Handles SimCore attach only when this field is assigned. No scheduler event
 	''' reaches this control before GetSimCore has run once.

@@ -153,7 +153,7 @@ Public Class Block9
 	Implements  SySimFWK.OISimDevice
 #Region "OISimDevice"
 	<Category("SySim"), Description("Control Tooltip")> _
-	Public Property SySimTooltip As String = "Block9:F_Observe_LCPF" Implements SySimFWK.OISimDevice.SySimTooltip
+	Public Property SySimTooltip As String = "Block9:F_Observe_LCPF"
 	''' <summary>
 	''' Handlers marked Handles SimCore attach only when this field is assigned. No scheduler event
 	''' reaches this control before GetSimCore has run once.

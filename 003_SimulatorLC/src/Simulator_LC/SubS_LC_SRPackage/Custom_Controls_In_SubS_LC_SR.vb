@@ -37,7 +37,7 @@ Public Class D3in_Con_PDI_Version
         End Set
     End Property
 
-    Public Overridable Function GetSimCore() As OSimDeviceCore
+    Public Overridable Function GetSimCore() As OSimDeviceCore Implements OISimDevice.GetSimCore
         ' The core is created lazily. Repeated calls return the first core, and the reflection
         ' pass runs once per control.
         If SimCore Is Nothing Then
@@ -159,7 +159,7 @@ Public Class D4in_Con_Checksum_Data
     ''' This uses the same lazy creation and base-class SimCore propagation as
     ''' D3in_Con_PDI_Version.GetSimCore.
     ''' </summary>
-    Public Overridable Function GetSimCore() As OSimDeviceCore
+    Public Overridable Function GetSimCore() As OSimDeviceCore Implements OISimDevice.GetSimCore
         If SimCore Is Nothing Then
             Me.SimCore = New D4in_Con_Checksum_Data_InputIntegerBox_In_SubS_LC_SR("SubS_LC_SR.D4in_Con_Checksum_Data", Me)
             Dim t As Type = Me.GetType
@@ -256,7 +256,7 @@ Public Class D65in_Con_Use_Pre_Activation
     ''' <summary>
     ''' This uses the same lazy creation and SimCore propagation as the other controls in this file.
     ''' </summary>
-    Public Overridable Function GetSimCore() As OSimDeviceCore
+    Public Overridable Function GetSimCore() As OSimDeviceCore Implements OISimDevice.GetSimCore
         If SimCore Is Nothing Then
             Me.SimCore = New D65in_Con_Use_Pre_Activation_BoolSlider_In_SubS_LC_SR("SubS_LC_SR.D65in_Con_Use_Pre_Activation", Me)
             Dim t As Type = Me.GetType
@@ -351,7 +351,7 @@ Public Class D67in_Con_Use_Isolation
     ''' <summary>
     ''' This uses the same lazy creation and SimCore propagation as the other controls in this file.
     ''' </summary>
-    Public Overridable Function GetSimCore() As OSimDeviceCore
+    Public Overridable Function GetSimCore() As OSimDeviceCore Implements OISimDevice.GetSimCore
         If SimCore Is Nothing Then
             Me.SimCore = New D67in_Con_Use_Isolation_BoolSlider_In_SubS_LC_SR("SubS_LC_SR.D67in_Con_Use_Isolation", Me)
             Dim t As Type = Me.GetType

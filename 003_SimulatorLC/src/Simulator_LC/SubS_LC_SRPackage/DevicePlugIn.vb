@@ -5,7 +5,7 @@ Imports EULYNX_Profile.Controls
 Namespace Simulator_LC.SubS_LC_SRPackage
     ''' <summary>
     ''' Toolbox pulse button whose simulation core sends a PulsedOut pulse to the
-    ''' T21in_Content_Telegram_Error port of every core named SubS_LC_SR.S_SCI.
+    ''' T21in_Formal_Telegram_Error port of every core named SubS_LC_SR.S_SCI.
     ''' </summary>
     <ToolboxItem(True)>
     Public Class In_S_SCI_T21
@@ -71,7 +71,7 @@ Namespace Simulator_LC.SubS_LC_SRPackage
             ' Links to every core with this name. If no core has the name, no link is made. Link
             ' errors are collected in ErrList rather than stopping the loop.
             For Each CmpInst In GetSimMaster.GetAllSimCoreNamed("SubS_LC_SR.S_SCI")
-                BindPort(CmpInst, "outp", "T21in_Content_Telegram_Error", ErrList)
+                BindPort(CmpInst, "outp", "T21in_Formal_Telegram_Error", ErrList)
             Next
         End Sub
 

@@ -45,7 +45,7 @@ Public Class D2in_Con_tmax_PDI_Connection
 	Implements  SySimFWK.OISimDevice
 #Region "OISimDevice"
 	<Category("SySim"), Description("Control Tooltip")> _
-	Public Property SySimTooltip As String = "D2in_Con_tmax_PDI_Connection:InputIntegerBox" Implements SySimFWK.OISimDevice.SySimTooltip
+	Public Property SySimTooltip As String = "D2in_Con_tmax_PDI_Connection:InputIntegerBox"
 	Protected WithEvents SimCore As SySimFWK.OSimDeviceCore
 	Public Overridable Function GetSimCore() As SySimFWK.OSimDeviceCore Implements SySimFWK.OISimDevice.GetSimCore
 		If SimCore Is Nothing Then

@@ -130,7 +130,7 @@ Namespace Simulator_LC.SubS_LC_SRPackage
         End Sub
 
         Private _SySimTooltip As String = "Block1:F_Control_Local_Operation"
-        <System.ComponentModel.Category("SySim"), System.ComponentModel.Description("Control Tooltip")> Public Property SySimTooltip As String Implements OISimDevice.SySimTooltip
+        <System.ComponentModel.Category("SySim"), System.ComponentModel.Description("Control Tooltip")> Public Property SySimTooltip As String
             Get
                 Return _SySimTooltip
             End Get

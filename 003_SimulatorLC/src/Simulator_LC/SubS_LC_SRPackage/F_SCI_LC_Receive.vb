@@ -165,7 +165,7 @@ Namespace Simulator_LC.SubS_LC_SRPackage
         End Sub
 
         Private _SySimTooltip As String = "Block2:F_SCI_LC_Receive"
-        <System.ComponentModel.Category("SySim"), System.ComponentModel.Description("Control Tooltip")> Public Property SySimTooltip As String Implements OISimDevice.SySimTooltip
+        <System.ComponentModel.Category("SySim"), System.ComponentModel.Description("Control Tooltip")> Public Property SySimTooltip As String
             Get
                 Return _SySimTooltip
             End Get

@@ -86,7 +86,7 @@ Namespace Simulator_LC.SubS_LC_SRPackage
         ''' Gets/Sets the SySimToolTip property on the Control
         ''' </summary>
         <System.ComponentModel.Description("Control Tooltip"), System.ComponentModel.Category("SySim")>
-        Public Property SySimTooltip As String Implements OISimDevice.SySimTooltip
+        Public Property SySimTooltip As String
             Get
                 Return _SySimTooltip
             End Get
