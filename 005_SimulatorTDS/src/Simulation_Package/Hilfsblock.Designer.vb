@@ -7,7 +7,7 @@ Imports SimSupport.SimPrimitives
 Namespace Simulation_Package
 <System.ComponentModel.ToolboxItem(False)> _
 Partial Public Class Hilfsblock
-    Inherits SMQueued
+    Implements SMQueued
 
     Public Enum RtsHilfsblock_States
         RtsHilfsblock_States_Atomic_State = 0
@@ -354,7 +354,7 @@ Partial Public Class Hilfsblock
         HilfMDM_Triggered_Reset.Mask(What)
         HilfStatus_Update_Completed.Mask(What)
     End Sub
-    Public Overridable Function GetQueue() As SMQueue
+    Public Overridable Function GetQueue() As SMQueue Implements SMQueued.GetQueue
         Return TheQueue
     End Function
     Private TheQueue As HilfsblockSMQueue = New HilfsblockSMQueue
