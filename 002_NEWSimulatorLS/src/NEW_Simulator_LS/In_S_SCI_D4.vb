@@ -39,6 +39,7 @@ Public Class In_S_SCI_D4
 
 End Class
 
+#If False Then ' Repeat of the core in SubS_LS_SRPackage/In_EST_Device.vb, which binds S_SCI_Gen; kept out of the build.
 Public Class In_S_SCI_D4_InputIntegerBox_In_SubS_LS_SR
     Inherits OSimDeviceCore
 
@@ -73,5 +74,6 @@ Public Class In_S_SCI_D4_InputIntegerBox_In_SubS_LS_SR
     End Class
 
 End Class
+#End If
 End Namespace
 End Namespace 'do not change - Namespace

@@ -4,7 +4,7 @@ Namespace Simulation_Package
 ''' Event type with no data fields, so equality, copy and assignment have nothing to transfer.
 ''' </summary>
 <Serializable()> Public Class EST_SCI_GEN
-    Implements SySimFWK.IFlowSpecification
+    Implements SySimFWK.IFlowSpecification, SySimFWK.ICopyable, SySimFWK.ITextable
 
     ''' <summary>
     ''' Defined through = so both operators stay consistent; always False here.
@@ -71,7 +71,7 @@ End Class
 ''' Same empty-event contract as EST_SCI_GEN.
 ''' </summary>
 <Serializable()> Public Class EST_SMI_GEN
-    Implements SySimFWK.IFlowSpecification
+    Implements SySimFWK.IFlowSpecification, SySimFWK.ICopyable, SySimFWK.ITextable
 
     Public Shared Operator <>(B As EST_SMI_GEN, A As EST_SMI_GEN) As Boolean
         Return Not (A = B)

@@ -750,7 +750,7 @@ Public Class F_Control_Luminosity
 
     End Sub
 
-    Sub SMQueueStep(ByVal CurrentTime As SMSupport.Time, ByRef TTL As SMSupport.Duration) Implements SMSupport.SMQueued.SMQueueStep
+    Sub SMQueueStep(ByVal CurrentTime As SMSupport.Time, ByRef TTL As SMSupport.Duration)
         If Not SMStarted Then
             Dim RetVal As Boolean
             RetVal = True
@@ -1204,7 +1204,7 @@ Public Class F_Control_Luminosity
     End Sub
 
 
-    Public Overridable Function GetQueue() As SMSupport.SMQueue
+    Public Overridable Function GetQueue() As SMSupport.SMQueue Implements SMSupport.SMQueued.GetQueue
         Return TheQueue
     End Function
 

@@ -14,7 +14,7 @@ Namespace Simulation_Package
 ''' evaluated in RunChangeEvents once per step.
 ''' </summary>
 <ToolboxItem(False)> Public Class F_Control_Signal_Aspect
-    Inherits SMQueued
+    Implements SMQueued
 
     Public Enum RtsF_Control_Signal_AspectCONTROLLING_SIGNAL_ASPECT_States
         RtsF_Control_Signal_AspectCONTROLLING_SIGNAL_ASPECT_States_SIGNAL_ASPECT_2
@@ -1507,7 +1507,7 @@ Namespace Simulation_Package
     ''' One queue per instance.
     ''' </summary>
     Dim TheQueue As New F_Control_Signal_AspectSMQueue
-    Public Overridable Function GetQueue() As SMQueue
+    Public Overridable Function GetQueue() As SMQueue Implements SMSupport.SMQueued.GetQueue
         Return TheQueue
     End Function
     Private WithEvents SimCore As OSimDeviceCore

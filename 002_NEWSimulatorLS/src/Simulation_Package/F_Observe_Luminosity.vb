@@ -6,7 +6,7 @@ Namespace Simulation_Package
 ''' </summary>
 <System.ComponentModel.ToolBoxItem(False)> _
 Public Class F_Observe_Luminosity
-	Inherits SMSupport.SMQueued
+	Implements SMSupport.SMQueued
 
 #Region "State variables"
 
@@ -900,7 +900,7 @@ Public Class F_Observe_Luminosity
 
 	End Class
 
-	Public Overridable Function GetQueue() As SMSupport.SMQueue
+	Public Overridable Function GetQueue() As SMSupport.SMQueue Implements SMSupport.SMQueued.GetQueue
 
 		Return TheQueue
     End Function

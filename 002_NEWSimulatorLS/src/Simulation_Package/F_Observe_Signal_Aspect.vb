@@ -13,7 +13,7 @@ Namespace Simulation_Package
 ''' and by the darkness transitions.
 ''' </summary>
 <ToolboxItem(False)> Public Class F_Observe_Signal_Aspect
-    Inherits SMQueued
+    Implements SMQueued
 #Region "State Declarations"
     Public Enum RtsF_Observe_Signal_Aspect_States
         RtsF_Observe_Signal_Aspect_States_NATIONAL_ASPECT
@@ -1672,7 +1672,7 @@ Namespace Simulation_Package
     ''' DispatchAllExisting in SMQueueStep goes through GetQueue, so an override changes which queue
     ''' is drained.
     ''' </summary>
-    Public Overridable Function GetQueue() As SMQueue
+    Public Overridable Function GetQueue() As SMQueue Implements SMSupport.SMQueued.GetQueue
         Return TheQueue
     End Function
     Public Class TypeConverter

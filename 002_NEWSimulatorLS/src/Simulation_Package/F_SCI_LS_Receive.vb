@@ -7,7 +7,7 @@ Imports SMSupport
 Namespace Simulation_Package
 <System.ComponentModel.ToolboxItem(False)>
 Public Class F_SCI_LS_Receive
-	Inherits SMSupport.SMQueued
+	Implements SMSupport.SMQueued
 
 #Region " Declarations and enums for variables, operations and state machine(s)."
 
@@ -1208,7 +1208,7 @@ Public Class F_SCI_LS_Receive
 
 #Region " State Machine Queue "
 
-	Public Overridable Function GetQueue() As SMSupport.SMQueue
+	Public Overridable Function GetQueue() As SMSupport.SMQueue Implements SMSupport.SMQueued.GetQueue
 		Return TheQueue
 	End Function
 

@@ -11,7 +11,7 @@ Namespace Simulation_Package
 ''' message and by rising edges of conditions on the four input ports.
 ''' </summary>
 <System.ComponentModel.ToolboxItem(False)> Public Class F_SCI_LS_Report
-    Inherits SMSupport.SMQueued
+    Implements SMSupport.SMQueued
     '--------- BEGIN RTS INTERNAL DESCRIPTION -----------
     'RtsF_SCI_LS_ReportREPORTING_LUMINOSITY_States
     '                       SENDING_LUMINOSITY_REPORTS
@@ -1243,7 +1243,7 @@ Namespace Simulation_Package
         d21in_Observed_Luminosity.Mask(What)
         d50in_PDI_Connection_State.Mask(What)
     End Sub
-    Public Overridable Function GetQueue() As SMQueue
+    Public Overridable Function GetQueue() As SMQueue Implements SMSupport.SMQueued.GetQueue
         Return TheQueue
     End Function
 

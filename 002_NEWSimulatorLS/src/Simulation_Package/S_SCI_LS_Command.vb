@@ -12,7 +12,7 @@ Imports Simulation_Package.EULYNX_Profile.Data_Types
 Namespace Simulation_Package
 <ToolboxItem(False)> _
 Public Class S_SCI_LS_Command
-    Inherits SMSupport.SMQueued
+    Implements SMSupport.SMQueued
 
 
 #Region "Public States Definition"
@@ -485,7 +485,7 @@ Public Class S_SCI_LS_Command
             Id = Msg.GetId
         End Sub
     End Class
-    Public Overridable Function GetQueue() As SMSupport.SMQueue
+    Public Overridable Function GetQueue() As SMSupport.SMQueue Implements SMSupport.SMQueued.GetQueue
         Return TheQueue
     End Function
 

@@ -9,7 +9,7 @@ Namespace Simulation_Package
 ''' </summary>
 <System.ComponentModel.ToolboxItem(False)> _
 Public Class S_SCI_LS_Receive
-	inherits SMQueued
+	Implements SMQueued
 		
 		Dim RtsCurrent_S_SCI_LS_Receive As RtsS_SCI_LS_Receive_States
 		Dim RtsBusy As Global.SMSupport.RtsSemaphore
@@ -430,7 +430,7 @@ Public Class S_SCI_LS_Receive
 			
 		End Sub
 		
-		Public Overridable Function GetQueue() As SMQueue
+		Public Overridable Function GetQueue() As SMQueue Implements SMSupport.SMQueued.GetQueue
 			Return TheQueue
 		End Function
 		

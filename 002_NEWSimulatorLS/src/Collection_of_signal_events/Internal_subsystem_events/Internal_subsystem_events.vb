@@ -24,7 +24,7 @@ Inherits SMEventMessage
 
     Public Sub New()
         ' Builds the message with no sender and only the fixed Id.
-        MyBase.New(Msg_Status_Report_Completed_Prim.Id)
+        MyBase.New(Msg_Status_Report_Completed_Prim.Id, Nothing)
     End Sub
 
     Public Overrides Function GetStudioId() As String ' Returns the Studio Object Id
@@ -83,7 +83,7 @@ Inherits SMEventMessage
     Public Const Id As Integer = 91
 
     Public Sub New()
-        MyBase.New(Msg_Status_Report_Completed_Sec.Id)
+        MyBase.New(Msg_Status_Report_Completed_Sec.Id, Nothing)
     End Sub
 
     Public Overrides Function GetStudioId() As String ' Returns the Studio Object Id
@@ -133,7 +133,7 @@ Inherits SMEventMessage
     Public Const Id As Integer = 92
 
     Public Sub New()
-        MyBase.New(NotReady_For_PDI_Connection.Id)
+        MyBase.New(NotReady_For_PDI_Connection.Id, Nothing)
     End Sub
 
     Public Overrides Function GetStudioId() As String ' Returns the Studio Object Id
@@ -180,7 +180,7 @@ Inherits SMEventMessage
     Public Const Id As Integer = 93
 
     Public Sub New()
-        MyBase.New(PDI_Connection_Closed.Id)
+        MyBase.New(PDI_Connection_Closed.Id, Nothing)
     End Sub
 
     Public Overrides Function GetStudioId() As String ' Returns the Studio Object Id
@@ -227,7 +227,7 @@ Inherits SMEventMessage
     Public Const Id As Integer = 94
 
     Public Sub New()
-        MyBase.New(PDI_Connection_Established.Id)
+        MyBase.New(PDI_Connection_Established.Id, Nothing)
     End Sub
 
     Public Overrides Function GetStudioId() As String ' Returns the Studio Object Id
@@ -274,7 +274,7 @@ Inherits SMEventMessage
     Public Const Id As Integer = 95
 
     Public Sub New()
-        MyBase.New(PDI_Connection_Started.Id)
+        MyBase.New(PDI_Connection_Started.Id, Nothing)
     End Sub
 
     Public Overrides Function GetStudioId() As String ' Returns the Studio Object Id
@@ -322,7 +322,7 @@ Inherits SMEventMessage
     Public Const Id As Integer = 96
 
     Public Sub New()
-        MyBase.New(PDI_Released_For_Maintenance.Id)
+        MyBase.New(PDI_Released_For_Maintenance.Id, Nothing)
     End Sub
 
     Public Overrides Function GetStudioId() As String ' Returns the Studio Object Id
@@ -370,7 +370,7 @@ Inherits SMEventMessage
     Public Const Id As Integer = 97
 
     Public Sub New()
-        MyBase.New(Prim_Status_Report_Completed.Id)
+        MyBase.New(Prim_Status_Report_Completed.Id, Nothing)
     End Sub
 
     Public Overrides Function GetStudioId() As String ' Returns the Studio Object Id
@@ -416,7 +416,7 @@ Inherits SMEventMessage
     Public Const Id As Integer = 98
 
     Public Sub New()
-        MyBase.New(Protocol_Error.Id)
+        MyBase.New(Protocol_Error.Id, Nothing)
     End Sub
 
     Public Overrides Function GetStudioId() As String ' Returns the Studio Object Id
@@ -467,7 +467,7 @@ Inherits SMEventMessage
     Public Const Id As Integer = 99
 
     Public Sub New()
-        MyBase.New(Ready_For_PDI_Connection.Id)
+        MyBase.New(Ready_For_PDI_Connection.Id, Nothing)
     End Sub
 
     Public Overrides Function GetStudioId() As String ' Returns the Studio Object Id
@@ -513,7 +513,7 @@ Inherits SMEventMessage
     Public Const Id As Integer = 100
 
     Public Sub New()
-        MyBase.New(Reboot_Required.Id)
+        MyBase.New(Reboot_Required.Id, Nothing)
     End Sub
 
     Public Overrides Function GetStudioId() As String ' Returns the Studio Object Id
@@ -559,7 +559,7 @@ Inherits SMEventMessage
     Public Const Id As Integer = 101
 
     Public Sub New()
-        MyBase.New(Release_for_maintenance.Id)
+        MyBase.New(Release_for_maintenance.Id, Nothing)
     End Sub
 
     Public Overrides Function GetStudioId() As String ' Returns the Studio Object Id
@@ -608,7 +608,7 @@ Inherits SMEventMessage
     Public Const Id As Integer = 102
 
     Public Sub New()
-        MyBase.New(SCP_connection_established.Id)
+        MyBase.New(SCP_connection_established.Id, Nothing)
     End Sub
 
     Public Overrides Function GetStudioId() As String ' Returns the Studio Object Id
@@ -659,7 +659,7 @@ Inherits SMEventMessage
     Public Const Id As Integer = 103
 
     Public Sub New()
-        MyBase.New(Sec_Status_Report_Completed.Id)
+        MyBase.New(Sec_Status_Report_Completed.Id, Nothing)
     End Sub
 
     Public Overrides Function GetStudioId() As String ' Returns the Studio Object Id
@@ -705,7 +705,7 @@ Inherits SMEventMessage
     Public Const Id As Integer = 104
 
     Public Sub New()
-        MyBase.New(Start_Prim_Status_Report.Id)
+        MyBase.New(Start_Prim_Status_Report.Id, Nothing)
     End Sub
 
     Public Overrides Function GetStudioId() As String ' Returns the Studio Object Id
@@ -751,7 +751,7 @@ Inherits SMEventMessage
     Public Const Id As Integer = 105
 
     Public Sub New()
-        MyBase.New(Start_Status_Report.Id)
+        MyBase.New(Start_Status_Report.Id, Nothing)
     End Sub
 
     Public Overrides Function GetStudioId() As String ' Returns the Studio Object Id
@@ -798,7 +798,7 @@ Inherits SMEventMessage
     Public Const Id As Integer = 106
 
     Public Sub New()
-        MyBase.New(Status_Report_Completed.Id)
+        MyBase.New(Status_Report_Completed.Id, Nothing)
     End Sub
 
     Public Overrides Function GetStudioId() As String ' Returns the Studio Object Id

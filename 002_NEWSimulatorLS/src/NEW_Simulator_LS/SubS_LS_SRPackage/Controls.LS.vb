@@ -52,6 +52,7 @@ Public Class T49in_Enable_Or_Connect_PDI_EfeS
 
 End Class
 
+#If False Then ' Repeat of the core in SubS_LS_SR.2.vb, which binds S_SCI_Gen; kept out of the build.
 <System.ComponentModel.Description(".")>
 Public Class T49in_Enable_Or_Connect_PDI_EfeS_PulseButton_In_SubS_LS_SR
     Inherits SySimFWK.OSimDeviceCore
@@ -88,4 +89,5 @@ Public Class T49in_Enable_Or_Connect_PDI_EfeS_PulseButton_In_SubS_LS_SR
     End Class
 
 End Class
+#End If
 End Namespace

@@ -21,7 +21,7 @@ Public Class Help1 : Inherits Hilfsblock : Implements OISimDevice
 
     <Category("SySim")>
     <Description("Control Tooltip")>
-    Public Property SySimTooltip As String Implements OISimDevice.SySimTooltip
+    Public Property SySimTooltip As String
 
     Public Overridable Function GetSimCore() As OSimDeviceCore Implements OISimDevice.GetSimCore
         ' The core is built once; later calls return the same instance and skip the port lookups.

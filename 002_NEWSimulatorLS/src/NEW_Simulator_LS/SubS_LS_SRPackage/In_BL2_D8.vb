@@ -71,7 +71,7 @@ Public Class In_BL2_D8 : Inherits BoolSlider.BoolSlider : Implements OISimDevice
 
 	<Category("SySim")>
 	<Description("Control Tooltip")>
-	Public Property SySimTooltip As String Implements OISimDevice.SySimTooltip
+	Public Property SySimTooltip As String
 
 	Public Overridable Function GetSimCore() As OSimDeviceCore Implements OISimDevice.GetSimCore
 		' Built once; the outp lookup below must use the port name given in the core constructor.

@@ -39,7 +39,7 @@ Namespace NEW_Simulator_LS.SubS_LS_SRPackage
       Dim _SySimTooltip As String = "In_BL3_D7:BoolSlider"
 
       <Category("SySim"), Description("Control Tooltip")>
-      Public Property SySimTooltip As String Implements OISimDevice.SySimTooltip
+      Public Property SySimTooltip As String
          Set(ByVal value As String)
             _SySimTooltip = value
          End Set

@@ -22,7 +22,7 @@ Namespace NEW_Simulator_LS.SubS_LS_SRPackage
 
     Private _SySimTooltip As String = "Out_BL1_T12:PulseIndicator"                 'Valore non salvato da designer
     <ComponentModel.Category("SySim"), ComponentModel.Description("Control Tooltip")>
-    Public Property SySimTooltip As String Implements OISimDevice.SySimTooltip
+    Public Property SySimTooltip As String
         Get
             Return _SySimTooltip
         End Get

@@ -15,7 +15,7 @@ Namespace NEW_Simulator_LS.SubS_LS_SRPackage
 
     Private _SySimTooltip As String = "Out_BL2_D13:LedBulb"                 'Value not saved by Designer
     <ComponentModel.Category("SySim"), ComponentModel.Description("Control Tooltip")>
-    Public Property SySimTooltip As String Implements OISimDevice.SySimTooltip
+    Public Property SySimTooltip As String
         Get
             Return _SySimTooltip
         End Get

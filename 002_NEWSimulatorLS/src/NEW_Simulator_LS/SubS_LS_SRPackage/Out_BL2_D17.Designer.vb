@@ -15,7 +15,7 @@ Partial Public Class Out_BL2_D17
 #End Region
 #Region "Properties"
   <CategoryAttribute("SySim"), DescriptionAttribute("Control Tooltip")>
-  Public Property SySimTooltip As String Implements OISimDevice.SySimTooltip
+  Public Property SySimTooltip As String
     Get
       Return _SySimTooltip
     End Get

@@ -16,7 +16,7 @@ Partial Public Class Out_BL4_DT7_1
 #Region "Properties"
   Protected WithEvents SimCore As SySimFWK.OSimDeviceCore
   <CategoryAttribute("SySim"), DescriptionAttribute("Control Tooltip")>
-  Public Property SySimTooltip As String Implements OISimDevice.SySimTooltip
+  Public Property SySimTooltip As String
     Get
       Return _SySimTooltip
     End Get

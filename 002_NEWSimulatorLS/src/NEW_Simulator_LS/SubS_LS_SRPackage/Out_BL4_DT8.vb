@@ -18,7 +18,7 @@ Namespace NEW_Simulator_LS.SubS_LS_SRPackage
     ''' The Category and Description attributes place this property in the "SySim" group of the
     ''' designer property grid.
     ''' </summary>
-    <System.ComponentModel.Category("SySim"), System.ComponentModel.Description("Control Tooltip")> Property SySimTooltip() As String Implements SySimFwk.OISimDevice.SySimTooltip
+    <System.ComponentModel.Category("SySim"), System.ComponentModel.Description("Control Tooltip")> Property SySimTooltip() As String
         Get
             Return _SySimTooltip
         End Get
@@ -115,7 +115,7 @@ End Class
     Protected WithEvents SimCore As SySimFwk.OSimDeviceCore
 
     Private _SySimTooltip As String = "Out_BL4_T7:PulseIndicator"
-    <System.ComponentModel.Category("SySim"), System.ComponentModel.Description("Control Tooltip")> Property SySimTooltip() As String Implements SySimFwk.OISimDevice.SySimTooltip
+    <System.ComponentModel.Category("SySim"), System.ComponentModel.Description("Control Tooltip")> Property SySimTooltip() As String
         Get
             Return _SySimTooltip
         End Get
@@ -225,7 +225,7 @@ End Class
     Protected WithEvents SimCore As SySimFwk.OSimDeviceCore
 
     Private _SySimTooltip As String = "Out_BL4_T8:PulseIndicator"
-    <System.ComponentModel.Category("SySim"), System.ComponentModel.Description("Control Tooltip")> Property SySimTooltip() As String Implements SySimFwk.OISimDevice.SySimTooltip
+    <System.ComponentModel.Category("SySim"), System.ComponentModel.Description("Control Tooltip")> Property SySimTooltip() As String
         Get
             Return _SySimTooltip
         End Get
@@ -331,7 +331,7 @@ End Class
     Protected WithEvents SimCore As SySimFwk.OSimDeviceCore
 
     Private _SySimTooltip As String = "Out_EST_D18:OutputTextBox"
-    <System.ComponentModel.Category("SySim"), System.ComponentModel.Description("Control Tooltip")> Property SySimTooltip() As String Implements SySimFwk.OISimDevice.SySimTooltip
+    <System.ComponentModel.Category("SySim"), System.ComponentModel.Description("Control Tooltip")> Property SySimTooltip() As String
         Get
             Return _SySimTooltip
         End Get
@@ -414,7 +414,7 @@ End Class
     Protected WithEvents SimCore As SySimFwk.OSimDeviceCore
 
     Private _SySimTooltip As String = "Out_S_SCI_D50:OutputTextBox"
-    <System.ComponentModel.Category("SySim"), System.ComponentModel.Description("Control Tooltip")> Property SySimTooltip() As String Implements SySimFwk.OISimDevice.SySimTooltip
+    <System.ComponentModel.Category("SySim"), System.ComponentModel.Description("Control Tooltip")> Property SySimTooltip() As String
         Get
             Return _SySimTooltip
         End Get
@@ -494,7 +494,7 @@ End Class
     Protected WithEvents SimCore As SySimFwk.OSimDeviceCore
 
     Private _SySimTooltip As String = "Out_S_SCI_DT1_1:OutputTextBox"
-    <System.ComponentModel.Category("SySim"), System.ComponentModel.Description("Control Tooltip")> Property SySimTooltip() As String Implements SySimFwk.OISimDevice.SySimTooltip
+    <System.ComponentModel.Category("SySim"), System.ComponentModel.Description("Control Tooltip")> Property SySimTooltip() As String
         Get
             Return _SySimTooltip
         End Get
@@ -570,7 +570,7 @@ End Class
     Implements SySimFwk.OISimDevice
 
     Private _SySimTooltip As String = "Out_S_SCI_DT1_2:LedBulb"
-    <System.ComponentModel.Category("SySim"), System.ComponentModel.Description("Control Tooltip")> Property SySimTooltip() As String Implements SySimFwk.OISimDevice.SySimTooltip
+    <System.ComponentModel.Category("SySim"), System.ComponentModel.Description("Control Tooltip")> Property SySimTooltip() As String
         Get
             Return _SySimTooltip
         End Get
@@ -652,7 +652,7 @@ End Class
     Protected WithEvents SimCore As SySimFwk.OSimDeviceCore
 
     Private _SySimTooltip As String = "Out_S_SCI_DT2:OutputTextBox"
-    <System.ComponentModel.Category("SySim"), System.ComponentModel.Description("Control Tooltip")> Property SySimTooltip() As String Implements SySimFwk.OISimDevice.SySimTooltip
+    <System.ComponentModel.Category("SySim"), System.ComponentModel.Description("Control Tooltip")> Property SySimTooltip() As String
         Get
             Return _SySimTooltip
         End Get

@@ -56,6 +56,7 @@ Namespace NEW_Simulator_LS.SubS_LS_SRPackage
     End Class
 
 
+#If False Then ' Repeat of the core in t23in_Signal_Aspect_PulseButton_In_SubS_LS_SR.vb, which binds the real port; kept out of the build.
     Public Class t23in_Signal_Aspect_PulseButton_In_SubS_LS_SR
         Inherits OSimDeviceCore
 
@@ -98,6 +99,7 @@ Namespace NEW_Simulator_LS.SubS_LS_SRPackage
         End Sub
 
     End Class
+#End If
 
     <ToolboxItem(True)>
     Public Class t25in_Luminosity
