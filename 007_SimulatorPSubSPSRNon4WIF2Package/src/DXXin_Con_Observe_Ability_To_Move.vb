@@ -6,10 +6,10 @@ Public Class DXXin_Con_Observe_Ability_To_Move
     Implements SySimFWK.OISimDevice
     Protected WithEvents SimCore As SySimFWK.OSimDeviceCore
     Private LastScanTime As TimeSpan
-    <Category("SySim"), Description("Control Tooltip")> Public Property SySimTooltip As String = "DXXin_Con_Observe_Ability_To_Move:BoolSlider" Implements SySimFWK.OISimDevice.SySimTooltip
+    <Category("SySim"), Description("Control Tooltip")> Public Property SySimTooltip As String = "DXXin_Con_Observe_Ability_To_Move:BoolSlider"
 
 
-    Public Overridable Function GetSimCore() As OSimDeviceCore
+    Public Overridable Function GetSimCore() As OSimDeviceCore Implements OISimDevice.GetSimCore
 
         If SimCore Is Nothing Then
             ' Other cores find this one by this name.

@@ -13,7 +13,7 @@ Public Class F_EST_Gen
  Inherits Simulation_Package.F_EST_EfeS
     Implements SySimFWK.OISimDevice
 
-    <System.ComponentModel.Category("SySim"), System.ComponentModel.Description("Control Tooltip")> Public Property SySimTooltip As String = "F_EST_Gen:F_EST_EfeS" Implements SySimFWK.OISimDevice.SySimTooltip
+    <System.ComponentModel.Category("SySim"), System.ComponentModel.Description("Control Tooltip")> Public Property SySimTooltip As String = "F_EST_Gen:F_EST_EfeS"
 
 
     Protected WithEvents SimCore As OSimDeviceCore
@@ -21,7 +21,7 @@ Public Class F_EST_Gen
     ''' <summary>
     ''' The core is built once, on the first call; later calls return the same core.
     ''' </summary>
-    Public Overridable Function GetSimCore() As OSimDeviceCore
+    Public Overridable Function GetSimCore() As OSimDeviceCore Implements OISimDevice.GetSimCore
         If SimCore Is Nothing Then
             ' Bind elsewhere finds this core by this exact name.
             SimCore = New F_EST_Gen_F_EST_EfeS_In_SubS_P_SR_Non_4W_IF_2("SubS_P_SR_Non_4W_IF_2.F_EST_Gen", Me)

@@ -20,7 +20,7 @@ Partial Public Class In_Bl3_d10_PM1n
 
     <System.ComponentModel.Category("SySim")>
     <System.ComponentModel.Description("Control Tooltip")>
-    Property SySimTooltip() As String Implements SySimFWK.OISimDevice.SySimTooltip
+    Property SySimTooltip() As String
         Get
             Return _SySimTooltip
         End Get
@@ -122,7 +122,7 @@ Partial Public Class In_Bl3_d10_PM2
 
     <System.ComponentModel.Category("SySim")>
     <System.ComponentModel.Description("Control Tooltip")>
-    Property SySimTooltip() As String Implements SySimFWK.OISimDevice.SySimTooltip
+    Property SySimTooltip() As String
         Get
             Return _SySimTooltip
         End Get
@@ -206,7 +206,7 @@ Partial Public Class In_Bl3_d10_PM2n
 
     <System.ComponentModel.Category("SySim")>
     <System.ComponentModel.Description("Control Tooltip")>
-    Property SySimTooltip() As String Implements SySimFWK.OISimDevice.SySimTooltip
+    Property SySimTooltip() As String
         Get
             Return _SySimTooltip
         End Get
@@ -283,7 +283,7 @@ Partial Public Class In_Bl3_d14
 
     <System.ComponentModel.Category("SySim")>
     <System.ComponentModel.Description("Control Tooltip")>
-    Property SySimTooltip() As String Implements SySimFWK.OISimDevice.SySimTooltip
+    Property SySimTooltip() As String
         Get
             Return _SySimTooltip
         End Get
@@ -361,7 +361,7 @@ Partial Public Class In_BL5_d18
 
     <System.ComponentModel.Category("SySim")>
     <System.ComponentModel.Description("Control Tooltip")>
-    Property SySimTooltip() As String Implements SySimFWK.OISimDevice.SySimTooltip
+    Property SySimTooltip() As String
         Get
             Return _SySimTooltip
         End Get
@@ -436,7 +436,7 @@ Partial Public Class In_Bl5_d19_PM1
 
     <System.ComponentModel.Category("SySim")>
     <System.ComponentModel.Description("Control Tooltip")>
-    Property SySimTooltip() As String Implements SySimFWK.OISimDevice.SySimTooltip
+    Property SySimTooltip() As String
         Get
             Return _SySimTooltip
         End Get
@@ -509,7 +509,7 @@ Partial Public Class In_Bl5_d19_PM1n
 
     <System.ComponentModel.Category("SySim")>
     <System.ComponentModel.Description("Control Tooltip")>
-    Property SySimTooltip() As String Implements SySimFWK.OISimDevice.SySimTooltip
+    Property SySimTooltip() As String
         Get
             Return _SySimTooltip
         End Get

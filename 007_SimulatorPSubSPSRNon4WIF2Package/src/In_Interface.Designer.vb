@@ -37,7 +37,7 @@ Public Class In_S_SCI_T45
 
     <System.ComponentModel.Category("SySim")> _
     <System.ComponentModel.Description("Control Tooltip")> _
-    Public Property SySimTooltip As String Implements SySimFWK.OISimDevice.SySimTooltip
+    Public Property SySimTooltip As String
         Get
             Return _SySimTooltip
         End Get
@@ -106,7 +106,7 @@ Public Class In_S_SCI_T47
 
     <System.ComponentModel.Category("SySim")> _
     <System.ComponentModel.Description("Control Tooltip")> _
-    Public Property SySimTooltip As String Implements SySimFWK.OISimDevice.SySimTooltip
+    Public Property SySimTooltip As String
         Get
             Return _SySimTooltip
         End Get
@@ -175,7 +175,7 @@ Public Class In_S_SCI_T48
 
     <System.ComponentModel.Category("SySim")> _
     <System.ComponentModel.Description("Control Tooltip")> _
-    Public Property SySimTooltip As String Implements SySimFWK.OISimDevice.SySimTooltip
+    Public Property SySimTooltip As String
         Get
             Return _SySimTooltip
         End Get
@@ -244,7 +244,7 @@ Public Class In_S_SCI_T49
 
     <System.ComponentModel.Category("SySim")> _
     <System.ComponentModel.Description("Control Tooltip")> _
-    Public Property SySimTooltip As String Implements SySimFWK.OISimDevice.SySimTooltip
+    Public Property SySimTooltip As String
         Get
             Return _SySimTooltip
         End Get
@@ -313,7 +313,7 @@ Public Class In_SCI_D3
 
     <System.ComponentModel.Category("SySim")> _
     <System.ComponentModel.Description("Control Tooltip")> _
-    Public Property SySimTooltip As String Implements SySimFWK.OISimDevice.SySimTooltip
+    Public Property SySimTooltip As String
         Get
             Return _SySimTooltip
         End Get
@@ -382,7 +382,7 @@ Public Class In_SCI_D4
 
     <System.ComponentModel.Category("SySim")> _
     <System.ComponentModel.Description("Control Tooltip")> _
-    Public Property SySimTooltip As String Implements SySimFWK.OISimDevice.SySimTooltip
+    Public Property SySimTooltip As String
         Get
             Return _SySimTooltip
         End Get
@@ -456,7 +456,7 @@ Public Class In_SCI_T10
 
     <System.ComponentModel.Category("SySim")> _
     <System.ComponentModel.Description("Control Tooltip")> _
-    Public Property SySimTooltip As String Implements SySimFWK.OISimDevice.SySimTooltip
+    Public Property SySimTooltip As String
         Get
             Return _SySimTooltip
         End Get

@@ -9,7 +9,7 @@ Public Class In_S_SCI_D2
 
     <System.ComponentModel.Category("SySim")>
     <System.ComponentModel.Description("Control Tooltip")>
-    Public Property SySimTooltip() As String Implements SySimFWK.OISimDevice.SySimTooltip
+    Public Property SySimTooltip() As String
         Get
             Return _SySimTooltip
         End Get
@@ -83,7 +83,7 @@ Public Class In_S_SCI_D3
 
     <System.ComponentModel.Category("SySim")>
     <System.ComponentModel.Description("Control Tooltip")>
-    Public Property SySimTooltip() As String Implements SySimFWK.OISimDevice.SySimTooltip
+    Public Property SySimTooltip() As String
         Get
             Return _SySimTooltip
         End Get
@@ -157,7 +157,7 @@ Public Class In_S_SCI_D39
 
     <System.ComponentModel.Category("SySim")>
     <System.ComponentModel.Description("Control Tooltip")>
-    Public Property SySimTooltip() As String Implements SySimFWK.OISimDevice.SySimTooltip
+    Public Property SySimTooltip() As String
         Get
             Return _SySimTooltip
         End Get
@@ -231,7 +231,7 @@ Public Class In_S_SCI_D4
 
     <System.ComponentModel.Category("SySim")>
     <System.ComponentModel.Description("Control Tooltip")>
-    Public Property SySimTooltip() As String Implements SySimFWK.OISimDevice.SySimTooltip
+    Public Property SySimTooltip() As String
         Get
             Return _SySimTooltip
         End Get
@@ -305,7 +305,7 @@ Public Class In_S_SCI_T20
 
     <System.ComponentModel.Category("SySim")>
     <System.ComponentModel.Description("Control Tooltip")>
-    Public Property SySimTooltip() As String Implements SySimFWK.OISimDevice.SySimTooltip
+    Public Property SySimTooltip() As String
         Get
             Return _SySimTooltip
         End Get
@@ -379,7 +379,7 @@ Public Class In_S_SCI_T21
 
     <System.ComponentModel.Category("SySim")>
     <System.ComponentModel.Description("Control Tooltip")>
-    Public Property SySimTooltip() As String Implements SySimFWK.OISimDevice.SySimTooltip
+    Public Property SySimTooltip() As String
         Get
             Return _SySimTooltip
         End Get
@@ -453,7 +453,7 @@ Public Class In_S_SCI_T22
 
     <System.ComponentModel.Category("SySim")>
     <System.ComponentModel.Description("Control Tooltip")>
-    Public Property SySimTooltip() As String Implements SySimFWK.OISimDevice.SySimTooltip
+    Public Property SySimTooltip() As String
         Get
             Return _SySimTooltip
         End Get
@@ -527,7 +527,7 @@ Public Class In_S_SCI_T44
 
     <System.ComponentModel.Category("SySim")>
     <System.ComponentModel.Description("Control Tooltip")>
-    Public Property SySimTooltip() As String Implements SySimFWK.OISimDevice.SySimTooltip
+    Public Property SySimTooltip() As String
         Get
             Return _SySimTooltip
         End Get

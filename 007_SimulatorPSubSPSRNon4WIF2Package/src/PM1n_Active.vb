@@ -17,7 +17,6 @@ Public Class PM1n_Active_BoolSlider_In_SubS_P_SR_Non_4W_IF_2
         outp.SetStudioId("32ee5648-1b99-48e4-92bb-fcfec7bae4f9")
     End Sub
     Public Overrides Sub Bind(ByVal ErrList As OErrorList)
-        Dim MyPort As OSimPort
         Dim MyCore As OSimDeviceCore
         MyCore = Nothing
         ' Unbinding comes before any BindPort, so the links made below are the ones that
@@ -25,18 +24,18 @@ Public Class PM1n_Active_BoolSlider_In_SubS_P_SR_Non_4W_IF_2
         MyBase.UnBind()
         ' Every core found under a name gets a link; a name with no core gives no link.
         For Each MyCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_2_2_PM_1n_Crucial")
-            MyPort = BindPort(MyCore, "outp", "D40in_Con_Active", ErrList)
+            BindPort(MyCore, "outp", "D40in_Con_Active", ErrList)
         Next
         ' Blocks 3, 4 and 5 share one input name for this signal, unlike the machine block
         ' above.
         For Each MyCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_3")
-            MyPort = BindPort(MyCore, "outp", "D26in_Con_PM1n_Crucial_Activation", ErrList)
+            BindPort(MyCore, "outp", "D26in_Con_PM1n_Crucial_Activation", ErrList)
         Next
         For Each MyCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_4")
-            MyPort = BindPort(MyCore, "outp", "D26in_Con_PM1n_Crucial_Activation", ErrList)
+            BindPort(MyCore, "outp", "D26in_Con_PM1n_Crucial_Activation", ErrList)
         Next
         For Each MyCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_5")
-            MyPort = BindPort(MyCore, "outp", "D26in_Con_PM1n_Crucial_Activation", ErrList)
+            BindPort(MyCore, "outp", "D26in_Con_PM1n_Crucial_Activation", ErrList)
         Next
     End Sub
     Public Class OutputPort_outp

@@ -3,7 +3,7 @@ Option Explicit On
 
 
 Imports Simulator_P.SubS_P_SR_Non_4W_IF_2Package
-Namespace Global.Simulation_Package
+Namespace Simulation_Package
 ''' <summary>
 ''' Point machine controller. From WAITING it goes to STOPPED, then moves left or right on a rising
 ''' demand. It stops on a withdrawn command, a reached position or a lost drive. Every transition is
@@ -11,7 +11,7 @@ Namespace Global.Simulation_Package
 ''' </summary>
 <System.ComponentModel.ToolboxItem(False)> _
 Public Class F_Control_Non4W_PM
-    Inherits SMSupport.SMQueued
+    Implements SMSupport.SMQueued
     
     
     
@@ -921,7 +921,7 @@ Public Class F_Control_Non4W_PM
         Me.d51in_EST_EfeS_State.Mask(What)
     End Sub
     
-    Public Overridable Function GetQueue() As SMSupport.SMQueue
+    Public Overridable Function GetQueue() As SMSupport.SMQueue Implements SMSupport.SMQueued.GetQueue
         Return Me.TheQueue
     End Function
     

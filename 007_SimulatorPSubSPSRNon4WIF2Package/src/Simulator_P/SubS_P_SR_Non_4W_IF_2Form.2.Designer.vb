@@ -71,7 +71,7 @@ Partial Class SubS_P_SR_Non_4W_IF_2Form
     Friend WithEvents Out_S_SCI_T61 As SubS_P_SR_Non_4W_IF_2Package.Out_S_SCI_T6
     Friend WithEvents Out_S_SCI_D601 As SubS_P_SR_Non_4W_IF_2Package.Out_S_SCI_D60
     Friend WithEvents Out_S_SCI_T121 As SubS_P_SR_Non_4W_IF_2Package.Out_S_SCI_T12
-    Friend WithEvents Out_S_SCI_T62 As SubS_P_SR_Non_4W_IF_2Package.Out_S_SCI_T6
+    Friend WithEvents Out_S_SCI_T62 As SubS_P_SR_Non_4W_IF_2Package.Out_S_SCI_T46
     Friend WithEvents Out_SCI_T121 As SubS_P_SR_Non_4W_IF_2Package.Out_SCI_T12
     Friend WithEvents Out_SCI_d601 As SubS_P_SR_Non_4W_IF_2Package.Out_SCI_d60
     Friend WithEvents Out_SCI_d501 As SubS_P_SR_Non_4W_IF_2Package.Out_SCI_d50
