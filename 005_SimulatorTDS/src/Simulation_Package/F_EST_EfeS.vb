@@ -6,7 +6,7 @@ Imports System.ComponentModel
 Namespace Simulation_Package
 <ToolboxItem(False)> _
 Public Class F_EST_EfeS
-	Inherits SMSupport.SMQueued
+	Implements SMSupport.SMQueued
 	''' <summary>
 	''' One variable per nesting level. A lower level is meaningful only while its parent state is
 	''' current; otherwise it holds its NotIn value.
@@ -102,7 +102,7 @@ Public Class F_EST_EfeS
 	''' <summary>
 	''' SMQueueStep dispatches from whatever queue this returns.
 	''' </summary>
-	Public Overridable Function GetQueue() As SMSupport.SMQueue
+	Public Overridable Function GetQueue() As SMSupport.SMQueue Implements SMQueued.GetQueue
 		Return TheQueue
 	End Function
 

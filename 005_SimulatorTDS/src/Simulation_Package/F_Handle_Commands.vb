@@ -8,7 +8,7 @@ Imports SySimFWK
 Namespace Simulation_Package
 <Global.System.ComponentModel.ToolboxItem(false)> _
 Public Class F_Handle_Commands
-    Inherits SMSupport.SMQueued
+    Implements SMSupport.SMQueued
     ''' <summary>
     ''' This fires only the default transition from outside the machine into RECEIVE_COMMANDS and
     ''' reports True on that pass. Once in RECEIVE_COMMANDS it reports False, so the callers' While
@@ -664,7 +664,7 @@ Public Class F_Handle_Commands
         p90in.Mask(What)
     End Sub
 
-    Public Overridable Function GetQueue() As SMSupport.SMQueue
+    Public Overridable Function GetQueue() As SMSupport.SMQueue Implements SMQueued.GetQueue
         Return TheQueue
     End Function
 

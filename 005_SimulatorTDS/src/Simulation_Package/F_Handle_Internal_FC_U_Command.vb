@@ -10,7 +10,7 @@ Namespace Simulation_Package
 
 <System.ComponentModel.ToolboxItem(False)>  _
 Public Class F_Handle_Internal_FC_U_Command
-	Inherits SMQueued
+	Implements SMQueued
 
 #Region " State Model Implementation Part "
 
@@ -298,7 +298,7 @@ Public Class F_Handle_Internal_FC_U_Command
 
 #Region " Message Queue Handling "
 
-	Public Overridable Function GetQueue() As SMQueue
+	Public Overridable Function GetQueue() As SMQueue Implements SMQueued.GetQueue
 		Return TheQueue
 	End Function
 

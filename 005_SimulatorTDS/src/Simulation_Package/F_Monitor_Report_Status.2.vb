@@ -10,7 +10,7 @@ Namespace Simulation_Package
 ''' transition is reported to the monitor through RtsNotify.
 ''' </summary>
 <System.ComponentModel.ToolboxItem(false)> Public Class F_Monitor_Report_Status
-    Inherits SMSupport.SMQueued
+    Implements SMSupport.SMQueued
     Private RtsCurrent_F_Monitor_Report_Status As RtsF_Monitor_Report_Status_States
     Private RtsCurrent_MONITORING_REPORT_STATUS As RtsF_Monitor_Report_StatusMONITORING_REPORT_STATUS_States
     Private RtsCurrent_TVPS_STATUS_AXLE_COUNTER As RtsF_Monitor_Report_StatusTVPS_STATUS_AXLE_COUNTER_States
@@ -697,7 +697,7 @@ Namespace Simulation_Package
         Me.p52in.Mask(What)
 
     End Sub
-    Public Overridable Function GetQueue() As SMSupport.SMQueue
+    Public Overridable Function GetQueue() As SMSupport.SMQueue Implements SMQueued.GetQueue
         GetQueue = TheQueue
     End Function
 

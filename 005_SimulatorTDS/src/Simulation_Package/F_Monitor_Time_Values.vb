@@ -14,7 +14,7 @@ Namespace Simulation_Package
 ''' delay and drives d14out_Monitoring_Time.
 ''' </summary>
 <System.ComponentModel.ToolBoxItem(False)> Public Class F_Monitor_Time_Values
-    Inherits SMSupport.SMQueued
+    Implements SMSupport.SMQueued
     
     Public Sub New()
         MyBase.New()
@@ -727,7 +727,7 @@ Namespace Simulation_Package
         TTL = Tmp
     End Sub
     
-    Public Overridable Function GetQueue() As SMSupport.SMQueue
+    Public Overridable Function GetQueue() As SMSupport.SMQueue Implements SMQueued.GetQueue
         Return TheQueue
     End Function
     

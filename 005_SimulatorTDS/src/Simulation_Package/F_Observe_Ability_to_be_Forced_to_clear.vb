@@ -11,7 +11,7 @@ Namespace Simulation_Package
 ''' </summary>
 <System.ComponentModel.ToolboxItem(False)>
 Public Class F_Observe_Ability_to_be_Forced_to_clear
-    Inherits SMQueued
+    Implements SMQueued
     Public Enum RtsF_Observe_Ability_to_be_Forced_to_clear_States
         RtsF_Observe_Ability_to_be_Forced_to_clear_States_FALLBACK_MODE
         RtsF_Observe_Ability_to_be_Forced_to_clear_States_OBSERVE_ABILITY_TO_BE_FORCED_TO_CLEAR
@@ -1479,7 +1479,7 @@ Public Class F_Observe_Ability_to_be_Forced_to_clear
     ''' Overridable, so a derived class can supply its own queue; SMQueueStep always dispatches
     ''' through this method.
     ''' </summary>
-    Public Overridable Function GetQueue() As SMQueue
+    Public Overridable Function GetQueue() As SMQueue Implements SMQueued.GetQueue
 
         Return TheQueue
     End Function

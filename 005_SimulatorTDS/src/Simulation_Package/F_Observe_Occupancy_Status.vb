@@ -15,7 +15,7 @@ Namespace Simulation_Package
 ''' </summary>
 <ToolboxItem(False)> _
 Public Class F_Observe_Occupancy_Status
-    Inherits SMQueued
+    Implements SMQueued
 
 #Region " State Variables "
     ''' <summary>
@@ -2406,7 +2406,7 @@ Public Class F_Observe_Occupancy_Status
     ''' This is Overridable so a derived class can supply another queue. SMQueueStep dispatches
     ''' through this call.
     ''' </summary>
-    Public Overridable Function GetQueue() As SMQueue
+    Public Overridable Function GetQueue() As SMQueue Implements SMQueued.GetQueue
         Return TheQueue
     End Function
 

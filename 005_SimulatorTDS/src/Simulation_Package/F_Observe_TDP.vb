@@ -6,7 +6,7 @@ Namespace Simulation_Package
 ''' </summary>
 <System.ComponentModel.ToolboxItem(false)> _
 Public Class F_Observe_TDP
-        Inherits SMSupport.SMQueued
+        Implements SMSupport.SMQueued
 
 #Region "State Variables"
     ''' <summary>
@@ -1978,7 +1978,7 @@ Public Class F_Observe_TDP
         Inherits SMSupport.TypeConverterBase
     End Class
 
-    Public Overridable Function GetQueue() As SMSupport.SMQueue
+    Public Overridable Function GetQueue() As SMSupport.SMQueue Implements SMQueued.GetQueue
         Return TheQueue
     End Function
 

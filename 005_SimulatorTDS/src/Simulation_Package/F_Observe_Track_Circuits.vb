@@ -12,7 +12,7 @@ Namespace Simulation_Package
 ''' </summary>
 <Global.System.ComponentModel.ToolboxItem(false)>
 Public Class F_Observe_Track_Circuits
-    Inherits SMQueued
+    Implements SMQueued
 
     ''' <summary>
     ''' Each enum holds the active child of one composite state. The NotIn_ member means that
@@ -2057,7 +2057,7 @@ Public Class F_Observe_Track_Circuits
     ''' <summary>
     ''' SMQueueStep dispatches through this, so an override replaces the queue used.
     ''' </summary>
-    Public Overridable Function GetQueue() As SMQueue
+    Public Overridable Function GetQueue() As SMQueue Implements SMQueued.GetQueue
 
         Return TheQueue
 

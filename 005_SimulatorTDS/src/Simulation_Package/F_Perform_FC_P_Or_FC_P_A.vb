@@ -16,7 +16,7 @@ Namespace Simulation_Package
 ''' </summary>
 <ToolboxItem(False)> _
 Public Class F_Perform_FC_P_Or_FC_P_A
-    Inherits SMQueued
+    Implements SMQueued
 
     ''' <summary>
     ''' Each enum is one region. Its NotIn_ member marks the region inactive, which is its value
@@ -1512,7 +1512,7 @@ Public Class F_Perform_FC_P_Or_FC_P_A
         T44in_Out_Permitted_Wheel.Mask(What)
         T88in_In_Not_Permitted_Wheel.Mask(What)
     End Sub
-    Public Overridable Function GetQueue() As SMQueue
+    Public Overridable Function GetQueue() As SMQueue Implements SMQueued.GetQueue
         GetQueue = TheQueue
     End Function
     Protected Class F_Perform_FC_P_Or_FC_P_ASMQueue

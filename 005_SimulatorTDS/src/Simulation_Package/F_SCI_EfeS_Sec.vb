@@ -20,7 +20,7 @@ Namespace Simulation_Package
 ''' rising-edge flags, and only RtsRunToCompletion with ChangeEventsActive set consumes them.
 ''' </summary>
 <System.ComponentModel.ToolboxItem(False)> Public Class F_SCI_EfeS_Sec
-	Inherits SMSupport.SMQueued
+	Implements SMSupport.SMQueued
 
 	Private RtsCurrent_F_SCI_EfeS_Sec As RtsF_SCI_EfeS_Sec_States
 	Private RtsCurrent_ACTIVE As RtsF_SCI_EfeS_SecACTIVE_States
@@ -716,7 +716,7 @@ Namespace Simulation_Package
 				Return
 			End If
 
-			If RequestedCloseReason = CloseReason.Normal_PDI_Close Then
+			If RequestedCloseReason = CloseReason.NormalClose Then
 				RtsExit_ACTIVE()
 				SimSupport.SimPrimitives.RtsNotify(Me, SimSupport.SimPrimitives.NotifyEnum.RtsStartTransition, "ae808659-fefe-42f9-b493-4a60afecc4f8", 0, SimSupport.SimPrimitives.NullString)
 				p2inout.SendEvent(New PDI_Connection_Closed)
@@ -1358,7 +1358,7 @@ Namespace Simulation_Package
 	''' SMQueueStep dispatches through this method, so an override replaces the queue used for call
 	''' events.
 	''' </summary>
-	Public Overridable Function GetQueue() As SMSupport.SMQueue
+	Public Overridable Function GetQueue() As SMSupport.SMQueue Implements SMQueued.GetQueue
 		Return TheQueue
 	End Function
 

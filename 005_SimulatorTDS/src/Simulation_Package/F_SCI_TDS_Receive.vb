@@ -129,7 +129,7 @@ Namespace Simulation_Package
 	''' Leaves the machine in NotIn_F_SCI_TDS_Receive. Entry into RECEIVING_COMMANDS waits for the
 	''' first SMQueueStep.
 	''' </summary>
-	Public Sub SMGInitialize(Optional SingleStep As Boolean = False) Implements SMSupport.SMQueued.SMGInitialize
+	Public Sub SMGInitialize(Optional SingleStep As Boolean = False)
 		SimSupport.SimPrimitives.SimSetModelId("72b7a6a5-4c11-4047-95fc-1c6bb5e49aba")
 		SimSupport.SimPrimitives.SimInitialize()
 		CurrentTime = New Time
@@ -141,7 +141,7 @@ Namespace Simulation_Package
 		SMSupport.RtsBase.RtsUnlock(RtsBusy)
 	End Sub
 
-	Public Sub SMGTerminate() Implements SMSupport.SMQueued.SMGTerminate
+	Public Sub SMGTerminate()
 		SimSupport.SimPrimitives.RtsUnregister(Me)
 	End Sub
 
@@ -371,7 +371,7 @@ Namespace Simulation_Package
 	''' are then handled in that state rather than dropped. The order is: dispatch, then step, then
 	''' change events.
 	''' </summary>
-	Public Sub SMQueueStep(ByVal CurrentTime As Time, ByRef TTL As SMSupport.Duration) Implements SMSupport.SMQueued.SMQueueStep
+	Public Sub SMQueueStep(ByVal CurrentTime As Time, ByRef TTL As SMSupport.Duration)
 		If Not SMStarted Then
 			Dim RetValue As Boolean = True
 			Do While RetValue

@@ -11,7 +11,7 @@ Namespace Simulation_Package
     '--- Model's class. Derivated from SMQueued (thread-safe queued state machine) ---
     <System.ComponentModel.ToolboxItem(False)> _
     Public Class F_SCI_TDS_Report_TDP
-        Inherits SMQueued
+        Implements SMQueued
 
         '--- Enums ---
         Enum RtsF_SCI_TDS_Report_TDP_States
@@ -1202,7 +1202,7 @@ Namespace Simulation_Package
         Private WithEvents SimCore As OSimDeviceCore
 
         '--- State machine Thread-safe Queue ---
-        Public Overridable Function GetQueue() As SMSupport.SMQueue
+        Public Overridable Function GetQueue() As SMSupport.SMQueue Implements SMQueued.GetQueue
             ' SMQueueStep dispatches through GetQueue, so an override also replaces TheQueue for
             ' dispatch.
             Return TheQueue

@@ -1493,7 +1493,7 @@ Public Class F_SCI_TDS_Report_TVPS : Implements SMSupport.SMQueued
   ''' Per-step entry point of the queued model. The order is: initial entry once, dispatch queued
   ''' messages, advance time, then evaluate input edges.
   ''' </summary>
-  Public Sub SMQueueStep(ByVal CurrentTime As Time, ByRef TTL As Duration) Implements SMQueued.SMQueueStep
+  Public Sub SMQueueStep(ByVal CurrentTime As Time, ByRef TTL As Duration)
     ' The first step performs the initial entry before any message is dispatched, so a
     ' Start_Status_Report queued before that step finds WAITING active.
     If (Not SMStarted) Then

@@ -6,7 +6,7 @@ Imports SimSupport.SimPrimitives
 
 Namespace Simulation_Package
 <System.ComponentModel.ToolboxItem(False)> _
-Public Class F_SCI_TDS_Report_Track_Circuit : Inherits SMSupport.SMQueued
+Public Class F_SCI_TDS_Report_Track_Circuit : Implements SMSupport.SMQueued
 	''' <summary>
 	''' One variable per composite state holds its active child, or NotIn while that composite is
 	''' inactive.
@@ -351,7 +351,7 @@ Public Class F_SCI_TDS_Report_Track_Circuit : Inherits SMSupport.SMQueued
         ' Every leaf entry sends one Msg_TVPS_Occupancy_Status after the state variable is
         ' updated. Whatever the inputs, ability to be forced to clear is always NotAble, the
         ' fourth argument is always 0, and the disturbance status is always Normal.
-        P51out.SendEvent( New Msg_TVPS_Occupancy_Status(OccupancyStatus.Vacant, AbilityToBeForcedToClear.NotAble, POM_Status.OK, 0, DisturbanceStatus.Normal, ChangeTrigger.CommandFromMaintainer))
+        P51out.SendEvent( New Msg_TVPS_Occupancy_Status(OccupancyStatus.Vacant, AbilityToBeForcedToClear.NotAble, POM_Status.OK, 0, DisturbanceStatus.Operational, ChangeTrigger.CommandFromMaintainer))
 	End Sub
 
 	Private Sub RtsEnter_POM_NOK()
@@ -361,7 +361,7 @@ Public Class F_SCI_TDS_Report_Track_Circuit : Inherits SMSupport.SMQueued
         RtsNotify( Me, NotifyEnum.NtyEnterState, "6aec1142-b96b-4692-8e5e-4eabfad2a0e4", 0, NullString)
 		SimCore.EnterState("6aec1142-b96b-4692-8e5e-4eabfad2a0e4", "REPORTING_OCCUPANCY_STATUS::VACANT::POM_NOK")
 		RtsCurrent_VACANT = RtsF_SCI_TDS_Report_Track_CircuitVACANT_States.RtsF_SCI_TDS_Report_Track_CircuitVACANT_States_POM_NOK
-        P51out.SendEvent( New Msg_TVPS_Occupancy_Status(OccupancyStatus.Vacant, AbilityToBeForcedToClear.NotAble, POM_Status.NOK, 0, DisturbanceStatus.Normal, ChangeTrigger.CommandFromMaintainer))
+        P51out.SendEvent( New Msg_TVPS_Occupancy_Status(OccupancyStatus.Vacant, AbilityToBeForcedToClear.NotAble, POM_Status.NOK, 0, DisturbanceStatus.Operational, ChangeTrigger.CommandFromMaintainer))
 	End Sub
 
 	Private Sub RtsEnter_WITHOUT_POM()
@@ -374,7 +374,7 @@ Public Class F_SCI_TDS_Report_Track_Circuit : Inherits SMSupport.SMQueued
         ' WITHOUT_POM reports POM_Status.NotApplicable. No transition in RtsRunToCompletion leaves
         ' a WITHOUT_POM leaf, so a later power-supply value is reported only after the occupancy
         ' state changes, or after a reset followed by a new request.
-        P51out.SendEvent( New Msg_TVPS_Occupancy_Status(OccupancyStatus.Vacant, AbilityToBeForcedToClear.NotAble, POM_Status.NotApplicable, 0, DisturbanceStatus.Normal, ChangeTrigger.CommandFromMaintainer))
+        P51out.SendEvent( New Msg_TVPS_Occupancy_Status(OccupancyStatus.Vacant, AbilityToBeForcedToClear.NotAble, POM_Status.NotApplicable, 0, DisturbanceStatus.Operational, ChangeTrigger.CommandFromMaintainer))
 	End Sub
 
 	Private Sub RtsEnter_POM_NOK_1()
@@ -384,7 +384,7 @@ Public Class F_SCI_TDS_Report_Track_Circuit : Inherits SMSupport.SMQueued
         RtsNotify( Me, NotifyEnum.NtyEnterState, "a7575ffd-7f89-468a-98b2-eed87b6ddfc4", 0, NullString)
 		SimCore.EnterState("a7575ffd-7f89-468a-98b2-eed87b6ddfc4", "REPORTING_OCCUPANCY_STATUS::OCCUPIED::POM_NOK")
 		RtsCurrent_OCCUPIED = RtsF_SCI_TDS_Report_Track_CircuitOCCUPIED_States.RtsF_SCI_TDS_Report_Track_CircuitOCCUPIED_States_POM_NOK_1
-        P51out.SendEvent( New Msg_TVPS_Occupancy_Status(OccupancyStatus.Occupied, AbilityToBeForcedToClear.NotAble, POM_Status.NOK, 0, DisturbanceStatus.Normal, ChangeTrigger.CommandFromMaintainer))
+        P51out.SendEvent( New Msg_TVPS_Occupancy_Status(OccupancyStatus.Occupied, AbilityToBeForcedToClear.NotAble, POM_Status.NOK, 0, DisturbanceStatus.Operational, ChangeTrigger.CommandFromMaintainer))
 	End Sub
 
 	Private Sub RtsEnter_POM_OK_1()
@@ -394,7 +394,7 @@ Public Class F_SCI_TDS_Report_Track_Circuit : Inherits SMSupport.SMQueued
         RtsNotify( Me, NotifyEnum.NtyEnterState, "fc64e06b-7844-4a81-9cec-bde1d5de22bf", 0, NullString)
 		SimCore.EnterState("fc64e06b-7844-4a81-9cec-bde1d5de22bf", "REPORTING_OCCUPANCY_STATUS::OCCUPIED::POM_OK")
 		RtsCurrent_OCCUPIED = RtsF_SCI_TDS_Report_Track_CircuitOCCUPIED_States.RtsF_SCI_TDS_Report_Track_CircuitOCCUPIED_States_POM_OK_1
-        P51out.SendEvent( New Msg_TVPS_Occupancy_Status(OccupancyStatus.Occupied, AbilityToBeForcedToClear.NotAble, POM_Status.OK, 0, DisturbanceStatus.Normal, ChangeTrigger.CommandFromMaintainer))
+        P51out.SendEvent( New Msg_TVPS_Occupancy_Status(OccupancyStatus.Occupied, AbilityToBeForcedToClear.NotAble, POM_Status.OK, 0, DisturbanceStatus.Operational, ChangeTrigger.CommandFromMaintainer))
 	End Sub
 
 	Private Sub RtsEnter_WITHOUT_POM_1()
@@ -404,7 +404,7 @@ Public Class F_SCI_TDS_Report_Track_Circuit : Inherits SMSupport.SMQueued
         RtsNotify( Me, NotifyEnum.NtyEnterState, "2f15a2c8-bf2d-44b3-b2c7-3892431fef09", 0, NullString)
 		SimCore.EnterState("2f15a2c8-bf2d-44b3-b2c7-3892431fef09", "REPORTING_OCCUPANCY_STATUS::OCCUPIED::WITHOUT_POM")
 		RtsCurrent_OCCUPIED = RtsF_SCI_TDS_Report_Track_CircuitOCCUPIED_States.RtsF_SCI_TDS_Report_Track_CircuitOCCUPIED_States_WITHOUT_POM_1
-        P51out.SendEvent( New Msg_TVPS_Occupancy_Status(OccupancyStatus.Occupied, AbilityToBeForcedToClear.NotAble, POM_Status.NotApplicable, 0, DisturbanceStatus.Normal, ChangeTrigger.CommandFromMaintainer))
+        P51out.SendEvent( New Msg_TVPS_Occupancy_Status(OccupancyStatus.Occupied, AbilityToBeForcedToClear.NotAble, POM_Status.NotApplicable, 0, DisturbanceStatus.Operational, ChangeTrigger.CommandFromMaintainer))
 	End Sub
 
 	Private Sub RtsEnter_POM_OK_2()
@@ -416,7 +416,7 @@ Public Class F_SCI_TDS_Report_Track_Circuit : Inherits SMSupport.SMQueued
 		RtsCurrent_DISTURBED = RtsF_SCI_TDS_Report_Track_CircuitDISTURBED_States.RtsF_SCI_TDS_Report_Track_CircuitDISTURBED_States_POM_OK_2
         ' Disturbed reports carry ChangeTrigger.CommandFromEIL; vacant and occupied reports carry
         ' CommandFromMaintainer.
-        P51out.SendEvent( New Msg_TVPS_Occupancy_Status(OccupancyStatus.Disturbed, AbilityToBeForcedToClear.NotAble, POM_Status.OK, 0, DisturbanceStatus.Normal, ChangeTrigger.CommandFromEIL))
+        P51out.SendEvent( New Msg_TVPS_Occupancy_Status(OccupancyStatus.Disturbed, AbilityToBeForcedToClear.NotAble, POM_Status.OK, 0, DisturbanceStatus.Operational, ChangeTrigger.CommandFromEIL))
 	End Sub
 
 	Private Sub RtsEnter_POM_NOK_2()
@@ -426,7 +426,7 @@ Public Class F_SCI_TDS_Report_Track_Circuit : Inherits SMSupport.SMQueued
         RtsNotify( Me, NotifyEnum.NtyEnterState, "dc6327bf-e227-4952-9882-7d5e74ec078a", 0, NullString)
 		SimCore.EnterState("dc6327bf-e227-4952-9882-7d5e74ec078a", "REPORTING_OCCUPANCY_STATUS::DISTURBED::POM_NOK")
 		RtsCurrent_DISTURBED = RtsF_SCI_TDS_Report_Track_CircuitDISTURBED_States.RtsF_SCI_TDS_Report_Track_CircuitDISTURBED_States_POM_NOK_2
-        P51out.SendEvent( New Msg_TVPS_Occupancy_Status(OccupancyStatus.Disturbed, AbilityToBeForcedToClear.NotAble, POM_Status.NOK, 0, DisturbanceStatus.Normal, ChangeTrigger.CommandFromEIL))
+        P51out.SendEvent( New Msg_TVPS_Occupancy_Status(OccupancyStatus.Disturbed, AbilityToBeForcedToClear.NotAble, POM_Status.NOK, 0, DisturbanceStatus.Operational, ChangeTrigger.CommandFromEIL))
 	End Sub
 
 	Private Sub RtsEnter_WITHOUT_POM_2()
@@ -436,7 +436,7 @@ Public Class F_SCI_TDS_Report_Track_Circuit : Inherits SMSupport.SMQueued
         RtsNotify( Me, NotifyEnum.NtyEnterState, "62e93de7-0a7e-47b4-90d6-0fb0ae4f1d19", 0, NullString)
 		SimCore.EnterState("62e93de7-0a7e-47b4-90d6-0fb0ae4f1d19", "REPORTING_OCCUPANCY_STATUS::DISTURBED::WITHOUT_POM")
 		RtsCurrent_DISTURBED = RtsF_SCI_TDS_Report_Track_CircuitDISTURBED_States.RtsF_SCI_TDS_Report_Track_CircuitDISTURBED_States_WITHOUT_POM_2
-        P51out.SendEvent( New Msg_TVPS_Occupancy_Status(OccupancyStatus.Disturbed, AbilityToBeForcedToClear.NotAble, POM_Status.NotApplicable, 0, DisturbanceStatus.Normal, ChangeTrigger.CommandFromEIL))
+        P51out.SendEvent( New Msg_TVPS_Occupancy_Status(OccupancyStatus.Disturbed, AbilityToBeForcedToClear.NotAble, POM_Status.NotApplicable, 0, DisturbanceStatus.Operational, ChangeTrigger.CommandFromEIL))
 	End Sub
 
 	''' <summary>
@@ -1375,7 +1375,7 @@ Public Class F_SCI_TDS_Report_Track_Circuit : Inherits SMSupport.SMQueued
 	''' <summary>
 	''' The per-instance queue that SMQueueStep dispatches from.
 	''' </summary>
-	Public Overridable Shadows Function GetQueue() As SMSupport.SMQueue
+	Public Overridable Shadows Function GetQueue() As SMSupport.SMQueue Implements SMQueued.GetQueue
 		Return TheQueue
 	End Function
 

@@ -15,7 +15,7 @@ Imports EULYNX_Profile
 Imports EULYNX_Profile.Data_Types
 
 Namespace Simulation_Package
-<ToolboxItemAttribute(False)>Partial Public Class F_TDS6_Maintainer_Commands_And_Messages : Inherits SMQueued
+<ToolboxItemAttribute(False)>Partial Public Class F_TDS6_Maintainer_Commands_And_Messages : Implements SMQueued
 
     Enum RtsF_TDS6_Maintainer_Commands_And_Messages_States
         RtsF_TDS6_Maintainer_Commands_And_Messages_States_RECEIVING_COMMANDS_AND_REPORT_MESSAGES
@@ -97,7 +97,7 @@ End Class
 
 #Region " Semantic Router Partial Class "
 
-Partial Public Class F_TDS6_Maintainer_Commands_And_Messages : Inherits SMQueued
+Partial Public Class F_TDS6_Maintainer_Commands_And_Messages : Implements SMQueued
 
     Private Sub RtsRunToCompletion(ByRef RetValue As Boolean, Optional ChangeEventsActive As Boolean = False)
 
@@ -497,7 +497,7 @@ Partial Public Class F_TDS6_Maintainer_Commands_And_Messages : Inherits SMQueued
     End Sub
 #End Region
 
-    Public Overridable Overloads Function GetQueue() As SMSupport.SMQueue
+    Public Overridable Overloads Function GetQueue() As SMSupport.SMQueue Implements SMQueued.GetQueue
         Return TheQueue
     End Function
 End Class

@@ -1,6 +1,6 @@
 Namespace Simulation_Package
 Partial Public Class S_SCI_EfeS_Prim
-    Inherits SMSupport.SMQueued
+    Implements SMSupport.SMQueued
     Private RtsBusy As SMSupport.RtsSemaphore
     
     Private Shared Sub RtsESTABLISHING_Timer1_CallBack(ByRef pInstance As S_SCI_EfeS_Prim)
@@ -1970,7 +1970,7 @@ Partial Public Class S_SCI_EfeS_Prim
     ''' SMQueueStep drains this queue through GetQueue, so an override changes which queue is
     ''' dispatched.
     ''' </summary>
-    Public Overridable Function GetQueue() As SMSupport.SMQueue
+    Public Overridable Function GetQueue() As SMSupport.SMQueue Implements SMQueued.GetQueue
         Return TheQueue
     End Function
     

@@ -4,7 +4,7 @@ Namespace Simulation_Package
 ''' </summary>
 <System.ComponentModel.ToolboxItem(False)>
 Partial Public Class S_SCI_EfeS_Prim
-    Inherits SMSupport.SMQueued
+    Implements SMSupport.SMQueued
     ''' <summary>
     ''' The top-level connection states. NotIn_S_SCI_EfeS_Prim holds until the initial transition
     ''' runs.

@@ -6,7 +6,7 @@ Namespace Simulation_Package
     ''' sends its command on P1out, but only while the link state is ESTABLISHED.
     ''' </summary>
     <ToolboxItem(False)> Public Class S_SCI_TDS_Command
-        Inherits SMQueued
+        Implements SMQueued
 
 #Region " State Variables "
 
@@ -603,7 +603,7 @@ Namespace Simulation_Package
             t74in_DRFC.Mask(What)
         End Sub
 
-        Public Overridable Function GetQueue() As SMQueue
+        Public Overridable Function GetQueue() As SMQueue Implements SMQueued.GetQueue
             Return TheQueue
         End Function
 

@@ -17,7 +17,7 @@ Namespace Simulation_Package
 ''' </summary>
 <System.ComponentModel.ToolboxItem(False)>
 Public Class S_SCI_TDS_Receive_TDP
-    Inherits SMSupport.SMQueued
+    Implements SMSupport.SMQueued
     Public Enum RtsS_SCI_TDS_Receive_TDP_States
         RtsS_SCI_TDS_Receive_TDP_States_RECEIVING_TDP_REPORTS = 0
         RtsS_SCI_TDS_Receive_TDP_States_NotIn_S_SCI_TDS_Receive_TDP = 1
@@ -354,7 +354,7 @@ Public Class S_SCI_TDS_Receive_TDP
     Private Const TickDivider As Single = 0.05F
     Protected Sender As Object
     Private TheQueue As S_SCI_TDS_Receive_TDPSMQueue = New S_SCI_TDS_Receive_TDPSMQueue()
-    Public Overridable Function GetQueue() As SMSupport.SMQueue
+    Public Overridable Function GetQueue() As SMSupport.SMQueue Implements SMQueued.GetQueue
         Return TheQueue
     End Function
     Private WithEvents SimCore As SySimFWK.OSimDeviceCore

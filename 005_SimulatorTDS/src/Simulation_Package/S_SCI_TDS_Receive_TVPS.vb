@@ -9,7 +9,7 @@ Namespace Simulation_Package
 ''' </summary>
 <System.ComponentModel.ToolboxItem(False)> _
 Public Class S_SCI_TDS_Receive_TVPS
-    Inherits SMSupport.SMQueued
+    Implements SMSupport.SMQueued
 
       Public Enum RtsS_SCI_TDS_Receive_TVPS_States
             RtsS_SCI_TDS_Receive_TVPS_States_RECEIVING_TVPS_REPORTS = 0
@@ -476,7 +476,7 @@ Public Class S_SCI_TDS_Receive_TVPS
         P2in.Mask(What)
     End Sub
 
-    Public Overridable Function GetQueue() As SMSupport.SMQueue
+    Public Overridable Function GetQueue() As SMSupport.SMQueue Implements SMQueued.GetQueue
         GetQueue = TheQueue
     End Function
     <System.Diagnostics.DebuggerBrowsable(System.Diagnostics.DebuggerBrowsableState.Never)> _

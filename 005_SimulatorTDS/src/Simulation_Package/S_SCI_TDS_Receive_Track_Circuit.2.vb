@@ -22,7 +22,7 @@ Namespace Simulation_Package
 ''' texts, a forced-clear flag and a change pulse.
 ''' </summary>
 <ToolboxItem(False)> Public Class S_SCI_TDS_Receive_Track_Circuit
-	Inherits SMQueued
+	Implements SMQueued
 
 	Public Enum RtsS_SCI_TDS_Receive_Track_Circuit_States
 		RtsS_SCI_TDS_Receive_Track_Circuit_States_REPOPRTING_OCCUPANCY_STATUS
@@ -362,7 +362,7 @@ Namespace Simulation_Package
 	''' <summary>
 	''' SMQueueStep dispatches through this method, so an override changes which queue is drained.
 	''' </summary>
-	Public Overridable Function GetQueue() As SMQueue
+	Public Overridable Function GetQueue() As SMQueue Implements SMQueued.GetQueue
 		Return TheQueue
 	End Function
 

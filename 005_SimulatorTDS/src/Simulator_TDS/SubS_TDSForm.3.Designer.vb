@@ -80,7 +80,7 @@ Partial Class SubS_TDSForm
     Friend WithEvents GroupBox40 As System.Windows.Forms.GroupBox
     Friend WithEvents Gen_d501 As SubS_TDSPackage.Gen_d50
     Friend WithEvents GroupBox41 As System.Windows.Forms.GroupBox
-    Friend WithEvents Gen_D601 As SubS_TDSPackage.Gen_D60N
+    Friend WithEvents Gen_D601 As SubS_TDSPackage.Gen_D60
     Friend WithEvents Gen_T461 As SubS_TDSPackage.Gen_T46
 End Class
 End Namespace

@@ -254,13 +254,13 @@ Partial Class SubS_TDSForm
         Me.GroupBox40 = New System.Windows.Forms.GroupBox()
         Me.Gen_d501 = New Simulator_TDS.SubS_TDSPackage.Gen_d50()
         Me.GroupBox41 = New System.Windows.Forms.GroupBox()
-        Me.Gen_D601 = New Simulator_TDS.SubS_TDSPackage.Gen_D60N()
+        Me.Gen_D601 = New Simulator_TDS.SubS_TDSPackage.Gen_D60()
         Me.Gen_T461 = New Simulator_TDS.SubS_TDSPackage.Gen_T46()
         Me.Label103 = New System.Windows.Forms.Label()
         Me.Label104 = New System.Windows.Forms.Label()
         Me.Label105 = New System.Windows.Forms.Label()
         Me.GroupBox42 = New System.Windows.Forms.GroupBox()
-        Me.Gen_T12N2 = New Simulator_TDS.SubS_TDSPackage.Gen_T12N()
+        Me.Gen_T12N2 = New Simulator_TDS.SubS_TDSPackage.Gen_T12()
         Me.Gen_T61 = New Simulator_TDS.SubS_TDSPackage.Gen_T6()
         Me.Label106 = New System.Windows.Forms.Label()
         Me.Label107 = New System.Windows.Forms.Label()
@@ -2993,7 +2993,7 @@ Partial Class SubS_TDSForm
         Me.Gen_T12N2.Location = New System.Drawing.Point(8, 52)
         Me.Gen_T12N2.Name = "Gen_T12N2"
         Me.Gen_T12N2.Size = New System.Drawing.Size(30, 30)
-        Me.Gen_T12N2.SySimTooltip = "Gen_T12N:PulseIndicator"
+        Me.Gen_T12N2.SySimTooltip = "Gen_T12:PulseIndicator"
         Me.Gen_T12N2.TabIndex = 59
         Me.Gen_T12N2.TabStop = False
         '

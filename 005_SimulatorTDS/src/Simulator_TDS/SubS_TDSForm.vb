@@ -20,10 +20,9 @@ Partial Public Class SubS_TDSForm
     Friend WithEvents Gen_D211 As SubS_TDSPackage.Gen_D21
     Friend WithEvents Gen_D50N1 As SubS_TDSPackage.Gen_D50N
     ''' <summary>
-    ''' This is a second, separate instance of Gen_T12N alongside Gen_T12N1. Each one keeps its own
-    ''' state and handlers.
+    ''' The Gen_T12 indicator of the EIL side, beside Gen_T12N1 of the TDS side.
     ''' </summary>
-    Friend WithEvents Gen_T12N2 As SubS_TDSPackage.Gen_T12N
+    Friend WithEvents Gen_T12N2 As SubS_TDSPackage.Gen_T12
     Friend WithEvents Label17 As Label
     Friend WithEvents Gen_D60N1 As SubS_TDSPackage.Gen_D60N
     Friend WithEvents GroupBox43 As GroupBox

@@ -3,10 +3,11 @@ Namespace Simulator_TDS.SubS_TDSPackage
 Partial Public Class D26
     Inherits EULYNX_Profile.Controls.BoolSlider.BoolSlider
     Implements SySimFWK.OISimDevice
+    Protected WithEvents SimCore As SySimFWK.OSimDeviceCore
 
 
     <System.ComponentModel.Category("SySim"), System.ComponentModel.Description("Control Tooltip")>
-    Public Property SySimTooltip As String = "D26:BoolSlider" Implements SySimFWK.OISimDevice.SySimTooltip
+    Public Property SySimTooltip As String = "D26:BoolSlider"
 
 
     Public Overridable Function GetSimCore() As SySimFWK.OSimDeviceCore Implements SySimFWK.OISimDevice.GetSimCore

@@ -3,10 +3,11 @@ Namespace Simulator_TDS.SubS_TDSPackage
 Partial Public Class D30
     Inherits EULYNX_Profile.Controls.InputIntegerBox.InputIntegerBox
     Implements SySimFWK.OISimDevice
+    Protected WithEvents SimCore As SySimFWK.OSimDeviceCore
 
 
     <System.ComponentModel.Category("SySim"), System.ComponentModel.Description("Control Tooltip")>
-    Public Property SySimTooltip As String = "D30:InputIntegerBox" Implements SySimFWK.OISimDevice.SySimTooltip
+    Public Property SySimTooltip As String = "D30:InputIntegerBox"
 
 
     Public Overridable Function GetSimCore() As SySimFWK.OSimDeviceCore Implements SySimFWK.OISimDevice.GetSimCore

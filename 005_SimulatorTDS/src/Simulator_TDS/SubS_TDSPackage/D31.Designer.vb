@@ -3,10 +3,11 @@ Namespace Simulator_TDS.SubS_TDSPackage
 Partial Public Class D31
     Inherits EULYNX_Profile.Controls.InputIntegerBox.InputIntegerBox
     Implements SySimFWK.OISimDevice
+    Protected WithEvents SimCore As SySimFWK.OSimDeviceCore
 
 
     <System.ComponentModel.Category("SySim"), System.ComponentModel.Description("Control Tooltip")>
-    Public Property SySimTooltip As String = "D31:InputIntegerBox" Implements SySimFWK.OISimDevice.SySimTooltip
+    Public Property SySimTooltip As String = "D31:InputIntegerBox"
 
 
     Public Overridable Function GetSimCore() As SySimFWK.OSimDeviceCore Implements SySimFWK.OISimDevice.GetSimCore

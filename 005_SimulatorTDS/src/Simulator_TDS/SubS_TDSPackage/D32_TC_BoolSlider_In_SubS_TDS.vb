@@ -12,6 +12,7 @@ Namespace Simulator_TDS.SubS_TDSPackage
 
 <ToolboxItem(True)>
 Partial Public Class D32_TC : Inherits EULYNX_Profile.Controls.BoolSlider.BoolSlider : Implements OISimDevice
+	Protected WithEvents SimCore As SySimFWK.OSimDeviceCore
 
 #Region "Dynamic Properties"
 #End Region

@@ -21,7 +21,7 @@ inherits Simulation_Package.F_SCI_TDS_Report_Track_Circuit
 
     Private _SySimTooltip As String = "F10:F_SCI_TDS_Report_Track_Circuit"
     <ComponentModel.Category("SySim"), ComponentModel.Description("Control Tooltip")>
-    Public Property SySimTooltip As String Implements OISimDevice.SySimTooltip
+    Public Property SySimTooltip As String
         Get
             Return _SySimTooltip
         End Get

@@ -95,7 +95,7 @@ Namespace Simulator_TDS.SubS_TDSPackage
 		Protected WithEvents SimCore As OSimDeviceCore
 		Private _SySimTooltip As String = "F12:F_SCI_TDS_Report_TDP"
 		<System.ComponentModel.Category("SySim"), System.ComponentModel.Description("Control Tooltip")> _
-		 Public Property SySimTooltip As String Implements OISimDevice.SySimTooltip
+		 Public Property SySimTooltip As String
 			Get
 				Return _SySimTooltip
 			End Get

@@ -24,7 +24,7 @@ inherits Simulation_Package.F_Observe_Occupancy_Status
     ''' </summary>
     Private _SySimTooltip As String = "F1:F_Observe_Occupancy_Status"
     <ComponentModel.Category("SySim"), ComponentModel.Description("Control Tooltip")>
-    Public Property SySimTooltip As String Implements OISimDevice.SySimTooltip
+    Public Property SySimTooltip As String
         Get
             Return _SySimTooltip
         End Get

@@ -34,7 +34,7 @@ Public Class Gen_D23
 
 	<Category("SySim")>
 	<Description("Control Tooltip")>
-	Public Property SySimTooltip As String = "Gen_D23:" + "BoolSlider" Implements OISimDevice.SySimTooltip
+	Public Property SySimTooltip As String = "Gen_D23:" + "BoolSlider"
 
 	Private LastScanTime As TimeSpan
 	

@@ -35,7 +35,7 @@ Public Class Gen_D3
 
 	<Category("SySim")>
 	<Description("Control Tooltip")>
-	Public Property SySimTooltip As String = "Gen_D3:" + "InputTextBox" Implements OISimDevice.SySimTooltip
+	Public Property SySimTooltip As String = "Gen_D3:" + "InputTextBox"
 
 	Private LastScanTime As TimeSpan
 	

@@ -34,7 +34,7 @@ Public Class Gen_D39
 
 	<Category("SySim")>
 	<Description("Control Tooltip")>
-	Public Property SySimTooltip As String = "Gen_D39:" + "BoolSlider" Implements OISimDevice.SySimTooltip
+	Public Property SySimTooltip As String = "Gen_D39:" + "BoolSlider"
 
 	Private LastScanTime As TimeSpan
 	

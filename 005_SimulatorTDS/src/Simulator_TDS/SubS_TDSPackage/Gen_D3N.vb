@@ -34,7 +34,7 @@ Public Class Gen_D3N
 
 	<Category("SySim")>
 	<Description("Control Tooltip")>
-	Public Property SySimTooltip As String = "Gen_D3N:" + "InputTextBox" Implements OISimDevice.SySimTooltip
+	Public Property SySimTooltip As String = "Gen_D3N:" + "InputTextBox"
 
 	Private LastScanTime As TimeSpan
 	

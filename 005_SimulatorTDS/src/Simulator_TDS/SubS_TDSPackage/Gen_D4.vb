@@ -34,7 +34,7 @@ Public Class Gen_D4
 
 	<Category("SySim")>
 	<Description("Control Tooltip")>
-	Public Property SySimTooltip As String = "Gen_D4:" + "InputTextBox" Implements OISimDevice.SySimTooltip
+	Public Property SySimTooltip As String = "Gen_D4:" + "InputTextBox"
 
 	Private LastScanTime As TimeSpan
 	

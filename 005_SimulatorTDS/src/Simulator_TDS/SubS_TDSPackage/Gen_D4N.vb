@@ -34,7 +34,7 @@ Public Class Gen_D4N
 
 	<Category("SySim")>
 	<Description("Control Tooltip")>
-	Public Property SySimTooltip As String = "Gen_D4N:" + "InputTextBox" Implements OISimDevice.SySimTooltip
+	Public Property SySimTooltip As String = "Gen_D4N:" + "InputTextBox"
 
 	Private LastScanTime As TimeSpan
 	

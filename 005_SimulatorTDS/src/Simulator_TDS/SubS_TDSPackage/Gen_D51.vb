@@ -33,7 +33,7 @@ Public Class Gen_d51
 
 	<Category("SySim")>
 	<Description("Control Tooltip")>
-	Public Property SySimTooltip As String = "Gen_d51:" + "OutputTextBox" Implements OISimDevice.SySimTooltip
+	Public Property SySimTooltip As String = "Gen_d51:" + "OutputTextBox"
 
 	Private LastScanTime As TimeSpan
 	

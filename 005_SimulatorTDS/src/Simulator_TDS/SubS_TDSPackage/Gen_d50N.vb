@@ -33,7 +33,7 @@ Public Class Gen_D50N
 
 	<Category("SySim")>
 	<Description("Control Tooltip")>
-	Public Property SySimTooltip As String = "Gen_D50N:" + "OutputTextBox" Implements OISimDevice.SySimTooltip
+	Public Property SySimTooltip As String = "Gen_D50N:" + "OutputTextBox"
 
 	Private LastScanTime As TimeSpan
 	

@@ -67,7 +67,7 @@ Namespace Simulator_TDS.SubS_TDSPackage
 
         <System.ComponentModel.Category("SySim")>
         <System.ComponentModel.Description("Control Tooltip")>
-        Public Property SySimTooltip As String = "H1:Hilfsblock" Implements SySimFWK.OISimDevice.SySimTooltip
+        Public Property SySimTooltip As String = "H1:Hilfsblock"
 
     End Class
 End Namespace

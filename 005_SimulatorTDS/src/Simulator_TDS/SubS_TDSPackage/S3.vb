@@ -47,13 +47,27 @@ Public Class S3_S_SCI_TDS_Receive_Track_Circuit_In_SubS_TDS : Inherits OSimDevic
 		End Class
 
 	''' <summary>
-	''' Bind only calls UnBind and makes no connections, so after binding none of S3's outputs lead
-	''' to another part.
+	''' Bind drops the old connections, then joins S3's outputs to the TVPS 2 displays d66 to d69
+	''' and t66.
 	''' </summary>
 	Public Overrides Sub Bind(ErrList As OErrorList)
 		Dim Dest As OSimDeviceCore = Nothing
 		UnBind()
-
+		For Each Dest In GetSimMaster.GetAllSimCoreNamed("SubS_TDS.d66")
+			BindPort(Dest, "d66out_Ability_To_Be_Forced_To_Clear", "inp", ErrList)
+		Next
+		For Each Dest In GetSimMaster.GetAllSimCoreNamed("SubS_TDS.d69")
+			BindPort(Dest, "d66out_Disturbance_Status", "inp", ErrList)
+		Next
+		For Each Dest In GetSimMaster.GetAllSimCoreNamed("SubS_TDS.d68")
+			BindPort(Dest, "d66out_POM_Status", "inp", ErrList)
+		Next
+		For Each Dest In GetSimMaster.GetAllSimCoreNamed("SubS_TDS.d67")
+			BindPort(Dest, "d66out_TVPS_Occupancy_Status", "inp", ErrList)
+		Next
+		For Each Dest In GetSimMaster.GetAllSimCoreNamed("SubS_TDS.t66")
+			BindPort(Dest, "t66out_TVPS_Occupancy_Status", "inp", ErrList)
+		Next
 	End Sub
 		Public Sub New(N As String, D As S_SCI_TDS_Receive_Track_Circuit)
 			MyBase.New(D, N)

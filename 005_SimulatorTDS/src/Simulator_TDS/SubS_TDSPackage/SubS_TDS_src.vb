@@ -25,7 +25,7 @@ Namespace Simulator_TDS.SubS_TDSPackage
 		
 		<CategoryAttribute("SySim"), _
 			DescriptionAttribute("Control Tooltip")> _
-		Public Property SySimTooltip As String Implements SySimFWK.OISimDevice.SySimTooltip
+		Public Property SySimTooltip As String
 			Get
 				Return _SySimTooltip
 			End Get
@@ -309,7 +309,7 @@ Namespace Simulator_TDS.SubS_TDSPackage
 		
 		<CategoryAttribute("SySim"), _
 			DescriptionAttribute("Control Tooltip")> _
-		Public Property SySimTooltip As String Implements SySimFWK.OISimDevice.SySimTooltip
+		Public Property SySimTooltip As String
 			Get
 				Return _SySimTooltip
 			End Get

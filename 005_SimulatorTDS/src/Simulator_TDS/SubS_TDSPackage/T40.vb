@@ -11,7 +11,7 @@ Namespace Simulator_TDS.SubS_TDSPackage
         Private _SySimTooltip As String = "T40:PulseButton"
         <System.ComponentModel.Category("SySim")>
         <System.ComponentModel.Description("Control Tooltip")>
-        Public Property SySimTooltip As String Implements SySimFWK.OISimDevice.SySimTooltip
+        Public Property SySimTooltip As String
             Get
                 Return _SySimTooltip
             End Get

@@ -5,7 +5,6 @@ Imports System.Drawing.Design
 Imports System.ComponentModel
 Imports SySimFWK
 Imports EULYNX_Profile.Controls.BoolSlider
-Imports Simulator_TDS.SubS_TDSPackage.D63_BoolSlider_In_SubS_TDS.OutputPort_outp
 #End Region
 
 Namespace Simulator_TDS.SubS_TDSPackage

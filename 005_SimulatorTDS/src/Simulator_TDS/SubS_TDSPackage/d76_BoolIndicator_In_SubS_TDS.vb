@@ -5,7 +5,6 @@ Imports System.Drawing.Design
 Imports System.ComponentModel
 Imports SySimFWK
 Imports EULYNX_Profile.Controls.BoolIndicator
-Imports Simulator_TDS.SubS_TDSPackage.d76_BoolIndicator_In_SubS_TDS.InputPort_inp
 #End Region
 
 Namespace Simulator_TDS.SubS_TDSPackage

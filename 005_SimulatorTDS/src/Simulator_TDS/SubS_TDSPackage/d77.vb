@@ -5,6 +5,7 @@ Namespace Simulator_TDS.SubS_TDSPackage
 Partial Public Class d77
 	Inherits EULYNX_Profile.Controls.OutputIntegerBox.OutputIntegerBox
 	Implements OISimDevice
+	Protected WithEvents SimCore As SySimFWK.OSimDeviceCore
 
     <System.ComponentModel.Category("SySim")>
     <System.ComponentModel.Description("Control Tooltip")>
