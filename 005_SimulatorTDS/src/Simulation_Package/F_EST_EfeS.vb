@@ -66,28 +66,28 @@ Public Class F_EST_EfeS
 			Dim Simulation_Packge_F_EST_EfeS As F_EST_EfeS = DirectCast(Target, F_EST_EfeS)
 			Simulation_Packge_F_EST_EfeS.Sender = Msg.GetSender
 			Select Case Msg.GetId
-				Case 41 ' PDI_Connection_Closed
+				Case PDI_Connection_Closed.Id ' PDI_Connection_Closed
 					Dim this As PDI_Connection_Closed = DirectCast(Msg, PDI_Connection_Closed)
 					Simulation_Packge_F_EST_EfeS.RtsPDI_Connection_Closed()
-				Case 12 ' PDI_Released_For_Maintenance
+				Case PDI_Released_For_Maintenance.Id ' PDI_Released_For_Maintenance
 					Dim this As PDI_Released_For_Maintenance = DirectCast(Msg, PDI_Released_For_Maintenance)
 					Simulation_Packge_F_EST_EfeS.RtsPDI_Released_For_Maintenance()
-				Case 0 ' MDM_Triggered_Reset
+				Case MDM_Triggered_Reset.Id ' MDM_Triggered_Reset
 					Dim this As MDM_Triggered_Reset = DirectCast(Msg, MDM_Triggered_Reset)
 					Simulation_Packge_F_EST_EfeS.RtsMDM_Triggered_Reset()
-				Case 34 ' Reboot_Required
+				Case Reboot_Required.Id ' Reboot_Required
 					Dim this As Reboot_Required = DirectCast(Msg, Reboot_Required)
 					Simulation_Packge_F_EST_EfeS.RtsReboot_Required()
-				Case 2 ' Data_Update_Finished
+				Case Data_Update_Finished.Id ' Data_Update_Finished
 					Dim this As Data_Update_Finished = DirectCast(Msg, Data_Update_Finished)
 					Simulation_Packge_F_EST_EfeS.RtsData_Update_Finished()
-				Case 14 ' PDI_Connection_Established
+				Case PDI_Connection_Established.Id ' PDI_Connection_Established
 					Dim this As PDI_Connection_Established = DirectCast(Msg, PDI_Connection_Established)
 					Simulation_Packge_F_EST_EfeS.RtsPDI_Connection_Established()
-				Case 28 ' MDM_Commanded_Maintenance
+				Case MDM_Commanded_Maintenance.Id ' MDM_Commanded_Maintenance
 					Dim this As MDM_Commanded_Maintenance = DirectCast(Msg, MDM_Commanded_Maintenance)
 					Simulation_Packge_F_EST_EfeS.RtsMDM_Commanded_Maintenance()
-				Case 51 ' PDI_Connection_Started
+				Case PDI_Connection_Started.Id ' PDI_Connection_Started
 					Dim this As PDI_Connection_Started = DirectCast(Msg, PDI_Connection_Started)
 					Simulation_Packge_F_EST_EfeS.RtsPDI_Connection_Started()
 			End Select

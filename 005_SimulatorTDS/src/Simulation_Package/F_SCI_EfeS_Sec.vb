@@ -1375,31 +1375,31 @@ Namespace Simulation_Package
 			Instance.Sender = Msg.GetSender
 			Dim Cd_Close_PDIMsg As Cd_Close_PDI
 			Select Case (Msg.GetId)
-				Case 23 ' Cd_Close_PDI
+				Case Cd_Close_PDI.Id ' Cd_Close_PDI
 					Cd_Close_PDIMsg = Msg
 					Instance.RtsCd_Close_PDI(Cd_Close_PDIMsg.RequestedCloseReason)
 					Return
-				Case 11 ' Cd_Release_PDI_for_Maintenance
+				Case Cd_Release_PDI_for_Maintenance.Id ' Cd_Release_PDI_for_Maintenance
 					Dim Cd_Release_PDI_for_MaintenanceMsg As Cd_Release_PDI_for_Maintenance = Msg
 					Instance.RtsCd_Release_PDI_for_Maintenance()
 					Return
-				Case 3 ' NotReady_For_PDI_Connection
+				Case NotReady_For_PDI_Connection.Id ' NotReady_For_PDI_Connection
 					Dim NotReady_For_PDI_ConnectionMsg As NotReady_For_PDI_Connection = Msg
 					Instance.RtsNotReady_For_PDI_Connection()
 					Return
-				Case 25 ' Cd_Initialisation_Request
+				Case Cd_Initialisation_Request.Id ' Cd_Initialisation_Request
 					Dim Cd_Initialisation_RequestMsg As Cd_Initialisation_Request = Msg
 					Instance.RtsCd_Initialisation_Request()
 					Return
-				Case 30 ' Status_Report_Completed
+				Case Status_Report_Completed.Id ' Status_Report_Completed
 					Dim Status_Report_CompletedMsg As Status_Report_Completed = Msg
 					Instance.RtsStatus_Report_Completed()
 					Return
-				Case 53 ' Cd_PDI_Version_Check
+				Case Cd_PDI_Version_Check.Id ' Cd_PDI_Version_Check
 					Dim Cd_PDI_Version_CheckMsg As Cd_PDI_Version_Check = Msg
 					Instance.RtsCd_PDI_Version_Check(Cd_PDI_Version_CheckMsg.PDI_Version)
 					Return
-				Case 19 ' Ready_For_PDI_Connection
+				Case Ready_For_PDI_Connection.Id ' Ready_For_PDI_Connection
 					Dim Ready_For_PDI_ConnectionMsg As Ready_For_PDI_Connection = Msg
 					Instance.RtsReady_For_PDI_Connection()
 					Return

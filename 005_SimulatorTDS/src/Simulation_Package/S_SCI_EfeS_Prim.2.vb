@@ -1927,36 +1927,34 @@ Partial Public Class S_SCI_EfeS_Prim
         Public Overrides Sub DispatchOne(ByVal [Target] As SMSupport.SMQueued, ByVal Msg As SMSupport.SMMessage)
             Dim targetSMI As S_SCI_EfeS_Prim = CType([Target],S_SCI_EfeS_Prim)
             targetSMI.Sender = Msg.GetSender
-            ' Message ids map as follows: 33 PDI_Not_Available, 26 PDI_Version_Check, 16
-            ' Reset_PDI, 13 Start_Initialisation, 20 Initialisation_Completed, 29 PDI_Available.
-            ' Any other id is ignored.
+            ' Each case is the Id of the message class it names. Any other id is ignored.
             Select Case Msg.GetId
-                Case 33
+                Case Msg_PDI_Not_Available.Id
                     
                     Dim myMsg As Msg_PDI_Not_Available = CType(Msg,Msg_PDI_Not_Available)
                     targetSMI.RtsMsg_PDI_Not_Available()
                     
-                Case 26
+                Case Msg_PDI_Version_Check.Id
                     
                     Dim myMsg As Msg_PDI_Version_Check = CType(Msg,Msg_PDI_Version_Check)
                     targetSMI.RtsMsg_PDI_Version_Check(myMsg.Result, myMsg.ChecksumData, myMsg.PDIVersion)
                     
-                Case 16
+                Case Msg_Reset_PDI.Id
                     
                     Dim myMsg As Msg_Reset_PDI = CType(Msg,Msg_Reset_PDI)
                     targetSMI.RtsMsg_Reset_PDI(myMsg.ReportedResetReason)
                     
-                Case 13
+                Case Msg_Start_Initialisation.Id
                     
                     Dim myMsg As Msg_Start_Initialisation = CType(Msg,Msg_Start_Initialisation)
                     targetSMI.RtsMsg_Start_Initialisation()
                     
-                Case 20
+                Case Msg_Initialisation_Completed.Id
                     
                     Dim myMsg As Msg_Initialisation_Completed = CType(Msg,Msg_Initialisation_Completed)
                     targetSMI.RtsMsg_Initialisation_Completed()
                     
-                Case 29
+                Case Msg_PDI_Available.Id
                     
                     Dim myMsg As Msg_PDI_Available = CType(Msg,Msg_PDI_Available)
                     targetSMI.RtsMsg_PDI_Available()

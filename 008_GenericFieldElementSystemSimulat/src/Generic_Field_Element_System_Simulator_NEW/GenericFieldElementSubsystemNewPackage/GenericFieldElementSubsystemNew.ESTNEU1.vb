@@ -255,7 +255,7 @@ Public Class ESTNEU1
             ' The ports are fetched only after the core exists, since they were created in its
             ' constructor.
             D20in_Con_MDM_Used = SimCore.GetInPorts("D20in_Con_MDM_Used")
-            D21in_Con_tmax_No_Maintenence = SimCore.GetInPorts("D21in_Con_tmax_No_Maintenence")
+            D21in_Con_tmax_No_Maintenance = SimCore.GetInPorts("D21in_Con_tmax_No_Maintenence")
             d51out_EST_EfeS_State = SimCore.GetOutPorts("d51out_EST_EfeS_State")
             d52out_EST_EfeS_init_SubState = SimCore.GetOutPorts("d52out_EST_EfeS_init_SubState")
             p2inout = SimCore.GetInOutPorts("p2inout")
