@@ -1,0 +1,104 @@
+' The control bar's button states through the start gate and Run / Pause / Step / Stop, and the
+' order of one simulation step.
+Public Class ControlBarTests
+    Implements IDisposable
+    Private ReadOnly F As New TestSimForm
+    Private ReadOnly Bar As PredefinedControls.SySimControlBar = F.Bar
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        F.Dispose()
+    End Sub
+
+    ' Enabled state of Run, Pause, Step and Stop, in that order.
+    Private Function Buttons() As String
+        Return String.Join(",", {Bar.OCRun, Bar.OCPause, Bar.OCStep, Bar.OCExit}.Select(Function(B) If(B.Enabled, "on", "off")))
+    End Function
+
+    <Fact>
+    Public Sub GateEnablesRunAndPauseOnly()
+        F.StartGate()
+        Assert.True(F.Master.GetReady)
+        Assert.Equal("on,on,off,off", Buttons())
+    End Sub
+
+    <Fact>
+    Public Sub GateKeepsPollingUntilEveryCoreIsReady()
+        F.Dst.Ready = False
+        F.StartGate()
+        Assert.Equal("off,off,off,off", Buttons())
+        F.Dst.Ready = True
+        Dim Until = Date.Now.AddSeconds(3)
+        While Not F.Master.GetReady AndAlso Date.Now < Until
+            Application.DoEvents()
+        End While
+        Assert.Equal("on,on,off,off", Buttons())
+    End Sub
+
+    <Fact>
+    Public Sub RunEnablesPauseAndStopOnly()
+        F.StartGate()
+        Bar.OCRun.PerformClick()
+        Assert.Equal("off,on,off,on", Buttons())
+        Assert.Equal("0.000", Bar.OCTime.Text)
+    End Sub
+
+    <Fact>
+    Public Sub PauseWhileRunningEnablesRunStepAndStop()
+        F.StartGate()
+        Bar.OCRun.PerformClick()
+        Bar.OCPause.PerformClick()
+        Assert.True(F.Master.GetSuspended)
+        Assert.Equal("on,off,on,on", Buttons())
+    End Sub
+
+    <Fact>
+    Public Sub StepWhileRunningOnlyPauses()
+        F.StartGate()
+        Bar.OCRun.PerformClick()
+        Bar.OCStep.PerformClick()
+        Assert.True(F.Master.GetSuspended)
+        Assert.Equal("0.000", Bar.OCTime.Text)
+        Assert.Equal("on,off,on,on", Buttons())
+    End Sub
+
+    <Fact>
+    Public Sub StepWhilePausedAdvancesOneStep()
+        F.StartGate()
+        Bar.OCPause.PerformClick()
+        Assert.Equal("0.000", Bar.OCTime.Text)
+        Bar.OCStep.PerformClick()
+        Bar.OCStep.PerformClick()
+        Assert.Equal("0.200", Bar.OCTime.Text)
+        Assert.Equal("on,off,on,on", Buttons())
+    End Sub
+
+    <Fact>
+    Public Sub StopHaltsAndRunsTheGateAgain()
+        F.StartGate()
+        Bar.OCRun.PerformClick()
+        F.Dst.Ready = False
+        Bar.OCExit.PerformClick()
+        Assert.True(F.Master.GetHalted)
+        Assert.Equal("off,off,off,off", Buttons())
+    End Sub
+
+    <Fact>
+    Public Sub RunAfterStopStartsAgainAtTimeZero()
+        F.StartGate()
+        Bar.OCPause.PerformClick()
+        Bar.OCStep.PerformClick()
+        Bar.OCExit.PerformClick()
+        Assert.Equal("on,on,off,off", Buttons())
+        Bar.OCPause.PerformClick()
+        Assert.Equal("0.000", Bar.OCTime.Text)
+    End Sub
+
+    <Fact>
+    Public Sub StepReadsAllInputsThenAdvancesAllThenWritesAll()
+        F.StartGate()
+        Bar.OCPause.PerformClick()
+        F.Trace.Clear()
+        Bar.OCStep.PerformClick()
+        Assert.Equal({"Read Src", "Read Dst", "Advance Src", "Advance Dst", "Write Src", "Write Dst"}, F.Trace)
+    End Sub
+End Class

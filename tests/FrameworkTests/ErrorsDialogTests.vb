@@ -1,0 +1,26 @@
+' The Errors button opens the dialog listing start-gate errors, then check errors.
+Public Class ErrorsDialogTests
+    Implements IDisposable
+    ' Dst does not drive Src's input: Check warns about it.
+    Private ReadOnly F As New TestSimForm(DstBindsBack:=False)
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        F.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub ErrorsDialogListsGateThenCheckErrors()
+        F.Dst.Ready = False
+        F.StartGate()
+        Assert.True(F.Bar.OCErrors.Enabled)
+        Using W As New ModalWatch
+            F.Bar.OCErrors.PerformClick()
+            Dim Dlg = Assert.IsType(Of ErrorForm)(Assert.Single(W.Closed))
+            Dim Text = Dlg.ErrorText.Text
+            Dim Gate = Text.IndexOf("Error:Dst not ready")
+            Dim Check = Text.IndexOf("Warning:No driving output ports connected" & ControlChars.NewLine & "  Input port 'In' on part 'Src'")
+            Assert.InRange(Gate, 0, Integer.MaxValue)
+            Assert.InRange(Check, Gate + 1, Integer.MaxValue)
+        End Using
+    End Sub
+End Class
