@@ -101,4 +101,33 @@ Public Class ControlBarTests
         Bar.OCStep.PerformClick()
         Assert.Equal({"Read Src", "Read Dst", "Advance Src", "Advance Dst", "Write Src", "Write Dst"}, F.Trace)
     End Sub
+
+    ' The right-click menu's boxes and Done items, and the master's step timer, are not public.
+    Private Function Member(Owner As Object, Name As String) As Object
+        Dim Flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        Dim T As Type = Owner.GetType
+        While T.GetProperty(Name, Flags) Is Nothing AndAlso T.GetField(Name, Flags) Is Nothing
+            T = T.BaseType
+        End While
+        If T.GetProperty(Name, Flags) IsNot Nothing Then Return T.GetProperty(Name, Flags).GetValue(Owner)
+        Return T.GetField(Name, Flags).GetValue(Owner)
+    End Function
+
+    <Fact>
+    Public Sub MenuSetsTheStepAndTheSlowdownOfTheRun()
+        F.StartGate()
+        CType(Member(Bar, "TSimulationStep"), ToolStripItem).Text = "0,5"
+        CType(Member(Bar, "DoneToolStripMenuItem"), ToolStripItem).PerformClick()
+        CType(Member(Bar, "TSlowDown"), ToolStripItem).Text = "2"
+        CType(Member(Bar, "ToolStripMenuItem1"), ToolStripItem).PerformClick()
+        Bar.OCRun.PerformClick()
+        Assert.Equal(1000, CType(Member(F.Master, "Tmr"), Timer).Interval)
+        Bar.OCStep.PerformClick()
+        Bar.OCStep.PerformClick()
+        Assert.Equal("0.500", Bar.OCTime.Text)
+        ' A box without a positive number keeps the setting and shows it again.
+        CType(Member(Bar, "TSimulationStep"), ToolStripItem).Text = "0"
+        CType(Member(Bar, "DoneToolStripMenuItem"), ToolStripItem).PerformClick()
+        Assert.Equal("0.5", CType(Member(Bar, "TSimulationStep"), ToolStripItem).Text)
+    End Sub
 End Class

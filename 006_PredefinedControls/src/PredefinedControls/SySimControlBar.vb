@@ -151,6 +151,37 @@ Public Class SySimControlBar : Implements SySimFWK.OISimDevice
         Call KNumericFilter(sender, e)
     End Sub
 
+    ' The right-click settings, taken when their Done item is clicked: the simulation step (the box
+    ' is in seconds) and the realtime slowdown factor. A new step counts from the next step; the
+    ' step timer takes both when the run starts or resumes.
+    Private StepMs As Integer = 100
+    Private SlowDown As Double = 1
+
+    Public Function GetStepMs() As Integer
+        Return StepMs
+    End Function
+
+    Public Function GetSlowDown() As Double
+        Return SlowDown
+    End Function
+
+    ' Both separators pass the key filter; a box that holds no positive number keeps the setting.
+    Private Shared Function ParsePositive(Text As String, ByRef Value As Double) As Boolean
+        Return Double.TryParse(Text.Replace(",", "."), Globalization.NumberStyles.Float, Globalization.CultureInfo.InvariantCulture, Value) AndAlso Value > 0
+    End Function
+
+    Private Sub EvStepDone(sender As Object, e As EventArgs) Handles DoneToolStripMenuItem.Click
+        Dim V As Double
+        If ParsePositive(TSimulationStep.Text, V) AndAlso V >= 0.001 Then StepMs = CInt(V * 1000)
+        TSimulationStep.Text = (StepMs / 1000).ToString(Globalization.CultureInfo.InvariantCulture)
+    End Sub
+
+    Private Sub EvSlowDownDone(sender As Object, e As EventArgs) Handles ToolStripMenuItem1.Click
+        Dim V As Double
+        If ParsePositive(TSlowDown.Text, V) Then SlowDown = V
+        TSlowDown.Text = SlowDown.ToString(Globalization.CultureInfo.InvariantCulture)
+    End Sub
+
 #End Region
 
 End Class

@@ -89,6 +89,7 @@ Public Class OSimMaster
                 Tmr.Stop()
                 SetSuspendStatus(True)
             Else
+                SetTimerInterval()
                 Tmr.Start()
                 SetSuspendStatus(False)
             End If
@@ -180,7 +181,7 @@ Public Class OSimMaster
             SimTime = TimeSpan.Zero
             ' Replaces the gate-polling timer, which SimStartGate stopped when the gate passed.
             Tmr = New System.Windows.Forms.Timer
-            Tmr.Interval = StepTimeMs()
+            SetTimerInterval()
             AddHandler Tmr.Tick, AddressOf TimedSimStep
             If Not AndSuspend Then Tmr.Start()
             '3) Arming and possibly running
@@ -343,8 +344,14 @@ Public Class OSimMaster
     ''' Sets both the timer interval and the clock increment, so an override changes both together.
     ''' </summary>
     Protected Overridable Function StepTimeMs() As Integer
-        Return 100   '0.1 seconds...
+        Return TheControlBar.GetStepMs()   '0.1 seconds unless set on the control bar's menu
     End Function
+    ''' <summary>
+    ''' Realtime runs one step per step time; the control bar's slowdown factor stretches that.
+    ''' </summary>
+    Private Sub SetTimerInterval()
+        Tmr.Interval = Math.Max(1, CInt(StepTimeMs() * TheControlBar.GetSlowDown()))
+    End Sub
     '
     Private Sub AddNamedSimCores(ByVal Core As OSimDeviceCore)
         ' The first core with a given full name creates the group; later ones join it.
