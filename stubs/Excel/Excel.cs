@@ -17,24 +17,10 @@ namespace Microsoft.Office.Interop.Excel
     {
         public bool Visible { get; set; }
         public XlCommentDisplayMode DisplayCommentIndicator { get; set; }
-        public Workbooks Workbooks { get; }
+        public Workbooks Workbooks { get; } = new Workbooks();
         public Window ActiveWindow { get; } = new Window();
+        // Excel raises it when its user closes a workbook; nobody can close this one.
         public event AppEvents_WorkbookBeforeCloseEventHandler WorkbookBeforeClose;
-
-        public Application()
-        {
-            Workbooks = new Workbooks(this);
-        }
-
-        // Asks the handlers first, as closing a workbook in Excel does; true when it was closed.
-        internal bool CloseWorkbook(Workbook Wb)
-        {
-            bool Cancel = false;
-            WorkbookBeforeClose?.Invoke(Wb, ref Cancel);
-            if (!Cancel)
-                Workbooks.Items.Remove(Wb);
-            return !Cancel;
-        }
     }
 
     public class Window
@@ -44,49 +30,29 @@ namespace Microsoft.Office.Interop.Excel
 
     public class Workbooks
     {
-        private readonly Application App;
         internal readonly List<Workbook> Items = new List<Workbook>();
-
-        internal Workbooks(Application PApp)
-        {
-            App = PApp;
-        }
 
         public Workbook Add(object Template = null)
         {
-            var Wb = new Workbook(App);
+            var Wb = new Workbook();
             Items.Add(Wb);
             return Wb;
         }
-
-        public int Count { get { return Items.Count; } }
-
-        // 1-based, as in Excel.
-        public Workbook this[object Index] { get { return Items[Convert.ToInt32(Index) - 1]; } }
     }
 
     public class Workbook
     {
-        private readonly Application App;
         public Sheets Worksheets { get; } = new Sheets();
 
-        internal Workbook(Application PApp)
+        internal Workbook()
         {
-            App = PApp;
             Worksheets.Items.Add(new Worksheet());
-        }
-
-        public bool Close()
-        {
-            return App.CloseWorkbook(this);
         }
     }
 
     public class Sheets
     {
         internal readonly List<Worksheet> Items = new List<Worksheet>();
-
-        public int Count { get { return Items.Count; } }
 
         // 1-based, as in Excel.
         public object this[object Index] { get { return Items[Convert.ToInt32(Index) - 1]; } }
@@ -235,8 +201,6 @@ namespace Microsoft.Office.Interop.Excel
                 return new Range(Sheet, R, Cl, R, Cl, false);
             }
         }
-
-        public Range Cells { get { return new Range(Sheet, Row1, Col1, Row2, Col2, false); } }
 
         private IEnumerable<CellData> EachCell(bool Create)
         {

@@ -131,15 +131,17 @@ namespace SimSupport {
 		static private String SimModelId = null;
 
 		/// <summary>
-		/// Called by every state machine before it notifies; only the first call does the work.
+		/// Called by every state machine before it notifies. The native half it set up is gone (see
+		/// Module1), so it only marks the simulation initialised.
 		/// </summary>
 		public static void SimInitialize()
 		{
-			if (SimInitializeDone)
-				return;
 			SimInitializeDone = true;
 		}
 
+		/// <summary>
+		/// The model the state machines belong to, for the animation side.
+		/// </summary>
 		public static void SimSetModelId(String ModelId)
 		{
 			SimModelId = ModelId;
