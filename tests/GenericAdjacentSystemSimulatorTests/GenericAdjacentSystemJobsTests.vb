@@ -1,77 +1,29 @@
-Imports System.Drawing
-Imports System.Windows.Forms
-
 ''' <summary>
 ''' The jobs of the adjacent-system simulator, driven through its real form and SimMaster the way a
 ''' user drives them: start gate, control-bar Pause (start suspended) and Step, the form's buttons
-''' and text boxes, and the form's output boxes and pulse lamps.
+''' and text boxes, and the form's output boxes and pulse lamps (see FormDriver; each message hop
+''' between the blocks takes one step, a press gets eight).
 ''' </summary>
 Public Class GenericAdjacentSystemJobsTests
-    Implements IDisposable
-
-    Private Shared ReadOnly Lamps As String() = {"ScI_Prim_T6X1", "ScI_Prim_T27X1", "ScI_Sec_T27X1",
-        "T11out_PDI_Connection_Established1", "T17out_PDI_Connection_Closed1"}
-
-    Private ReadOnly Form As GenericAdjacentSystemForm
-    Private ReadOnly Bar As PredefinedControls.SySimControlBar
-    ' How many steps each lamp was lit in since the last Press.
-    Private ReadOnly Lit As New Dictionary(Of String, Integer)
+    Inherits FormDriver
 
     Public Sub New()
-        Form = New GenericAdjacentSystemForm()
-        Form.Show()
-        Application.DoEvents()
-        Bar = Form.Controls.OfType(Of PredefinedControls.SySimControlBar)().Single()
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        Form.Close()
-        Form.Dispose()
-    End Sub
-
-    Private Function Ctl(Name As String) As Control
-        Return Form.Controls.Find(Name, True).Single()
-    End Function
-
-    Private Function Txt(Name As String) As String
-        Return Ctl(Name).Text
-    End Function
-
-    Private Sub Steps(N As Integer)
-        For i As Integer = 1 To N
-            Bar.OCStep.PerformClick()
-            For Each L As String In Lamps
-                If Ctl(L).BackColor = Color.Orange Then Lit(L) = Count(L) + 1
-            Next
-        Next
-    End Sub
-
-    Private Function Count(Lamp As String) As Integer
-        Dim N As Integer = 0
-        Lit.TryGetValue(Lamp, N)
-        Return N
-    End Function
-
-    Private Sub Press(Name As String)
-        Lit.Clear()
-        CType(Ctl(Name), Button).PerformClick()
-        ' Each message hop between the blocks takes one step.
-        Steps(8)
+        MyBase.New(New GenericAdjacentSystemForm(), "SySimControlBar_GenericAdjacentSystem1", 8, 0, Shown:=True)
     End Sub
 
     ''' <summary>Start gate passed, then Pause starts the run suspended and Step advances it.</summary>
     Private Sub StartSuspended()
         Assert.True(Bar.OCRun.Enabled, "Run must be enabled after the start gate")
-        Bar.OCPause.PerformClick()
+        StartPaused()
         Steps(3)
     End Sub
 
     Private Sub AssertStates(Prim As String, Sec As String)
-        Assert.Equal(Prim & " / " & Sec, Txt("ScI_Prim_D50X1") & " / " & Txt("ScI_Sec_D50X1"))
+        Assert.Equal(Prim & " / " & Sec, Text("ScI_Prim_D50X1") & " / " & Text("ScI_Sec_D50X1"))
     End Sub
 
     Private Sub AssertReasons(Prim As String, Sec As String)
-        Assert.Equal(Prim & " / " & Sec, Txt("D60out_PDI_Impermissible_Reason1") & " / " & Txt("Sec_d60_PDI_Close_Reason1"))
+        Assert.Equal(Prim & " / " & Sec, Text("D60out_PDI_Impermissible_Reason1") & " / " & Text("Sec_d60_PDI_Close_Reason1"))
     End Sub
 
     Private Sub EstablishScp()
@@ -83,22 +35,22 @@ Public Class GenericAdjacentSystemJobsTests
     Public Sub StartingTheSimulationRequestsTheScp()
         StartSuspended()
         AssertStates("REQUESTED_NO_SCP", "REQUESTED_NO_SCP")
-        Assert.Equal(1, Count("ScI_Prim_T6X1"))
+        Assert.Equal(1, Pulses("ScI_Prim_T6X1"))
     End Sub
 
     <Fact>
     Public Sub RunStepsByItselfAndStopRestartsFromScratch()
         Assert.True(Bar.OCRun.Enabled)
         Bar.OCRun.PerformClick()
-        WaitFor(Function() Txt("ScI_Sec_D50X1") <> "")
+        WaitFor(Function() Text("ScI_Sec_D50X1") <> "")
         AssertStates("REQUESTED_NO_SCP", "REQUESTED_NO_SCP")
         CType(Ctl("ScI_X_T5X1"), Button).PerformClick()
-        WaitFor(Function() Txt("ScI_Prim_D50X1") = "RECEIVING_SEC_STATUS")
+        WaitFor(Function() Text("ScI_Prim_D50X1") = "RECEIVING_SEC_STATUS")
         AssertStates("RECEIVING_SEC_STATUS", "SENDING_SEC_STATUS")
         Bar.OCExit.PerformClick()
         WaitFor(Function() Bar.OCRun.Enabled)
         Bar.OCRun.PerformClick()
-        WaitFor(Function() Txt("ScI_Prim_D50X1") = "REQUESTED_NO_SCP")
+        WaitFor(Function() Text("ScI_Prim_D50X1") = "REQUESTED_NO_SCP")
         AssertStates("REQUESTED_NO_SCP", "REQUESTED_NO_SCP")
     End Sub
 
@@ -117,21 +69,21 @@ Public Class GenericAdjacentSystemJobsTests
         EstablishScp()
         Press("T1in_Sec_Status_Report_Completed1")
         AssertStates("CHECKING_SEC_STATUS", "RECEIVING_PRIM_STATUS")
-        Assert.Equal(1, Count("ScI_Prim_T27X1"))
+        Assert.Equal(1, Pulses("ScI_Prim_T27X1"))
         Press("ScI_Prim_T25X1")
         AssertStates("SENDING_PRIM_STATUS", "RECEIVING_PRIM_STATUS")
         Press("T2in_Prim_Status_Report_Completed1")
         AssertStates("WAITING_FOR_INIT_COMPLETION", "CHECKING_PRIM_STATUS")
-        Assert.Equal(1, Count("ScI_Sec_T27X1"))
+        Assert.Equal(1, Pulses("ScI_Sec_T27X1"))
         Press("ScI_Sec_T24X1")
         AssertStates("ESTABLISHED", "ESTABLISHED")
-        Assert.Equal(1, Count("T11out_PDI_Connection_Established1"))
+        Assert.Equal(1, Pulses("T11out_PDI_Connection_Established1"))
         AssertReasons("", "")
         ' Losing the SCP closes the established connection and asks for a new SCP.
         Press("ScI_X_T10X1")
         AssertStates("REQUESTED_NO_SCP", "REQUESTED_NO_SCP")
-        Assert.Equal(1, Count("T17out_PDI_Connection_Closed1"))
-        Assert.Equal(1, Count("ScI_Prim_T6X1"))
+        Assert.Equal(1, Pulses("T17out_PDI_Connection_Closed1"))
+        Assert.Equal(1, Pulses("ScI_Prim_T6X1"))
     End Sub
 
     <Theory>
@@ -191,7 +143,7 @@ Public Class GenericAdjacentSystemJobsTests
         Press("ScI_X_T10X1")
         Press("T45in_Reset_Severe_Error1")
         AssertStates("REQUESTED_NO_SCP", "REQUESTED_NO_SCP")
-        Assert.Equal(1, Count("ScI_Prim_T6X1"))
+        Assert.Equal(1, Pulses("ScI_Prim_T6X1"))
     End Sub
 
     <Fact>

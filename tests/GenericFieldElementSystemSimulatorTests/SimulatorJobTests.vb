@@ -1,80 +1,19 @@
-Imports System.Reflection
-
 ' The forms and the state machines' shared records are not built for several threads at once.
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
-''' Drives the simulator's real form as a user does: the start gate, Pause (run paused), Step, the
-''' buttons and input boxes of the form, and the output boxes it shows.
+''' Drives the simulator's real form (see FormDriver). A message between the state machines takes
+''' a step or two per hop; eight steps (0.8 s of simulated time) after a press or a set input let
+''' every exchange it starts run to its end.
 ''' </summary>
 Friend NotInheritable Class Sim
-    Implements IDisposable
-
-    Public ReadOnly Form As GenericFieldElementSubsystemNewForm
-    Private ReadOnly Master As OSimMaster
+    Inherits FormDriver
 
     Public Sub New()
-        Form = New GenericFieldElementSubsystemNewForm()
-        Master = CType(GetType(GenericFieldElementSubsystemNewForm).GetField("SimMaster", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Form), OSimMaster)
-        Master.EDoFormShown(Form, EventArgs.Empty)
-        Dim Bar = CType(Ctl("SySimControlBar_GenericFieldElementSubsystemNew1"), PredefinedControls.SySimControlBar)
-        Assert.True(Bar.OCRun.Enabled, "the start gate did not enable Run")
-        Master.DoSuspend()
+        MyBase.New(New GenericFieldElementSubsystemNewForm(), "SySimControlBar_GenericFieldElementSubsystemNew1", 8, 8)
+        StartPaused()
         Steps()
     End Sub
-
-    Public Function Ctl(Name As String) As Control
-        Return Form.Controls.Find(Name, True).Single()
-    End Function
-
-    ''' <summary>
-    ''' A message between the state machines takes a step or two per hop; eight steps (0.8 s of
-    ''' simulated time) let every exchange that one input starts run to its end.
-    ''' </summary>
-    Public Sub Steps(Optional N As Integer = 8)
-        For I As Integer = 1 To N
-            Master.DoStep()
-        Next
-    End Sub
-
-    ''' <summary>
-    ''' Clicks a button, also one on a tab page that is not shown (PerformClick skips those).
-    ''' </summary>
-    Private Sub Click(Name As String)
-        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Ctl(Name), {EventArgs.Empty})
-    End Sub
-
-    Public Sub Press(Name As String)
-        Click(Name)
-        Steps()
-    End Sub
-
-    ''' <summary>
-    ''' Presses a button step by step and tells whether the pulse indicator lit on any step.
-    ''' </summary>
-    Public Function PressAndWatch(Name As String, Indicator As String) As Boolean
-        Click(Name)
-        Dim Lit As Boolean = False
-        For I As Integer = 1 To 8
-            Steps(1)
-            Lit = Lit OrElse Ctl(Indicator).BackColor = Color.Orange
-        Next
-        Return Lit
-    End Function
-
-    Public Sub SetText(Name As String, Value As String)
-        Ctl(Name).Text = Value
-        Steps()
-    End Sub
-
-    Public Sub SetSlider(Name As String, Value As Integer)
-        CType(Ctl(Name), TrackBar).Value = Value
-        Steps()
-    End Sub
-
-    Public Function Text(Name As String) As String
-        Return Ctl(Name).Text
-    End Function
 
     ''' <summary>
     ''' Powers the EfeS up and lets it boot (T1, T4).
@@ -90,10 +29,6 @@ Friend NotInheritable Class Sim
     Public Sub Connect()
         Press("PrimT49in_Connect_PDI_EfeS1")
         Press("ScP_established1")
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        Form.Dispose()
     End Sub
 End Class
 
@@ -134,7 +69,7 @@ Public Class SimulatorJobTests
     Public Sub ConnectingThePdiReachesEstablished()
         Using S As New Sim()
             S.Boot()
-            Assert.True(S.PressAndWatch("PrimT49in_Connect_PDI_EfeS1", "PrimS_SCI_T6X1"), "T6 did not pulse")
+            Assert.True(S.Press("PrimT49in_Connect_PDI_EfeS1").Contains("PrimS_SCI_T6X1"), "T6 did not pulse")
             Assert.Equal("REQUESTED_NO_SCP", S.Text(PrimState))
             S.Press("ScP_established1")
             Assert.Equal("RECEIVING_STATUS", S.Text(PrimState))
@@ -152,7 +87,7 @@ Public Class SimulatorJobTests
             S.SetText("ScI_D3X1", "2")
             S.Boot()
             S.Press("PrimT49in_Connect_PDI_EfeS1")
-            Assert.True(S.PressAndWatch("ScP_established1", "PrimT46out_Con_Other_PDI_Version_Request1"), "T46 did not pulse")
+            Assert.True(S.Press("ScP_established1").Contains("PrimT46out_Con_Other_PDI_Version_Request1"), "T46 did not pulse")
             Assert.Equal("OTHER_VERSION_REQUIRED", S.Text(PrimState))
             Assert.Equal("PDI Other Version Required", S.Text(PrimReason))
             Assert.Equal("PDI Other Version Required", S.Text(SecReason))

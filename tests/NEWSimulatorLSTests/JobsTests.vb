@@ -9,14 +9,14 @@ Public Class JobsTests
     <Fact>
     Public Sub StartGateEnablesRunThenPauseEnablesStep()
         Dim H As New LSHarness(Sub(S)
-                                   Assert.True(S.Bar().OCRun.Enabled)
-                                   Assert.True(S.Bar().OCPause.Enabled)
-                                   Assert.False(S.Bar().OCStep.Enabled)
+                                   Assert.True(S.Bar.OCRun.Enabled)
+                                   Assert.True(S.Bar.OCPause.Enabled)
+                                   Assert.False(S.Bar.OCStep.Enabled)
                                End Sub)
-        Assert.True(H.Bar().OCStep.Enabled)
-        Assert.Equal("0.000", H.Bar().OCTime.Text)
+        Assert.True(H.Bar.OCStep.Enabled)
+        Assert.Equal("0.000", H.Bar.OCTime.Text)
         H.Steps(3)
-        Assert.Equal("0.300", H.Bar().OCTime.Text)
+        Assert.Equal("0.300", H.Bar.OCTime.Text)
     End Sub
 
     <Fact>
@@ -64,16 +64,16 @@ Public Class JobsTests
     <Fact>
     Public Sub ConfigurationSetsStartLuminosityAndAllowsDarkAspect()
         Dim H As New LSHarness(Sub(S)
-                                   S.Slide("In_BL3_Config1", True)
-                                   S.Slide("In_BL1_D301", True)
+                                   S.SetSlider("In_BL3_Config1", 1)
+                                   S.SetSlider("In_BL1_D301", 1)
                                End Sub)
         H.Connect()
         Assert.Equal("Day", H.Text("D9out_Set_Luminosity1"))
         H.Choose("In_S_SCI_DT5_11", "Signal Aspect 1")
-        H.Slide("In_S_SCI_DT5_21", True)
+        H.SetSlider("In_S_SCI_DT5_21", 1)
         H.Press("T23in_Signal_Aspect1", 8)
         Assert.Equal("Signal Aspect 1", H.Text("D9out_Set_Signal1"))
-        Assert.True(H.Pulsed("D9out_Set_Intentionally1"))
+        Assert.True(H.Lit("D9out_Set_Intentionally1"))
         Assert.True(H.Led("Out_BL4_DT7_21"))
     End Sub
 
@@ -83,13 +83,13 @@ Public Class JobsTests
         H.Connect()
         H.Choose("In_S_SCI_DT5_11", "Signal Aspect 1")
         H.Press("T23in_Signal_Aspect1", 8)
-        H.Slide("In_BL2_D71", True)
+        H.SetSlider("In_BL2_D71", 1)
         H.Steps(3)
         Assert.Equal("Signal Aspect 2", H.Text("D9out_Set_Signal1"))
-        H.Slide("In_BL2_D81", True)
+        H.SetSlider("In_BL2_D81", 1)
         H.Steps(3)
         Assert.Equal("Most Restrict Aspect", H.Text("D9out_Set_Signal1"))
-        H.Slide("In_BL2_D91", True)
+        H.SetSlider("In_BL2_D91", 1)
         H.Steps(3)
         Assert.Equal("No Signal Aspect - lamp failure", H.Text("D9out_Set_Signal1"))
         H.Steps(3)
@@ -100,10 +100,10 @@ Public Class JobsTests
     Public Sub LuminosityFaultsLeaveLuminosityUndefinedAndTheSignalDark()
         Dim H As New LSHarness()
         H.Connect()
-        H.Slide("In_BL3_D61", True)
+        H.SetSlider("In_BL3_D61", 1)
         H.Steps(3)
         Assert.Equal("Day", H.Text("D9out_Set_Luminosity1"))
-        H.Slide("In_BL3_D41", True)
+        H.SetSlider("In_BL3_D41", 1)
         H.Steps(3)
         Assert.Equal("Undefined", H.Text("D9out_Set_Luminosity1"))
         H.Choose("In_S_SCI_DT5_11", "Signal Aspect 1")
@@ -139,7 +139,7 @@ Public Class JobsTests
         H.Press("In_EST_T101")
         Assert.Equal("REQUESTED_NO_SCP", H.Text("Out_S_SCI_D501"))
         Assert.Equal("READY_FOR_PDI_NO_SCP", H.Text("Out_SCI_D101"))
-        Assert.True(H.Pulsed("Out_S_SCI_T61"))
+        Assert.True(H.Lit("Out_S_SCI_T61"))
     End Sub
 
     <Fact>
@@ -154,7 +154,7 @@ Public Class JobsTests
 
     <Fact>
     Public Sub MdmDataUpdateAndRebootComeFromTheSmiButtons()
-        Dim H As New LSHarness(Sub(S) S.Slide("In_EST_D201", True))
+        Dim H As New LSHarness(Sub(S) S.SetSlider("In_EST_D201", 1))
         H.Press("In_EST_T11")
         H.Press("In_EST_T41")
         Assert.Equal("WAITING_FOR_DATA_UPDATE", H.Text("D52out_EST_EfeS_init_SubState1"))
@@ -173,7 +173,7 @@ Public Class JobsTests
         H.Press("T49in_Enable_Or_Connect_PDI_EfeS1", 4)
         Assert.Equal("VERSION_UNEQUAL", H.Text("Out_SCI_D101"))
         H.Steps(1)
-        Assert.True(H.Pulsed("T46out_Con_Other_PDI_Version_Request1"))
+        Assert.True(H.Lit("T46out_Con_Other_PDI_Version_Request1"))
         Assert.Equal("OTHER_VERSION_REQUIRED", H.Text("Out_S_SCI_D501"))
         Assert.Equal("PDI Other Version Required", H.Text("D60out_PDI_Impermissible_Reason1"))
     End Sub

@@ -8,7 +8,7 @@ Public Class ChannelTests
             S.SetText("In_BL1_DT300_21", "Switched_On")
             S.Press("In_BL1_T3001", 10)
             Assert.Equal("Switched_Off", S.Text("Out_BL5_D11"))
-            S.Step(15)
+            S.Steps(15)
             Assert.Equal("Switched_On", S.Text("Out_BL5_D11"))
             Assert.Equal("Not_Configured", S.Text("Out_BL5_D21"))
             Assert.Equal("Switched_On", S.Text("Out_BL6_D11"))
@@ -20,7 +20,7 @@ Public Class ChannelTests
     Public Sub CommandIsNotSentBeforeEstablished()
         Using S As New SimDriver()
             S.StartPaused()
-            S.Step(2)
+            S.Steps(2)
             S.Press("EsT_T1X1")
             S.Press("EsT_T4X1")
             S.SetText("In_BL1_DT300_11", "Switched_On")
@@ -36,12 +36,12 @@ Public Class ChannelTests
             S.SetText("In_BL1_DT300_11", "Flashing")
             S.Press("In_BL1_T3001", 30)
             Assert.Equal("Switched_Off", S.Text("Out_BL5_D11"))
-            S.Slide("In_BL1_D24_1", 1)
+            S.SetSlider("In_BL1_D24_1", 1)
             S.Press("In_BL1_T3001")
             Assert.Equal("Switched_On", S.Text("Out_BL5_D11"))
             Dim Steps = 0
             Do While S.Text("Out_BL5_D11") = "Switched_On" AndAlso Steps < 40
-                S.Step()
+                S.Steps(1)
                 Steps += 1
             Loop
             Assert.Equal("Switched_Off", S.Text("Out_BL5_D11"))
@@ -68,11 +68,11 @@ Public Class ChannelTests
             S.Establish()
             S.SetText("In_BL1_DT300_11", "Switched_On")
             S.Press("In_BL1_T3001", 25)
-            S.Slide("In_BL5__D111", 1)
-            S.Step(5)
+            S.SetSlider("In_BL5__D111", 1)
+            S.Steps(5)
             Assert.Equal("Not_Physically_Disturbed", S.Text("S_IO_DT2_11"))
-            S.Slide("In_BL5_D31", 1)
-            S.Step(5)
+            S.SetSlider("In_BL5_D31", 1)
+            S.Steps(5)
             Assert.Equal("Physically_Disturbed", S.Text("S_IO_DT2_11"))
             Assert.Equal("Switched_Off", S.Text("Out_BL5_D11"))
         End Using
@@ -82,16 +82,16 @@ Public Class ChannelTests
     Public Sub InputChannelStateIsReportedOnlyWhenEstablished()
         Using S As New SimDriver()
             S.StartPaused()
-            S.Step(25)
+            S.Steps(25)
             Assert.Equal("Unknown", S.Text("S_IO_DT1_11"))
         End Using
         Using S As New SimDriver()
             S.Establish()
             Assert.Equal("Switched_On", S.Text("S_IO_DT1_11"))
             S.SetText("Out_BL7_D12", "OFF")
-            S.Step(10)
+            S.Steps(10)
             Assert.Equal("Switched_On", S.Text("S_IO_DT1_11"))
-            S.Step(20)
+            S.Steps(20)
             Assert.Equal("Switched_Off", S.Text("S_IO_DT1_11"))
         End Using
     End Sub

@@ -21,7 +21,7 @@ Public Class ControlBarTests
         Using S As New SimDriver()
             S.StartPaused()
             Assert.Equal("0.000", S.Bar.OCTime.Text)
-            S.Step(3)
+            S.Steps(3)
             Assert.Equal("0.300", S.Bar.OCTime.Text)
         End Using
     End Sub

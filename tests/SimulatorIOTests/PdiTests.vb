@@ -22,7 +22,7 @@ Public Class PdiTests
     <Fact>
     Public Sub ChecksumMismatchSuspendsWhenChecksumIsUsed()
         Using S As New SimDriver()
-            S.Slide("Checksum_Used1", 1)
+            S.SetSlider("Checksum_Used1", 1)
             S.SetText("S_SCI_D41", "456")
             S.Establish()
             Assert.Equal("SUSPENDED", S.Text("S_SCI_EfeS_Gen1"))

@@ -1,32 +1,12 @@
-Imports System.Reflection
-
 ''' <summary>
-''' Drives the simulator's real form as a user does: the start gate, Pause (run paused), Step, the
-''' buttons, sliders and boxes of the form, and the output boxes it shows.
+''' Drives the simulator's real form (see FormDriver); a press or a set input gets four steps.
 ''' </summary>
 Friend NotInheritable Class Sim
-    Implements IDisposable
-
-    Public ReadOnly Form As SubS_TDSForm
-    Public ReadOnly Master As OSimMaster
+    Inherits FormDriver
 
     Public Sub New()
-        Form = New SubS_TDSForm()
-        Master = CType(GetType(SubS_TDSForm).GetField("SimMaster", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Form), OSimMaster)
-        Master.EDoFormShown(Form, EventArgs.Empty)
-        Dim Bar = CType(Ctl("SySimControlBar_SubS_TDS1"), PredefinedControls.SySimControlBar)
-        Assert.True(Bar.OCRun.Enabled, "the start gate did not enable Run")
-        Master.DoSuspend()
-    End Sub
-
-    Public Function Ctl(Name As String) As Control
-        Return Form.Controls.Find(Name, True).Single()
-    End Function
-
-    Public Sub Steps(Optional N As Integer = 4)
-        For I As Integer = 1 To N
-            Master.DoStep()
-        Next
+        MyBase.New(New SubS_TDSForm(), "SySimControlBar_SubS_TDS1", 4, 4)
+        StartPaused()
     End Sub
 
     ''' <summary>
@@ -34,38 +14,16 @@ Friend NotInheritable Class Sim
     ''' </summary>
     Public Function Until(Condition As Func(Of Boolean), Optional N As Integer = 30) As Boolean
         For I As Integer = 1 To N
-            Master.DoStep()
+            Steps(1)
             If Condition() Then Return True
         Next
         Return False
     End Function
 
     ''' <summary>
-    ''' Clicks a button, also one on a tab page that is not shown, then lets the pulse travel.
-    ''' </summary>
-    Public Sub Press(Name As String, Optional N As Integer = 4)
-        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Ctl(Name), {EventArgs.Empty})
-        Steps(N)
-    End Sub
-
-    Public Sub SetText(Name As String, Value As String)
-        Ctl(Name).Text = Value
-        Steps()
-    End Sub
-
-    Public Sub SetSlider(Name As String, Value As Integer)
-        CType(Ctl(Name), TrackBar).Value = Value
-        Steps()
-    End Sub
-
-    Public Function Text(Name As String) As String
-        Return Ctl(Name).Text
-    End Function
-
-    ''' <summary>
     ''' Whether an indicator is lit now (it is dark grey otherwise).
     ''' </summary>
-    Public Function Lit(Name As String) As Boolean
+    Public Overrides Function Lit(Name As String) As Boolean
         Return Ctl(Name).BackColor <> Color.DarkGray
     End Function
 
@@ -95,9 +53,5 @@ Friend NotInheritable Class Sim
         SetSlider("D211", 1)
         Command("FC-U", "T701")
         Assert.True(Until(Function() Text("D751") = "Vacant"), "FC-U did not clear the section")
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        Form.Dispose()
     End Sub
 End Class
