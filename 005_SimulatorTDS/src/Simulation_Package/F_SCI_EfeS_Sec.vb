@@ -5,7 +5,6 @@ Imports SySimFWK
 Imports SMSupport
 Imports SimSupport.SMServices
 Imports SimSupport.SimData
-Imports System.Windows.Forms
 Imports System.ComponentModel
 Imports System.Drawing.Design
 Imports EULYNX_Profile
