@@ -118,16 +118,27 @@ Public Class ControlBarTests
         F.StartGate()
         CType(Member(Bar, "TSimulationStep"), ToolStripItem).Text = "0,5"
         CType(Member(Bar, "DoneToolStripMenuItem"), ToolStripItem).PerformClick()
-        CType(Member(Bar, "TSlowDown"), ToolStripItem).Text = "2"
+        CType(Member(Bar, "TSlowDown"), ToolStripItem).Text = "0.2"
         CType(Member(Bar, "ToolStripMenuItem1"), ToolStripItem).PerformClick()
         Bar.OCRun.PerformClick()
-        Assert.Equal(1000, CType(Member(F.Master, "Tmr"), Timer).Interval)
-        Bar.OCStep.PerformClick()
-        Bar.OCStep.PerformClick()
-        Assert.Equal("0.500", Bar.OCTime.Text)
+        Dim Tmr = CType(Member(F.Master, "Tmr"), Timer)
+        Assert.Equal(100, Tmr.Interval)
+        ' Set during the run, both apply from the next tick: it advances 0.05 s, and ticks come
+        ' every 0.05 s x 4.
+        CType(Member(Bar, "TSimulationStep"), ToolStripItem).Text = "0.05"
+        CType(Member(Bar, "DoneToolStripMenuItem"), ToolStripItem).PerformClick()
+        CType(Member(Bar, "TSlowDown"), ToolStripItem).Text = "4"
+        CType(Member(Bar, "ToolStripMenuItem1"), ToolStripItem).PerformClick()
+        Dim Until = Date.Now.AddSeconds(3)
+        While Bar.OCTime.Text = "0.000" AndAlso Date.Now < Until
+            Application.DoEvents()
+        End While
+        Bar.OCPause.PerformClick()
+        Assert.Equal("0.050", Bar.OCTime.Text)
+        Assert.Equal(200, Tmr.Interval)
         ' A box without a positive number keeps the setting and shows it again.
         CType(Member(Bar, "TSimulationStep"), ToolStripItem).Text = "0"
         CType(Member(Bar, "DoneToolStripMenuItem"), ToolStripItem).PerformClick()
-        Assert.Equal("0.5", CType(Member(Bar, "TSimulationStep"), ToolStripItem).Text)
+        Assert.Equal("0.05", CType(Member(Bar, "TSimulationStep"), ToolStripItem).Text)
     End Sub
 End Class

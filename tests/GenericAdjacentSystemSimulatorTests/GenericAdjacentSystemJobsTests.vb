@@ -150,6 +150,8 @@ Public Class GenericAdjacentSystemJobsTests
     Public Sub SlowStatusExchangeTimesOut()
         Ctl("ScI_Prim_D2X1").Text = "1000"
         StartSuspended()
+        ' Being retyped, the box holds no whole number: it keeps sending 1000 and the steps go on.
+        Ctl("ScI_Prim_D2X1").Text = ""
         EstablishScp()
         Steps(12)
         AssertReasons("PDI Timeout", "PDI Timeout")

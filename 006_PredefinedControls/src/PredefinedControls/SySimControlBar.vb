@@ -152,8 +152,8 @@ Public Class SySimControlBar : Implements SySimFWK.OISimDevice
     End Sub
 
     ' The right-click settings, taken when their Done item is clicked: the simulation step (the box
-    ' is in seconds) and the realtime slowdown factor. A new step counts from the next step; the
-    ' step timer takes both when the run starts or resumes.
+    ' is in seconds) and the realtime slowdown factor. Both apply from the next step, also during
+    ' a run.
     Private StepMs As Integer = 100
     Private SlowDown As Double = 1
 

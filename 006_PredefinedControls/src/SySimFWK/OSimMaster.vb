@@ -269,6 +269,7 @@ Public Class OSimMaster
         End If
     End Sub
     Protected Sub TimedSimStep()
+        SetTimerInterval()   'a step or slowdown set during the run applies from this tick on
         SimStep(True)
     End Sub
     Protected Sub AdvanceTime()
