@@ -39,6 +39,12 @@ Public Class PointJobTests
             S.Choose("In_Bl3_d10_PM2n1", "RIGHT")
             Assert.Equal("RIGHT", S.Text(Position))
             Assert.False(S.Lit("Out_Bl2_4_d221"))
+            ' The point already stands there: nothing moves. Once it has left, the same command drives it.
+            Command(S, "RIGHT")
+            Assert.False(S.Lit("Out_Bl2_1_d221"))
+            S.Choose("In_Bl3_d10_PM11", "NO_END_POSITION")
+            Command(S, "RIGHT")
+            Assert.True(S.Lit("Out_Bl2_1_d221"))
         End Using
     End Sub
 

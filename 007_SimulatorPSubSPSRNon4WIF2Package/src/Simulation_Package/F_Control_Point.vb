@@ -32,7 +32,6 @@ Public Class F_Control_Point
     Private ChgFlg2 As Boolean
     Private ChgFlgLast3 As Boolean
     Private ChgFlg3 As Boolean
-    Private LastRequiredPointPosition As String = ""
     ' The position last sent on d21.
     Private RequiredPMPosition As String = "UNCOMMANDED"
     Private CurrentTime As Time
@@ -59,7 +58,6 @@ Public Class F_Control_Point
         ChgFlgLast1 = False
         ChgFlgLast2 = False
         ChgFlgLast3 = False
-        LastRequiredPointPosition = ""
         RtsCurrent_F_Control_Point = RtsF_Control_Point_States.RtsF_Control_Point_States_NotIn_F_Control_Point
     End Sub
 
@@ -117,12 +115,11 @@ Public Class F_Control_Point
         Dim Observed As String = d14in_Observed_Point_Position.GetLatchedValue
         Dim t1 As Boolean = (EstState = "NO_OPERATING_VOLTAGE" Or EstState = "BOOTING" Or EstState = "FALLBACK_MODE")
         ChgFlg1 = EvalTrigger(t1, ChgFlgLast1)
-        ' A new required position is a change of d10 to LEFT or RIGHT.
-        Dim t2 As Boolean = ((Required = "LEFT" Or Required = "RIGHT") And Required <> LastRequiredPointPosition)
+        ' A new required position is LEFT or RIGHT set on d10 in the last step, also when equal to the last one.
+        Dim t2 As Boolean = ((Required = "LEFT" Or Required = "RIGHT") And d10in_Required_Point_Position.HasNewValue)
         ChgFlg2 = t2
         Dim t3 As Boolean = d13in_Observed_Movement_Failed.GetLatchedValue
         ChgFlg3 = EvalTrigger(t3, ChgFlgLast3)
-        LastRequiredPointPosition = Required
         ChgFlgLast1 = t1
         ChgFlgLast3 = t3
 
@@ -140,8 +137,8 @@ Public Class F_Control_Point
                     RtsEnter_MOVING(Required)
                 End If
             Case RtsF_Control_Point_States.RtsF_Control_Point_States_MOVING
-                If ChgFlg2 And d11in_Observed_Ability_To_Move.GetLatchedValue <> "UNABLE_TO_MOVE" Then
-                    ' A new opposite command turns the point machines round.
+                If ChgFlg2 And Required <> RequiredPMPosition And d11in_Observed_Ability_To_Move.GetLatchedValue <> "UNABLE_TO_MOVE" Then
+                    ' A new opposite command turns the point machines round; the same one again changes nothing.
                     RtsEnter_MOVING(Required)
                 ElseIf Observed = RequiredPMPosition Then
                     RtsEnter_NO_MOVEMENT()

@@ -5,8 +5,9 @@ Namespace Simulation_Package
 ''' <summary>
 ''' Point side of the point interface: receives Cd_Move_Point on P3in. While the PDI connection is
 ''' ESTABLISHED and the point is able to move, the commanded position goes out on d10 Required
-''' Point Position. Once the point controller withdraws its command again (d12 back to
-''' UNCOMMANDED), d10 returns to UNCOMMANDED so that the next command is a new one.
+''' Point Position, where the point controller takes every one as a new command, also one equal to
+''' the last. Once the point controller withdraws its command again (d12 back to UNCOMMANDED), d10
+''' returns to UNCOMMANDED.
 ''' </summary>
 <System.ComponentModel.ToolboxItem(False)> _
 Public Class F_SCI_P_Recieve
