@@ -47,11 +47,11 @@ public class Duration
         {
             if (V > VV)
             {
-                VV = (long)(VV + 1);
+                VV = (long)Math.Round(V);
             }
             else if (V < VV)
             {
-                VV = (long)(VV - 1);
+                VV = (long)Math.Round(V);
             }
         }
         return VV / 1000000.0;
