@@ -52,16 +52,16 @@ public struct Time
     {
         double V = D * 1000000;
         long VV = (long)Math.Round(V);
-        // Values within 0.1 µs of an integer are pushed one step away from where they sat.
+        // Values within 0.1 µs of an integer are snapped onto that integer.
         if (Math.Abs(V - VV) < 0.1)
         {
             if (V > VV)
             {
-                VV = (long)(VV + 1);
+                VV = (long)Math.Round(V);
             }
             else if (V < VV)
             {
-                VV = (long)(VV - 1);
+                VV = (long)Math.Round(V);
             }
         }
         return VV / 1000000.0;
