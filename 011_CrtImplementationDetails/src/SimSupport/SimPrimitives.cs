@@ -202,7 +202,7 @@ namespace SimSupport {
 		{
 			InjectEventRecord InjectRequest;
 
-			if (CntSem.WaitOne((int)((Single)HowLong * 1000.0)))
+			if (CntSem.WaitOne((int)(Convert.ToDouble(HowLong) * 1000.0)))
 			{
 				// Requests are taken oldest first, one per semaphore signal.
 				InjectRequest = InjectRequests[0];
@@ -298,6 +298,14 @@ namespace SimSupport {
 					tmpBufLen = BufLen;
 					var obj = Rec.GetInstance();
 					Rec.AtrGet(ref intres, ref AtrName, ref AtrValue, tmpBufLen, ref obj);
+					if (AtrValue != null)
+					{
+						byte[] ValBytes = System.Text.Encoding.Default.GetBytes(AtrValue);
+						int n = Math.Min(ValBytes.Length, BufLen - 1);
+						for (int i = 0; i < n; i++)
+							Value[i] = (sbyte)ValBytes[i];
+						Value[n] = 0;
+					}
 					TheRes = (int)intres;
 				}
 			}
