@@ -8,8 +8,12 @@ Public Class SimPrimitivesTests
             pInstance.Seen.Add(TheEvent & "(" & Params.Get(0) & "," & Params.Get(1) & ")")
             RetValue = pInstance.Code
         End Sub
+        Private Shared Sub GetAttribute(ByRef RetValue As Integer, ByRef Name As String, ByRef Value As String, BufLen As Integer, ByRef pInstance As Target)
+            Value = Name & "=" & pInstance.Code
+            RetValue = 1
+        End Sub
         Public Sub Register()
-            SimPrimitives.RtsNotifySynchronous(Me, SimPrimitives.NotifyEnum.Synchronous_Instance_Creation, "guid", 0, SimPrimitives.NullString, AddressOf Inject, Nothing, Nothing)
+            SimPrimitives.RtsNotifySynchronous(Me, SimPrimitives.NotifyEnum.Synchronous_Instance_Creation, "guid", 0, SimPrimitives.NullString, AddressOf Inject, AddressOf GetAttribute, Nothing)
         End Sub
     End Class
 
@@ -38,6 +42,15 @@ Public Class SimPrimitivesTests
         Assert.Equal(22, InjectFromC(2, "EvB", "q1", "q2"))
         Assert.Equal({"EvA(p1,p2)"}, A.Seen)
         Assert.Equal({"EvB(q1,q2)"}, B.Seen)
+        ' An attribute's value is copied into the native buffer, cut to its length.
+        Dim Name = Marshal.StringToHGlobalAnsi("Code"), Buf = Marshal.StringToHGlobalAnsi("old text")
+        Try
+            Assert.Equal(1, GetType(SimPrimitives).GetMethod("GetAttributeFromC").Invoke(Nothing, {2, Name, Buf, 7}))
+            Assert.Equal("Code=2", Marshal.PtrToStringAnsi(Buf))
+        Finally
+            Marshal.FreeHGlobal(Name)
+            Marshal.FreeHGlobal(Buf)
+        End Try
     End Sub
 
     <Fact>
