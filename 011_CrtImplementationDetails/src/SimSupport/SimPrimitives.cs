@@ -182,13 +182,12 @@ namespace SimSupport {
 		}
 		public static void RtsUnregister(Object Obj)
 		{
-			SimInstanceRecord Rec; ;
+			SimInstanceRecord Rec;
 
 			// Native code is told only while animation is active, and only for objects that have a
 			// record.
 			if( SimAnimationActive)
 			{
-				Rec = null;
 				if (Instances.TryGetValue(Obj, out Rec))
 				{
 					Module1.RtsUnregisterC(Rec.GetInstanceId());
@@ -225,10 +224,8 @@ namespace SimSupport {
 			SimStringArray Strings = null;
 			ValueType intres = null;
 
-			SimInstanceRecord TheRec = null;
-			InstancesById.TryGetValue(InstanceId, out TheRec);
-			Rec = TheRec;
-			if (TheRec!=null )
+			InstancesById.TryGetValue(InstanceId, out Rec);
+			if (Rec!=null )
 			{
 				EvtStr = new string(Event);
 				Strings = new SimStringArray();
@@ -236,7 +233,6 @@ namespace SimSupport {
 				// handler runs.
 				Strings.LoadFrom(Params, NumParams);
 
-				intres = null;
 				var obj = Rec.GetInstance();
 				Rec.Inject(ref intres, ref EvtStr, ref Strings, ref obj);
 				TheRes = (int) intres;
@@ -251,11 +247,9 @@ namespace SimSupport {
 			String AtrValue;
 			ValueType intres = null;
 			AtrValue= null;
-			SimInstanceRecord TheRec = null;
 
-			InstancesById.TryGetValue(InstanceId, out TheRec);
-			Rec = TheRec;
-			if (TheRec!=null ) 
+			InstancesById.TryGetValue(InstanceId, out Rec);
+			if (Rec!=null ) 
 
 			{
 				// Both pointers must be null-terminated strings; they are copied to managed
@@ -263,7 +257,6 @@ namespace SimSupport {
 				AtrName = new string(Name);
 				AtrValue = new string(Value);
 
-				intres = null;
 				var obj = Rec.GetInstance();
 				Rec.AtrSet(ref intres, ref AtrName, ref AtrValue, ref obj);
 				TheRes = (int)intres;
@@ -277,14 +270,11 @@ namespace SimSupport {
 			String AtrName;
 			String AtrValue = null;
 			ValueType intres = null;
-			ValueType tmpBufLen = null;;
 
 			AtrName = null;
 
-			SimInstanceRecord TheRec = null;
-			InstancesById.TryGetValue(InstanceId, out TheRec);
-			Rec = TheRec;
-			if (TheRec!=null ) 
+			InstancesById.TryGetValue(InstanceId, out Rec);
+			if (Rec!=null ) 
 			{
 
 				// A zero buffer length skips the getter and returns 0.
@@ -293,11 +283,9 @@ namespace SimSupport {
 					AtrName = new string(Name);
 					AtrValue = new string(Value);
 
-					intres = null;
-					// The length is boxed because the delegate takes it as a ValueType.
-					tmpBufLen = BufLen;
 					var obj = Rec.GetInstance();
-					Rec.AtrGet(ref intres, ref AtrName, ref AtrValue, tmpBufLen, ref obj);
+					// The length is boxed because the delegate takes it as a ValueType.
+					Rec.AtrGet(ref intres, ref AtrName, ref AtrValue, BufLen, ref obj);
 					if (AtrValue != null)
 					{
 						byte[] ValBytes = System.Text.Encoding.Default.GetBytes(AtrValue);
