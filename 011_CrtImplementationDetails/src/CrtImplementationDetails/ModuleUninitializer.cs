@@ -17,12 +17,12 @@ namespace CrtImplementationDetails
 		[SecuritySafeCritical]
 		internal void AddHandler(EventHandler handler)
 		{
-			bool __dummy__lockTaken = false;
+			bool lockTaken = false;
 			RuntimeHelpers.PrepareConstrainedRegions();
 			try
 			{
 				RuntimeHelpers.PrepareConstrainedRegions();
-				Monitor.Enter(@lock, ref __dummy__lockTaken);
+				Monitor.Enter(@lock, ref lockTaken);
 				// Prepares the handler ahead of time so it can run inside the constrained region
 				// at unload.
 				RuntimeHelpers.PrepareDelegate(handler);
@@ -31,7 +31,7 @@ namespace CrtImplementationDetails
 			finally
 			{
 				// Releases the lock only if Enter actually took it.
-				if (__dummy__lockTaken)
+				if (lockTaken)
 					Monitor.Exit(@lock);
 			}
 		}
@@ -59,32 +59,32 @@ namespace CrtImplementationDetails
 		private void SingletonDomainUnload(Object source,
 			EventArgs arguments)
 		{
-			bool __dummy__lockTaken = false;
+			bool lockTaken = false;
 			RuntimeHelpers.PrepareConstrainedRegions();
 			try
 			{
 				RuntimeHelpers.PrepareConstrainedRegions();
 				// Holding the lock stops AddHandler from changing the stack while the handlers are
 				// enumerated.
-				Monitor.Enter(@lock, ref __dummy__lockTaken);
-				IEnumerator __dummy;
-				__dummy = GetEnumerator();
+				Monitor.Enter(@lock, ref lockTaken);
+				IEnumerator enumerator;
+				enumerator = GetEnumerator();
 				try
 				{
-					while (__dummy.MoveNext())
-						((EventHandler)(__dummy.Current))(source, arguments);
+					while (enumerator.MoveNext())
+						((EventHandler)(enumerator.Current))(source, arguments);
 				}
 				finally
 				{
 					// The enumerator is disposed even when a handler throws.
-					IDisposable disposable = __dummy as IDisposable;
+					IDisposable disposable = enumerator as IDisposable;
 					if (disposable != null)
 						disposable.Dispose();
 				}
 			}
 			finally
 			{
-				if (__dummy__lockTaken)
+				if (lockTaken)
 					Monitor.Exit(@lock);
 			}
 		}
