@@ -26,7 +26,7 @@ namespace CrtImplementationDetails
 				// Prepares the handler ahead of time so it can run inside the constrained region
 				// at unload.
 				RuntimeHelpers.PrepareDelegate(handler);
-				this.Push((Object)handler);
+				this.Push(handler);
 			}
 			finally
 			{
