@@ -11,19 +11,19 @@ namespace std
 		// operator=
 
 		[SpecialName]
-		static unsafe public void rf(exception_ptr* A_0, exception_ptr* A_1)
+		static unsafe public void Assign(exception_ptr* Target, exception_ptr* Source)
 		{
-			// Copies the exception held by A_1 into A_0 through native code.
-			Module1.__ExceptionPtrCopy((void*)A_0, (void*)A_1);
+			// Copies the exception held by Source into Target through native code.
+			Module1.__ExceptionPtrCopy((void*)Target, (void*)Source);
 		}
 
 		// destructor
 
 		[SpecialName]
-		static unsafe public void rg(exception_ptr* A_0)
+		static unsafe public void Destroy(exception_ptr* Target)
 		{
-			// Releases the exception reference held by A_0 through native code.
-			Module1.__ExceptionPtrDestroy((void*)A_0);
+			// Releases the exception reference held by Target through native code.
+			Module1.__ExceptionPtrDestroy((void*)Target);
 		}
 	}
 }
