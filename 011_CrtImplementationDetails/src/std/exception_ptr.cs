@@ -14,7 +14,7 @@ namespace std
 		static unsafe public void Assign(exception_ptr* Target, exception_ptr* Source)
 		{
 			// Copies the exception held by Source into Target through native code.
-			Module1.__ExceptionPtrCopy((void*)Target, (void*)Source);
+			Module1.__ExceptionPtrCopy(Target, Source);
 		}
 
 		// destructor
@@ -23,7 +23,7 @@ namespace std
 		static unsafe public void Destroy(exception_ptr* Target)
 		{
 			// Releases the exception reference held by Target through native code.
-			Module1.__ExceptionPtrDestroy((void*)Target);
+			Module1.__ExceptionPtrDestroy(Target);
 		}
 	}
 }
