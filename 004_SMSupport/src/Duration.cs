@@ -35,11 +35,7 @@ public class Duration
         // patch to fix roundoff at 8th decimal place
         // so that editing a description and clicking OK will not
         // produce a Diff result due just to roundoff.
-        double V;
-        {
-            var withBlock = X.Dur;
-            V = withBlock.TotalMilliseconds * 1000;
-        }
+        double V = X.Dur.TotalMilliseconds * 1000;
 
         // V is in microseconds, e.g. 1.5 s gives 1500000 before scaling back to 1.5.
         long VV = (long)Math.Round(V);

@@ -95,10 +95,7 @@ public class TypeConverterBase
                 {
                     // A new object is built first, then filled in by FromString on that instance.
                     OutValue = Ctor.Invoke(new Object[] {});
-                    {
-                        var withBlock = new Object[] {InValue};
-                        Meth.Invoke(OutValue, withBlock);
-                    }
+                    Meth.Invoke(OutValue, new Object[] {InValue});
                     Done = true;
                     ReturnValue = 1;
                 }
