@@ -49,8 +49,8 @@ public class TypeConverterBase
             if ((SubjectType.IsEnum))
             {
                 {
-                    var withBlock = SubjectType.GetFields();
-                    foreach (FieldInfo fld in withBlock)
+                    var Fields = SubjectType.GetFields();
+                    foreach (FieldInfo fld in Fields)
                     {
                         // Only static fields are the enum members; the instance field holding the
                         // value is skipped.
@@ -71,7 +71,7 @@ public class TypeConverterBase
                         // No match shows a modal box that lists every valid name in upper case,
                         // then returns 0.
                         string Message = "Wrong enum value for '" + InValue + "'\r\nValid values are:";
-                        foreach (FieldInfo fld in withBlock)
+                        foreach (FieldInfo fld in Fields)
                         {
                             if (fld.IsStatic)
                             {
