@@ -305,13 +305,13 @@ internal partial class Module1
     internal unsafe static void Deserialize(MReadInputs* s, TBuf* In)
     {
         Deserialize((ToPeer*)s, In);
-        alp((void*)((nint)s + 8), 8, In);
+        ReadFromBuf((void*)((nint)s + 8), 8, In);
     }
 
     internal unsafe static void Serialize(MReadInputs* s, TBuf* Out)
     {
         Serialize((ToPeer*)s, Out);
-        alo((void*)((nint)s + 8), 8, Out);
+        WriteToBuf((void*)((nint)s + 8), 8, Out);
     }
 
     internal unsafe static MReadInputs* Assign(MReadInputs* s, MReadInputs* O)
@@ -447,13 +447,13 @@ internal partial class Module1
     internal unsafe static void Deserialize(MSendOutputs* s, TBuf* In)
     {
         Deserialize((FromPeer*)s, In);
-        alp((void*)((nint)s + 8), 8, In);
+        ReadFromBuf((void*)((nint)s + 8), 8, In);
     }
 
     internal unsafe static void Serialize(MSendOutputs* s, TBuf* Out)
     {
         Serialize((FromPeer*)s, Out);
-        alo((void*)((nint)s + 8), 8, Out);
+        WriteToBuf((void*)((nint)s + 8), 8, Out);
     }
 
     internal unsafe static MSendOutputs* Assign(MSendOutputs* s, MSendOutputs* O)
@@ -530,7 +530,7 @@ internal partial class Module1
         int* target = (int*)((nint)s + 4);
         if ((nint)source != (nint)target)
         {
-            ajx((TStrBuf.TSharedBuf*)(*target));
+            ReleaseSharedBuf((TStrBuf.TSharedBuf*)(*target));
             TStrBuf.TSharedBuf* buffer = (TStrBuf.TSharedBuf*)(*source);
             if (buffer != null)
                 *(int*)((nint)buffer + 12) = *(int*)((nint)buffer + 12) + 1;
@@ -585,9 +585,9 @@ internal partial class Module1
         return s;
     }
 
-    internal unsafe static void Deserialize(TValue* s, TBuf* In) => alp((void*)((nint)s + 8), 8, In);
+    internal unsafe static void Deserialize(TValue* s, TBuf* In) => ReadFromBuf((void*)((nint)s + 8), 8, In);
 
-    internal unsafe static void Serialize(TValue* s, TBuf* Out) => alo((void*)((nint)s + 8), 8, Out);
+    internal unsafe static void Serialize(TValue* s, TBuf* Out) => WriteToBuf((void*)((nint)s + 8), 8, Out);
 
     internal unsafe static TValue* Assign(TValue* s, TValue* O)
     {
@@ -660,7 +660,7 @@ internal partial class Module1
         double value = 0.0;
         *(sbyte*)Err = 0;
         *(sbyte*)((nint)s + 112) = 0;
-        while (!blo(s, 1000) && bpo((TWin32Socket*)((nint)s + 8)))
+        while (!WaitAndProcess(s, 1000) && bpo((TWin32Socket*)((nint)s + 8)))
             ;
         // A received value wins even if the connection dropped afterwards. Err is set only when
         // nothing arrived and the socket is closed; in every other case the result defaults to

@@ -722,7 +722,7 @@ namespace ObriNix
                     R=s;
                 }
                 else{
-                    ajx(s);
+                    ReleaseSharedBuf(s);
                     // The block heap for string buffers is created on first use, with 16-byte
                     // blocks and 16384 blocks per bank.
                     if (ty == null)
@@ -746,7 +746,7 @@ namespace ObriNix
                     {
                         // If copying into Repl throws, the unwind helper destroys and frees Repl
                         // so the block is not lost.
-                        if (!(Done)) ___CxxCallUnwindDelDtor(&ajt, Repl);
+                        if (!(Done)) ___CxxCallUnwindDelDtor(&FreeSmartHeapBlock, Repl);
                     }
                 }
                 // The data pointer, length and capacity are cleared, which leaves the buffer empty
