@@ -13,12 +13,12 @@ internal partial class Module1
     internal unsafe static void InitConverter(std.kf* s, std.locale* _Loc)
     {
         std.cv* converter = bdm(_Loc);
-        if (cam((std.codecvt_base*)converter))
+        if (CodecvtAlwaysNoConv((std.codecvt_base*)converter))
             *(int*)((nint)s + 56) = 0;
         else
         {
             *(int*)((nint)s + 56) = (int)converter;
-            cau((std.dq*)s);
+            StreambufInit((std.dq*)s);
         }
     }
 
@@ -150,7 +150,7 @@ internal partial class Module1
             *(int*)((nint)s + 84) = (int)bzc((std.dq*)s);
         }
 
-        bza((std.dq*)s, putBack, putBack, (sbyte*)((nint)s + 61));
+        SetGetArea((std.dq*)s, putBack, putBack, (sbyte*)((nint)s + 61));
     }
 
     /// <summary>
@@ -162,7 +162,7 @@ internal partial class Module1
         if ((nint)bzg((std.dq*)s) != (nint)s + 60)
             return;
         sbyte* saved = (sbyte*)(*(int*)((nint)s + 80));
-        bza((std.dq*)s, saved, saved, (sbyte*)(*(int*)((nint)s + 84)));
+        SetGetArea((std.dq*)s, saved, saved, (sbyte*)(*(int*)((nint)s + 84)));
     }
 
     /// <summary>
@@ -170,12 +170,12 @@ internal partial class Module1
     /// </summary>
     internal unsafe static void SetConverter(std.kf* s, std.cv* _Newpcvt)
     {
-        if (cam((std.codecvt_base*)_Newpcvt))
+        if (CodecvtAlwaysNoConv((std.codecvt_base*)_Newpcvt))
             *(int*)((nint)s + 56) = 0;
         else
         {
             *(int*)((nint)s + 56) = (int)_Newpcvt;
-            cau((std.dq*)s);
+            StreambufInit((std.dq*)s);
         }
     }
 

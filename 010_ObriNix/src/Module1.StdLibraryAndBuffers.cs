@@ -481,7 +481,7 @@ partial class Module1
         {
             if ((uint)*(int*)((byte*)s + 56) < (uint)bzd((dq*)s))
                 *(int*)((byte*)s + 56) = (int)bzd((dq*)s);
-            bza((dq*)s, bzg((dq*)s),
+            SetGetArea((dq*)s, bzg((dq*)s),
                 bzf((dq*)s), (sbyte*)*(int*)((byte*)s + 56));
             return (byte)(*bzf((dq*)s));
         }
@@ -500,7 +500,7 @@ partial class Module1
                 || (sbyte)_Meta == *(bzf((dq*)s) - 1)
                 || (*(int*)((byte*)s + 60) & 2) == 0)
             {
-                bzb((dq*)s, -1);
+                BumpGet((dq*)s, -1);
 
                 if (-1 != _Meta)
                     *bzf((dq*)s) = (sbyte)_Meta;
@@ -592,8 +592,8 @@ partial class Module1
             uint _Count = (uint)(_Ptr - bzg((dq*)s));
             Deallocate(bzg((dq*)s), _Count, 1);
         }
-        bza((dq*)s, null, null, null);
-        byx((dq*)s, null, null);
+        SetGetArea((dq*)s, null, null, null);
+        SetPutArea((dq*)s, null, null);
         *(int*)((byte*)s + 56) = 0;
         *(int*)((byte*)s + 60) &= -2;
     }
