@@ -12,7 +12,7 @@ internal partial class Module1
     /// </summary>
     internal unsafe static void InitConverter(std.kf* s, std.locale* _Loc)
     {
-        std.cv* converter = bdm(_Loc);
+        std.cv* converter = GetCodecvt(_Loc);
         if (CodecvtAlwaysNoConv((std.codecvt_base*)converter))
             *(int*)((nint)s + 56) = 0;
         else
@@ -346,14 +346,14 @@ internal partial class Module1
 
     internal unsafe static void Remove(kp* s, TValue* E)
     {
-        kr* node = bic(s, E);
-        bhx(s, node);
+        kr* node = FindNode(s, E);
+        RemoveNode(s, node);
     }
 
     internal unsafe static TValue* GetAt(kp* s, int I)
     {
         TValue* item;
-        kr* node = big(s, I);
+        kr* node = GetNodeAt(s, I);
         if (node != null)
             item = (TValue*)(*(int*)node);
         else
@@ -365,8 +365,8 @@ internal partial class Module1
 
     internal unsafe static void Erase(kp* s, TValue* E)
     {
-        kr* node = bic(s, E);
-        bhx(s, node);
+        kr* node = FindNode(s, E);
+        RemoveNode(s, node);
     }
 
     /// <summary>
@@ -417,7 +417,7 @@ internal partial class Module1
     internal unsafe static TValue* GetItem(kp* s, int I)
     {
         TValue* item;
-        kr* node = big(s, I);
+        kr* node = GetNodeAt(s, I);
         if (node != null)
             item = (TValue*)(*(int*)node);
         else
@@ -568,14 +568,14 @@ internal partial class Module1
 
     internal unsafe static void Deserialize(TPeerCoords* s, TBuf* In)
     {
-        alq((TItsStr*)((nint)s + 4), In);
-        alq((TItsStr*)((nint)s + 16), In);
+        Deserialize((TItsStr*)((nint)s + 4), In);
+        Deserialize((TItsStr*)((nint)s + 16), In);
     }
 
     internal unsafe static void Serialize(TPeerCoords* s, TBuf* Out)
     {
-        alr((TItsStr*)((nint)s + 4), Out);
-        alr((TItsStr*)((nint)s + 16), Out);
+        Serialize((TItsStr*)((nint)s + 4), Out);
+        Serialize((TItsStr*)((nint)s + 16), Out);
     }
 
     internal unsafe static TPeerCoords* Assign(TPeerCoords* s, TPeerCoords* O)
@@ -607,7 +607,7 @@ internal partial class Module1
         try
         {
             if (message != null)
-                result = ben(message);
+                result = Construct(message);
             else
                 result = null;
             mustNotDelete = true;
@@ -622,7 +622,7 @@ internal partial class Module1
         return (FromPeer*)result;
     }
 
-    internal unsafe static void CloseConnection(TPeerClient* s) => boz((TWin32Socket*)((nint)s + 8));
+    internal unsafe static void CloseConnection(TPeerClient* s) => Close((TWin32Socket*)((nint)s + 8));
 
     internal unsafe static void SetTarget(TPeerClient* s, sbyte* Model, sbyte* Port)
     {
@@ -638,14 +638,14 @@ internal partial class Module1
     internal unsafe static bool WaitUntilConnected(TPeerClient* s)
     {
         TPeerClient* socket = (TPeerClient*)((nint)s + 8);
-        if (!bpo((TWin32Socket*)socket))
+        if (!IsConnected((TWin32Socket*)socket))
         {
             do
             {
                 blb(s);
                 Sleep(100u);
             }
-            while (!bpo((TWin32Socket*)socket));
+            while (!IsConnected((TWin32Socket*)socket));
         }
         return true;
     }
@@ -660,14 +660,14 @@ internal partial class Module1
         double value = 0.0;
         *(sbyte*)Err = 0;
         *(sbyte*)((nint)s + 112) = 0;
-        while (!WaitAndProcess(s, 1000) && bpo((TWin32Socket*)((nint)s + 8)))
+        while (!WaitAndProcess(s, 1000) && IsConnected((TWin32Socket*)((nint)s + 8)))
             ;
         // A received value wins even if the connection dropped afterwards. Err is set only when
         // nothing arrived and the socket is closed; in every other case the result defaults to
         // 0.0.
         if (*(byte*)((nint)s + 112) != 0)
             value = *((double*)((nint)s + 104));
-        else if (!bpo((TWin32Socket*)((nint)s + 8)))
+        else if (!IsConnected((TWin32Socket*)((nint)s + 8)))
             *(sbyte*)Err = 1;
         return value;
     }
@@ -691,14 +691,14 @@ internal partial class Module1
     {
         int count = 0;
         TWin32Socket* socket = (TWin32Socket*)((nint)s + 8);
-        void* first = bpc(socket);
+        void* first = GetPrimaryHandle(socket);
         if (first != null)
         {
             *(int*)((nint)s + 120) = (int)first;
             count = 1;
         }
 
-        void* second = bpd(socket);
+        void* second = GetSecondaryHandle(socket);
         if (second != null)
         {
             *(int*)(count * 4 + (nint)s + 120) = (int)second;
@@ -707,12 +707,12 @@ internal partial class Module1
         *(int*)((nint)s + 132) = count;
     }
 
-    internal unsafe static void* GetPrimaryHandle(TPeerClient* s) => bpc((TWin32Socket*)((nint)s + 8));
+    internal unsafe static void* GetPrimaryHandle(TPeerClient* s) => GetPrimaryHandle((TWin32Socket*)((nint)s + 8));
 
-    internal unsafe static void* GetSecondaryHandle(TPeerClient* s) => bpd((TWin32Socket*)((nint)s + 8));
+    internal unsafe static void* GetSecondaryHandle(TPeerClient* s) => GetSecondaryHandle((TWin32Socket*)((nint)s + 8));
 
     [return: MarshalAs(UnmanagedType.U1)]
-    internal unsafe static bool IsConnected(TPeerClient* s) => bpo((TWin32Socket*)((nint)s + 8));
+    internal unsafe static bool IsConnected(TPeerClient* s) => IsConnected((TWin32Socket*)((nint)s + 8));
 
     /// <summary>
     /// Only records that the request arrived, in the flag at offset 96.
@@ -731,22 +731,22 @@ internal partial class Module1
     internal unsafe static void Enqueue(TPeerClient* s, ToPeer* Msg)
     {
         TPeerClient* mutex = (TPeerClient*)((nint)s + 148);
-        bon((TWin32Mutex*)mutex);
+        Lock((TWin32Mutex*)mutex);
         bmx((kx*)((nint)s + 136), Msg);
-        boo((TWin32Mutex*)mutex);
-        boj((TWin32CountSem*)((nint)s + 152));
+        Unlock((TWin32Mutex*)mutex);
+        Signal((TWin32CountSem*)((nint)s + 152));
     }
 
     [return: MarshalAs(UnmanagedType.U1)]
     internal unsafe static bool WaitAndProcess(TPeerClient* s, uint HowLong)
     {
         bool processed = false;
-        if (boi((TWin32CountSem*)((nint)s + 152), HowLong))
+        if (Wait((TWin32CountSem*)((nint)s + 152), HowLong))
             processed = bly(s);
         return processed;
     }
 
-    internal unsafe static void* GetQueueHandle(TPeerClient* s) => bom((TWin32CountSem*)((nint)s + 152));
+    internal unsafe static void* GetQueueHandle(TPeerClient* s) => GetHandle((TWin32CountSem*)((nint)s + 152));
 
     internal unsafe static void Handle(TPeerClient* s, ToPeer* BaseMsg)
     {
@@ -770,25 +770,25 @@ internal partial class Module1
     internal unsafe static void RemoveAt(kx* s, int Index)
     {
         ToPeer* item;
-        kz* node = bnp(s, Index);
+        kz* node = GetNodeAt(s, Index);
         if (node != null)
             item = (ToPeer*)(*(int*)node);
         else
             item = null;
-        kz* found = bng(s, item);
-        bnb(s, found);
+        kz* found = FindNode(s, item);
+        RemoveNode(s, found);
     }
 
     internal unsafe static void Remove(kx* s, ToPeer* E)
     {
-        kz* node = bng(s, E);
-        bnb(s, node);
+        kz* node = FindNode(s, E);
+        RemoveNode(s, node);
     }
 
     internal unsafe static ToPeer* GetAt(kx* s, int I)
     {
         ToPeer* item;
-        kz* node = bnp(s, I);
+        kz* node = GetNodeAt(s, I);
         if (node != null)
             item = (ToPeer*)(*(int*)node);
         else
@@ -800,8 +800,8 @@ internal partial class Module1
 
     internal unsafe static void Erase(kx* s, ToPeer* E)
     {
-        kz* node = bng(s, E);
-        bnb(s, node);
+        kz* node = FindNode(s, E);
+        RemoveNode(s, node);
     }
 
     /// <summary>
@@ -845,7 +845,7 @@ internal partial class Module1
     internal unsafe static ToPeer* GetItem(kx* s, int I)
     {
         ToPeer* item;
-        kz* node = bnp(s, I);
+        kz* node = GetNodeAt(s, I);
         if (node != null)
             item = (ToPeer*)(*(int*)node);
         else
@@ -871,7 +871,7 @@ internal partial class Module1
         try
         {
             if (client != null)
-                result = bkx(client);
+                result = Construct(client);
             else
                 result = null;
             mustNotDelete = true;
@@ -891,7 +891,7 @@ internal partial class Module1
         TPeerClient* client = (TPeerClient*)(*(int*)s);
         if (client != null)
         {
-            bky(client);
+            Destroy(client);
             @delete((void*)client, 160u);
         }
     }
@@ -902,7 +902,7 @@ internal partial class Module1
     /// </summary>
     internal unsafe static void* Release(TPeerClient* s, uint A_0)
     {
-        bky(s);
+        Destroy(s);
         if ((A_0 & 1u) != 0u)
             @delete((void*)s, 160u);
         return (void*)s;
