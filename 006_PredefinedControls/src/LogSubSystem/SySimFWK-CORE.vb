@@ -258,8 +258,8 @@ Public Class OExcelLogger
     Public Sub CloseRow()
         ' These track the lowest and highest column numbers among the cells. The start value is
         ' above any column number used here.
-        Dim MinRow As Integer = 65536
-        Dim MaxRow As Integer = 0
+        Dim MinCol As Integer = 65536
+        Dim MaxCol As Integer = 0
         Dim MinRange As Microsoft.Office.Interop.Excel.Range = Nothing
         Dim MaxRange As Microsoft.Office.Interop.Excel.Range = Nothing
         Dim MinCell As OLogCell = Nothing
@@ -303,13 +303,13 @@ Public Class OExcelLogger
 
                 ' Comparisons are strict, so when several cells share a column the first one seen
                 ' is kept.
-                If MyColumn.GetColNum() > MaxRow Then
-                    MaxRow = MyColumn.GetColNum()
+                If MyColumn.GetColNum() > MaxCol Then
+                    MaxCol = MyColumn.GetColNum()
                     MaxRange = MyCellRange
                 End If
 
-                If MyColumn.GetColNum() < MinRow Then
-                    MinRow = MyColumn.GetColNum()
+                If MyColumn.GetColNum() < MinCol Then
+                    MinCol = MyColumn.GetColNum()
                     MinRange = MyCellRange
                     MinCell = C
                 End If

@@ -30,14 +30,14 @@ Public Class SevenSegmentDisplay
             End If
             ' Either decimal separator becomes a dot, so its position can be found.
             s = s.Replace(",", ".")
-            Dim id As Integer = s.IndexOf(".")
+            Dim dotPos As Integer = s.IndexOf(".")
             Dim u As String = s.Replace(".", "")
             ' Digits are cut to the number of display positions. The dot position, counted in the
             ' full string, is put back only if it still falls within the kept digits.
             If u.Length > ArrayCount Then u = u.Substring(0, ArrayCount)
             Dim v As String = u
-            If id >= 0 AndAlso id <= v.Length Then
-                v = v.Substring(0, id) & "." & v.Substring(id)
+            If dotPos >= 0 AndAlso dotPos <= v.Length Then
+                v = v.Substring(0, dotPos) & "." & v.Substring(dotPos)
             End If
             ' Left padding counts digits only, so the dot takes no position. Example: with 4
             ' positions, "12.5" becomes " 12.5".

@@ -325,11 +325,11 @@ Namespace SySimFWK
                         R = True
                         Exit Do
                     End If
-                    Dim BaseName As Integer = T.IndexOf(".")
-                    If BaseName < 0 Then
+                    Dim DotPos As Integer = T.IndexOf(".")
+                    If DotPos < 0 Then
                         T = ""
                     Else
-                        T = T.Substring(BaseName + 1)
+                        T = T.Substring(DotPos + 1)
                     End If
                 Loop
                 Return R

@@ -136,19 +136,19 @@ Namespace SySimFWK
         Public Sub BindIOPort(Dst As OSimDeviceCore, LocalPortName As String, DstPortName As String, E As OErrorList)
             Dim IOPort As OInputOutputPortBase = GetInOutPorts(LocalPortName)
             If Not IOPort Is Nothing Then
-                Dim D0IOPort As OInputOutputPortBase = Dst.GetInOutPorts(DstPortName)
-                If Not D0IOPort Is Nothing Then
-                    IOPort.SetPeers(D0IOPort)
+                Dim DstIOPort As OInputOutputPortBase = Dst.GetInOutPorts(DstPortName)
+                If Not DstIOPort Is Nothing Then
+                    IOPort.SetPeers(DstIOPort)
                 Else
-                    Dim D0InPort As OInputPortBase = Dst.GetInPorts(DstPortName)
-                    If Not D0InPort Is Nothing Then
-                        IOPort.AddSubscribers(D0InPort)
+                    Dim DstInPort As OInputPortBase = Dst.GetInPorts(DstPortName)
+                    If Not DstInPort Is Nothing Then
+                        IOPort.AddSubscribers(DstInPort)
                     Else
-                        Dim D0OutPort As OOutputPortBase = Dst.GetOutPorts(DstPortName)
-                        If Not D0OutPort Is Nothing Then
+                        Dim DstOutPort As OOutputPortBase = Dst.GetOutPorts(DstPortName)
+                        If Not DstOutPort Is Nothing Then
                             Dim Err = New OError("Input/output port connected to output port (should be I/O)", OError.ELevel.LError)
                             Err.AddErroredPorts(IOPort)
-                            Err.AddErroredPorts(D0OutPort)
+                            Err.AddErroredPorts(DstOutPort)
                             E.AddErrors(Err)
                         End If
                     End If
