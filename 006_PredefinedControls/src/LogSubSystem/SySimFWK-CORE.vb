@@ -351,7 +351,7 @@ Public Class OExcelLogger
                 End If
 
                 ' The outer border runs from the time column to the rightmost cell of the row.
-                MyDiagRng = WorkSht.Range(WorkSht.Cells(CurrRowNum, 2).Address() + ":" + MaxRange.Address())
+                MyDiagRng = WorkSht.Range(WorkSht.Cells(CurrRowNum, BaseColumn).Address() + ":" + MaxRange.Address())
                 FormatBorder(MyDiagRng)
             End If
 
@@ -397,7 +397,7 @@ Public Class OExcelLogger
         ' Numbering starts at 2, so the four basic columns get 2 to 5, which BaseColumn to
         ' BaseColumn+3 in OpenRow rely on. The first entity then gets a spacer at 6 and its own
         ' column at 7. ColNum must be set before indexing because IndexKey may use it.
-        C.SetColNum(Columns.Count() + 2)
+        C.SetColNum(Columns.Count() + BaseColumn)
         Columns.Add(C)
         AddIndexedColumns(C)
 
