@@ -829,11 +829,9 @@ Namespace SySimFWK
         Public Overrides Function GetConnectedOwnerList() As List(Of Object)
             Dim OO As Object
             Dim rt As New List(Of Object)
-            Dim op As OPortBase
 
             For Each p In GetPeers()
-                op = p
-                OO = op.GetPortOwner
+                OO = p.GetPortOwner
                 If OO IsNot Nothing Then rt.Add(OO)
             Next
             Return rt
