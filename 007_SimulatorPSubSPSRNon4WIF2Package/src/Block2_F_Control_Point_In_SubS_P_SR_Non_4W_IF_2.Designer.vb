@@ -24,25 +24,25 @@ Public Class Block2_F_Control_Point_In_SubS_P_SR_Non_4W_IF_2
     p7.SetStudioId("10664ca1-4fe0-48e3-8b72-e2651cb2f95b")
   End Sub
   Public Overrides Sub Bind(ByVal ErrList As SySimFWK.OErrorList)
-    Dim SourcePort As SySimFWK.OSimDeviceCore = Nothing
+    Dim DestCore As SySimFWK.OSimDeviceCore = Nothing
     MyBase.UnBind()
-    For Each SourcePort In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_2_1_PM_1_Crucial")
-      BindPort(SourcePort, "d21out_Required_PM_Position", "d12in_Required_PM_Position", ErrList)
+    For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_2_1_PM_1_Crucial")
+      BindPort(DestCore, "d21out_Required_PM_Position", "d12in_Required_PM_Position", ErrList)
     Next
-    For Each SourcePort In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_2_2_PM_1n_Crucial")
-      BindPort(SourcePort, "d21out_Required_PM_Position", "d12in_Required_PM_Position", ErrList)
+    For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_2_2_PM_1n_Crucial")
+      BindPort(DestCore, "d21out_Required_PM_Position", "d12in_Required_PM_Position", ErrList)
     Next
-    For Each SourcePort In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_2_3_PM_2_Non_Crucial")
-      BindPort(SourcePort, "d21out_Required_PM_Position", "d12in_Required_PM_Position", ErrList)
+    For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_2_3_PM_2_Non_Crucial")
+      BindPort(DestCore, "d21out_Required_PM_Position", "d12in_Required_PM_Position", ErrList)
     Next
-    For Each SourcePort In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_2_4_PM_2n_Non_Crucial")
-      BindPort(SourcePort, "d21out_Required_PM_Position", "d12in_Required_PM_Position", ErrList)
+    For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_2_4_PM_2n_Non_Crucial")
+      BindPort(DestCore, "d21out_Required_PM_Position", "d12in_Required_PM_Position", ErrList)
     Next
-    For Each SourcePort In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_8")
-      BindPort(SourcePort, "d21out_Required_PM_Position", "d12in_Required_PM_Position", ErrList)
+    For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_8")
+      BindPort(DestCore, "d21out_Required_PM_Position", "d12in_Required_PM_Position", ErrList)
     Next
-    For Each SourcePort In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_Timer")
-      BindPort(SourcePort, "d21out_Required_PM_Position", "d12in_Required_PM_Position", ErrList)
+    For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_Timer")
+      BindPort(DestCore, "d21out_Required_PM_Position", "d12in_Required_PM_Position", ErrList)
     Next
   End Sub
   'Non Studio:

@@ -17,10 +17,10 @@ Public Class Block7_1_S_SCI_P_Command_In_SubS_P_SR_Non_4W_IF_2
     p3.SetStudioId("1f0e0f23-4a4b-4e00-afd0-f583cc294b68")
   End Sub
   Public Overrides Sub Bind(ByVal ErrList As SySimFWK.OErrorList)
-    Dim SourcePort As SySimFWK.OSimDeviceCore = Nothing
+    Dim DestCore As SySimFWK.OSimDeviceCore = Nothing
     MyBase.UnBind()
-    For Each SourcePort In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_8")
-      BindPort(SourcePort, "P3out", "P3in", ErrList)
+    For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_8")
+      BindPort(DestCore, "P3out", "P3in", ErrList)
     Next
   End Sub
   'Non Studio:

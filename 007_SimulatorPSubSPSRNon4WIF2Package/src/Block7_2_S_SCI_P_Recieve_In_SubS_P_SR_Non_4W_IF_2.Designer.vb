@@ -23,22 +23,22 @@ Public Class Block7_2_S_SCI_P_Recieve_In_SubS_P_SR_Non_4W_IF_2
     p6.SetStudioId("0167466c-d7fa-4ab5-aa65-96dbcf322ef5")
   End Sub
   Public Overrides Sub Bind(ByVal ErrList As SySimFWK.OErrorList)
-    Dim SourcePort As SySimFWK.OSimDeviceCore = Nothing
+    Dim DestCore As SySimFWK.OSimDeviceCore = Nothing
     MyBase.UnBind()
-    For Each SourcePort In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Out_Bl7_d32")
-      BindPort(SourcePort, "d5out_Point_Position", "inp", ErrList)
+    For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Out_Bl7_d32")
+      BindPort(DestCore, "d5out_Point_Position", "inp", ErrList)
     Next
-    For Each SourcePort In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Out_Bl7_d33")
-      BindPort(SourcePort, "d8out_Ability_To_Move", "inp", ErrList)
+    For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Out_Bl7_d33")
+      BindPort(DestCore, "d8out_Ability_To_Move", "inp", ErrList)
     Next
-    For Each SourcePort In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Out_Bl7_t32")
-      BindPort(SourcePort, "t4out_Point_Position", "inp", ErrList)
+    For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Out_Bl7_t32")
+      BindPort(DestCore, "t4out_Point_Position", "inp", ErrList)
     Next
-    For Each SourcePort In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Out_Bl7_d31")
-      BindPort(SourcePort, "t6out_Movement_Failed", "inp", ErrList)
+    For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Out_Bl7_d31")
+      BindPort(DestCore, "t6out_Movement_Failed", "inp", ErrList)
     Next
-    For Each SourcePort In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Out_Bl7_t33")
-      BindPort(SourcePort, "t7out_Ability_To_Move", "inp", ErrList)
+    For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Out_Bl7_t33")
+      BindPort(DestCore, "t7out_Ability_To_Move", "inp", ErrList)
     Next
   End Sub
   'Non Studio:

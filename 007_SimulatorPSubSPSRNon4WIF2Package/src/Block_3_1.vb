@@ -38,17 +38,17 @@ Public Class Help_Point_Point_Helpblock_In_SubS_P_SR_Non_4W_IF_2
     ''' target name, the loop body never runs and nothing is bound here.
     ''' </summary>
     Public Overrides Sub Bind(ErrList As OErrorList)
-        Dim _dvc As OSimDeviceCore = Nothing
+        Dim DestCore As OSimDeviceCore = Nothing
         Me.UnBind()
 
         ' The single constant output feeds two inputs of the same target block, which takes
         ' two separate BindPort calls.
-        For Each _dvc In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_2_1_PM_1_Crucial")
-            Me.BindPort(_dvc, "dout_Constant_TRUE", "D36in_Con_Drive_Capability", ErrList)
+        For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_2_1_PM_1_Crucial")
+            Me.BindPort(DestCore, "dout_Constant_TRUE", "D36in_Con_Drive_Capability", ErrList)
         Next
 
-        For Each _dvc In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_2_1_PM_1_Crucial")
-            Me.BindPort(_dvc, "dout_Constant_TRUE", "D40in_Con_Active", ErrList)
+        For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_2_1_PM_1_Crucial")
+            Me.BindPort(DestCore, "dout_Constant_TRUE", "D40in_Con_Active", ErrList)
         Next
 
     End Sub

@@ -7,13 +7,13 @@ Public Class Block_8_F_SCI_P_Recieve_In_SubS_P_SR_Non_4W_IF_2
   Inherits OSimDeviceCore
 
   Public Overrides Sub Bind(ErrList As OErrorList)
-    Dim Other As OSimDeviceCore = Nothing
+    Dim DestCore As OSimDeviceCore = Nothing
     ' Unbinding first keeps a repeated Bind from adding to links left by an earlier call.
     MyBase.UnBind()
-    For Each Other In MyBase.GetSimMaster().GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block2")
+    For Each DestCore In MyBase.GetSimMaster().GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block2")
       ' The second argument is this core's port and the third is the other core's port. Every core
       ' named Block2 gets a link. If none is found, nothing is bound and no error is raised here.
-      MyBase.BindPort(Other, "d10out_Required_Point_Position", "d10in_Required_Point_Position", ErrList)
+      MyBase.BindPort(DestCore, "d10out_Required_Point_Position", "d10in_Required_Point_Position", ErrList)
     Next
   End Sub
 

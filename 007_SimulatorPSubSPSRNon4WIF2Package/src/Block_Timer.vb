@@ -7,16 +7,16 @@ Public Class Block_Timer_F_Observe_Movement_Failed_In_SubS_P_SR_Non_4W_IF_2
   Inherits OSimDeviceCore
 
   Public Overrides Sub Bind(ErrList As OErrorList)
-    Dim Other As OSimDeviceCore = Nothing
+    Dim DestCore As OSimDeviceCore = Nothing
     ' Clearing earlier links first stops a second Bind call from doubling them.
     MyBase.UnBind()
     ' The one d13out output is bound to d13in on both Block2 and Block_6_1, so both blocks see the
     ' same movement-failed flag.
-    For Each Other In MyBase.GetSimMaster().GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block2")
-      MyBase.BindPort(Other, "d13out_Observed_Movement_Failed", "d13in_Observed_Movement_Failed", ErrList)
+    For Each DestCore In MyBase.GetSimMaster().GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block2")
+      MyBase.BindPort(DestCore, "d13out_Observed_Movement_Failed", "d13in_Observed_Movement_Failed", ErrList)
     Next
-    For Each Other In MyBase.GetSimMaster().GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_6_1")
-      MyBase.BindPort(Other, "d13out_Observed_Movement_Failed", "d13in_Observed_Movement_Failed", ErrList)
+    For Each DestCore In MyBase.GetSimMaster().GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_6_1")
+      MyBase.BindPort(DestCore, "d13out_Observed_Movement_Failed", "d13in_Observed_Movement_Failed", ErrList)
     Next
   End Sub
 

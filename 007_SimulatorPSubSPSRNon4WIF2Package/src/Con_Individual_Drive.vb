@@ -8,22 +8,22 @@ Public Class Con_Individual_Drive_BoolSlider_In_SubS_P_SR_Non_4W_IF_2
   Inherits OSimDeviceCore
 
   Public Overrides Sub Bind(ErrList As OErrorList)
-    Dim Other As OSimDeviceCore = Nothing
+    Dim DestCore As OSimDeviceCore = Nothing
     ' Unbinding first means calling Bind again starts without the earlier links.
     MyBase.UnBind()
     ' One Boolean slider drives D37in_Con_Common_Drive on all four point-machine blocks, so
     ' flipping it changes every one of them together.
-    For Each Other In MyBase.GetSimMaster().GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_2_1_PM_1_Crucial")
-      MyBase.BindPort(Other, "outp", "D37in_Con_Common_Drive", ErrList)
+    For Each DestCore In MyBase.GetSimMaster().GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_2_1_PM_1_Crucial")
+      MyBase.BindPort(DestCore, "outp", "D37in_Con_Common_Drive", ErrList)
     Next
-    For Each Other In MyBase.GetSimMaster().GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_2_2_PM_1n_Crucial")
-      MyBase.BindPort(Other, "outp", "D37in_Con_Common_Drive", ErrList)
+    For Each DestCore In MyBase.GetSimMaster().GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_2_2_PM_1n_Crucial")
+      MyBase.BindPort(DestCore, "outp", "D37in_Con_Common_Drive", ErrList)
     Next
-    For Each Other In MyBase.GetSimMaster().GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_2_3_PM_2_Non_Crucial")
-      MyBase.BindPort(Other, "outp", "D37in_Con_Common_Drive", ErrList)
+    For Each DestCore In MyBase.GetSimMaster().GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_2_3_PM_2_Non_Crucial")
+      MyBase.BindPort(DestCore, "outp", "D37in_Con_Common_Drive", ErrList)
     Next
-    For Each Other In MyBase.GetSimMaster().GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_2_4_PM_2n_Non_Crucial")
-      MyBase.BindPort(Other, "outp", "D37in_Con_Common_Drive", ErrList)
+    For Each DestCore In MyBase.GetSimMaster().GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_2_4_PM_2n_Non_Crucial")
+      MyBase.BindPort(DestCore, "outp", "D37in_Con_Common_Drive", ErrList)
     Next
   End Sub
 

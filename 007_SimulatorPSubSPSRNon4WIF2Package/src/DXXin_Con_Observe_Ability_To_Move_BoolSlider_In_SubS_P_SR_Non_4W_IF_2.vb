@@ -8,15 +8,15 @@ Public Class DXXin_Con_Observe_Ability_To_Move_BoolSlider_In_SubS_P_SR_Non_4W_IF
   Inherits OSimDeviceCore
 
   Public Overrides Sub Bind(ErrList As OErrorList)
-    Dim Other As OSimDeviceCore = Nothing
+    Dim DestCore As OSimDeviceCore = Nothing
     MyBase.UnBind()
     ' The one outp feeds D15in_Con_Observe_Ability_To_Move on both Block_5 and Block_6_1. If a
     ' block name is not found, it is skipped.
-    For Each Other In MyBase.GetSimMaster().GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_5")
-      MyBase.BindPort(Other, "outp", "D15in_Con_Observe_Ability_To_Move", ErrList)
+    For Each DestCore In MyBase.GetSimMaster().GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_5")
+      MyBase.BindPort(DestCore, "outp", "D15in_Con_Observe_Ability_To_Move", ErrList)
     Next
-    For Each Other In MyBase.GetSimMaster().GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_6_1")
-      MyBase.BindPort(Other, "outp", "D15in_Con_Observe_Ability_To_Move", ErrList)
+    For Each DestCore In MyBase.GetSimMaster().GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_6_1")
+      MyBase.BindPort(DestCore, "outp", "D15in_Con_Observe_Ability_To_Move", ErrList)
     Next
   End Sub
 

@@ -251,18 +251,18 @@ Public Class Block_2_3_PM_2_Non_Crucial_F_Control_Non4W_PM_In_SubS_P_SR_Non_4W_I
         UnBind()
         ' Every core with this name is bound, so the output can feed several targets. If no core
         ' has the name, this loop binds nothing.
-        For Each scx In GetSimMaster().GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Stop_PM2")
-            SimC = scx
+        For Each DestCore In GetSimMaster().GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Stop_PM2")
+            SimC = DestCore
             BindPort(SimC, "d34out_Drive_Stop", "inp", ErrList)
         Next
-        For Each scx In GetSimMaster().GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Out_Bl2_3_d22")
-            SimC = scx
+        For Each DestCore In GetSimMaster().GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Out_Bl2_3_d22")
+            SimC = DestCore
             ' The right-hand move output goes to the d22 target and the left-hand output to d21.
             ' Swapping them would swap the drive direction at the receiving cores.
             BindPort(SimC, "D38out_Move_Right", "inp", ErrList)
         Next
-        For Each scx In GetSimMaster().GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Out_Bl2_3_d21")
-            SimC = scx
+        For Each DestCore In GetSimMaster().GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Out_Bl2_3_d21")
+            SimC = DestCore
             BindPort(SimC, "D39out_Move_Left", "inp", ErrList)
         Next
     End Sub
@@ -528,16 +528,16 @@ Public Class Block_2_4_PM_2n_Non_Crucial_F_Control_Non4W_PM_In_SubS_P_SR_Non_4W_
         UnBind()
         ' Uses Stop_PM2n rather than Stop_PM2, which keeps this block's stop output apart from
         ' Block_2_3's.
-        For Each scx In GetSimMaster().GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Stop_PM2n")
-            SimC = scx
+        For Each DestCore In GetSimMaster().GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Stop_PM2n")
+            SimC = DestCore
             BindPort(SimC, "d34out_Drive_Stop", "inp", ErrList)
         Next
-        For Each scx In GetSimMaster().GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Out_Bl2_4_d22")
-            SimC = scx
+        For Each DestCore In GetSimMaster().GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Out_Bl2_4_d22")
+            SimC = DestCore
             BindPort(SimC, "D38out_Move_Right", "inp", ErrList)
         Next
-        For Each scx In GetSimMaster().GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Out_Bl2_4_d21")
-            SimC = scx
+        For Each DestCore In GetSimMaster().GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Out_Bl2_4_d21")
+            SimC = DestCore
             BindPort(SimC, "D39out_Move_Left", "inp", ErrList)
         Next
     End Sub

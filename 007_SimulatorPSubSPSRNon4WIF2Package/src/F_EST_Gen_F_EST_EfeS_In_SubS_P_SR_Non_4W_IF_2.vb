@@ -54,63 +54,63 @@ Public Class F_EST_Gen_F_EST_EfeS_In_SubS_P_SR_Non_4W_IF_2 : Inherits OSimDevice
     ''' that matches several cores binds to each one.
     ''' </summary>
     Public Overrides Sub Bind(ByVal ErrList As OErrorList)
-        Dim XSimCore As OSimDeviceCore = Nothing
+        Dim DestCore As OSimDeviceCore = Nothing
         UnBind()
 
 
         'Bind Simulink IOPort 
-        For Each XSimCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block2")
+        For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block2")
             ' The state output fans out to the d51in input of eight blocks, plus the display
             ' core below.
-            BindPort(XSimCore, "d51out_EST_EfeS_State", "d51in_EST_EfeS_State", ErrList)
+            BindPort(DestCore, "d51out_EST_EfeS_State", "d51in_EST_EfeS_State", ErrList)
         Next
 
-        For Each XSimCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_2_1_PM_1_Crucial")
-            BindPort(XSimCore, "d51out_EST_EfeS_State", "d51in_EST_EfeS_State", ErrList)
+        For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_2_1_PM_1_Crucial")
+            BindPort(DestCore, "d51out_EST_EfeS_State", "d51in_EST_EfeS_State", ErrList)
         Next
 
-        For Each XSimCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_2_2_PM_1n_Crucial")
-            BindPort(XSimCore, "d51out_EST_EfeS_State", "d51in_EST_EfeS_State", ErrList)
+        For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_2_2_PM_1n_Crucial")
+            BindPort(DestCore, "d51out_EST_EfeS_State", "d51in_EST_EfeS_State", ErrList)
         Next
 
-        For Each XSimCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_2_3_PM_2_Non_Crucial")
-            BindPort(XSimCore, "d51out_EST_EfeS_State", "d51in_EST_EfeS_State", ErrList)
+        For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_2_3_PM_2_Non_Crucial")
+            BindPort(DestCore, "d51out_EST_EfeS_State", "d51in_EST_EfeS_State", ErrList)
         Next
 
-        For Each XSimCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_2_4_PM_2n_Non_Crucial")
-            BindPort(XSimCore, "d51out_EST_EfeS_State", "d51in_EST_EfeS_State", ErrList)
+        For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_2_4_PM_2n_Non_Crucial")
+            BindPort(DestCore, "d51out_EST_EfeS_State", "d51in_EST_EfeS_State", ErrList)
         Next
 
-        For Each XSimCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_3")
-            BindPort(XSimCore, "d51out_EST_EfeS_State", "d51in_EST_EfeS_State", ErrList)
+        For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_3")
+            BindPort(DestCore, "d51out_EST_EfeS_State", "d51in_EST_EfeS_State", ErrList)
         Next
 
-        For Each XSimCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_4")
-            BindPort(XSimCore, "d51out_EST_EfeS_State", "d51in_EST_EfeS_State", ErrList)
+        For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_4")
+            BindPort(DestCore, "d51out_EST_EfeS_State", "d51in_EST_EfeS_State", ErrList)
         Next
 
-        For Each XSimCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_5")
-            BindPort(XSimCore, "d51out_EST_EfeS_State", "d51in_EST_EfeS_State", ErrList)
+        For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_5")
+            BindPort(DestCore, "d51out_EST_EfeS_State", "d51in_EST_EfeS_State", ErrList)
         Next
 
-        For Each XSimCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Out_EST_d51")
+        For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Out_EST_d51")
             ' Display cores take their value on a port named "inp", not on the source port's
             ' name.
-            BindPort(XSimCore, "d51out_EST_EfeS_State", "inp", ErrList)
+            BindPort(DestCore, "d51out_EST_EfeS_State", "inp", ErrList)
         Next
 
-        For Each XSimCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Out_EST_d52")
-            BindPort(XSimCore, "d52out_EST_EfeS_init_SubState", "inp", ErrList)
+        For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Out_EST_d52")
+            BindPort(DestCore, "d52out_EST_EfeS_init_SubState", "inp", ErrList)
         Next
 
-        For Each XSimCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.F_SCI_Gen")
+        For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.F_SCI_Gen")
             ' Two-way ports go through BindIOPort, not BindPort.
-            BindIOPort(XSimCore, "p2inout", "p2inout", ErrList)
+            BindIOPort(DestCore, "p2inout", "p2inout", ErrList)
         Next
 
-        For Each XSimCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Help1")
+        For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Help1")
             ' The partner port here is named SMI_Gen, not p3inout.
-            BindIOPort(XSimCore, "p3inout", "SMI_Gen", ErrList)
+            BindIOPort(DestCore, "p3inout", "SMI_Gen", ErrList)
         Next
 
     End Sub

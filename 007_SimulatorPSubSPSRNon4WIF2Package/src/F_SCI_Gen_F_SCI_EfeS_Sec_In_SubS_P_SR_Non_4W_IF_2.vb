@@ -5,43 +5,43 @@ Inherits SySimFWK.OSimDeviceCore
 ''' loop binds to every core with that name, and binds nothing when none exists.
 ''' </summary>
 Public Overrides Sub Bind(ErrList as SySimFWK.OErrorList)
-dim SC as SySimFWK.OSimDeviceCore = nothing
+dim DestCore as SySimFWK.OSimDeviceCore = nothing
 ' Old links are cleared first so that a repeated Bind call does not add the same link twice.
 me.UnBind()
 ' In BindPort the first name is a port of this block and the second is the neighbour's port.
 ' d50out_PDI_Connection_State fans out to four blocks here and to Out_SCI_d50 below.
-for each SC in GetSimMaster().GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block7_1")
-Me.BindPort(SC, "d50out_PDI_Connection_State", "d50in_PDI_Connection_State", ErrList)
+for each DestCore in GetSimMaster().GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block7_1")
+Me.BindPort(DestCore, "d50out_PDI_Connection_State", "d50in_PDI_Connection_State", ErrList)
 next
-for each SC in GetSimMaster().GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block7_2")
-Me.BindPort(SC, "d50out_PDI_Connection_State", "d50in_PDI_Connection_State", ErrList)
+for each DestCore in GetSimMaster().GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block7_2")
+Me.BindPort(DestCore, "d50out_PDI_Connection_State", "d50in_PDI_Connection_State", ErrList)
 next
-for each SC in GetSimMaster().GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_6_1")
-Me.BindPort(SC, "d50out_PDI_Connection_State", "d50in_PDI_Connection_State", ErrList)
+for each DestCore in GetSimMaster().GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_6_1")
+Me.BindPort(DestCore, "d50out_PDI_Connection_State", "d50in_PDI_Connection_State", ErrList)
 next
-for each SC in GetSimMaster().GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_8")
-Me.BindPort(SC, "d50out_PDI_Connection_State", "d50in_PDI_Connection_State", ErrList)
+for each DestCore in GetSimMaster().GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_8")
+Me.BindPort(DestCore, "d50out_PDI_Connection_State", "d50in_PDI_Connection_State", ErrList)
 next
 ' The Out_SCI blocks all take their value on a port called inp.
-for each SC in GetSimMaster().GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Out_SCI_d50")
-Me.BindPort(SC, "d50out_PDI_Connection_State", "inp", ErrList)
+for each DestCore in GetSimMaster().GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Out_SCI_d50")
+Me.BindPort(DestCore, "d50out_PDI_Connection_State", "inp", ErrList)
 next
-for each SC in GetSimMaster().GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Out_SCI_d60")
-Me.BindPort(SC, "d60out_PDI_Close_Reason", "inp", ErrList)
+for each DestCore in GetSimMaster().GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Out_SCI_d60")
+Me.BindPort(DestCore, "d60out_PDI_Close_Reason", "inp", ErrList)
 next
 ' BindIOPort links two-way ports, and here both ends use the same port name.
-for each SC in GetSimMaster().GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.S_SCI_Gen")
-Me.BindIOPort(SC, "P1inout", "P1inout", ErrList)
+for each DestCore in GetSimMaster().GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.S_SCI_Gen")
+Me.BindIOPort(DestCore, "P1inout", "P1inout", ErrList)
 next
-for each SC in GetSimMaster().GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.F_EST_Gen")
-Me.BindIOPort(SC, "p2inout", "p2inout", ErrList)
+for each DestCore in GetSimMaster().GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.F_EST_Gen")
+Me.BindIOPort(DestCore, "p2inout", "p2inout", ErrList)
 next
 ' Block_6_1 is bound twice: once above for the connection state and here for the two-way p3inout.
-for each SC in GetSimMaster().GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_6_1")
-Me.BindIOPort(SC, "p3inout", "p3inout", ErrList)
+for each DestCore in GetSimMaster().GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_6_1")
+Me.BindIOPort(DestCore, "p3inout", "p3inout", ErrList)
 next
-for each SC in GetSimMaster().GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Out_SCI_T12")
-Me.BindPort(SC, "T12out_Terminate_SCP_Connection", "inp", ErrList)
+for each DestCore in GetSimMaster().GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Out_SCI_T12")
+Me.BindPort(DestCore, "T12out_Terminate_SCP_Connection", "inp", ErrList)
 next
 End Sub
 ''' <summary>

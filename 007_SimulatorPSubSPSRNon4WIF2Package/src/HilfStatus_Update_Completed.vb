@@ -38,13 +38,13 @@ Public Class HilfStatus_Update_Completed_PulseButton_In_SubS_P_SR_Non_4W_IF_2
     ''' the target name and the port name must match Help1 exactly.
     ''' </summary>
     Public Overrides Sub Bind(ErrList As OErrorList)
-        Dim _dvc As OSimDeviceCore = Nothing
+        Dim DestCore As OSimDeviceCore = Nothing
         Me.UnBind()
 
         ' This loop binds every core registered under this name. If there are none, no link is
         ' made.
-        For Each _dvc In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Help1")
-            Me.BindPort(_dvc, "outp", "HilfStatus_Update_Completed", ErrList)
+        For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Help1")
+            Me.BindPort(DestCore, "outp", "HilfStatus_Update_Completed", ErrList)
         Next
 
     End Sub

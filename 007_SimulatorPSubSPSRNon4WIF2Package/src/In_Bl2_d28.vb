@@ -37,13 +37,13 @@ Public Class In_Bl2_d28_InputIntegerBox_In_SubS_P_SR_Non_4W_IF_2
     ''' Unbinds first, so each Bind starts with no links from earlier runs.
     ''' </summary>
     Public Overrides Sub Bind(ErrList As OErrorList)
-        Dim _dvc As OSimDeviceCore = Nothing
+        Dim DestCore As OSimDeviceCore = Nothing
         Me.UnBind()
 
         ' Binds every core named Block_Timer. The input name must match that block's port
         ' exactly.
-        For Each _dvc In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_Timer")
-            Me.BindPort(_dvc, "outp", "D20in_Con_tmax_PM_Operation", ErrList)
+        For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_Timer")
+            Me.BindPort(DestCore, "outp", "D20in_Con_tmax_PM_Operation", ErrList)
         Next
 
     End Sub

@@ -37,12 +37,12 @@ Public Class In_Bl2_d29_BoolSlider_In_SubS_P_SR_Non_4W_IF_2
     ''' Unbinds before rebinding, so calling Bind again rebuilds the links.
     ''' </summary>
     Public Overrides Sub Bind(ErrList As OErrorList)
-        Dim _dvc As OSimDeviceCore = Nothing
+        Dim DestCore As OSimDeviceCore = Nothing
         Me.UnBind()
 
         ' Every core with this name gets the link. No match means no link.
-        For Each _dvc In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block2")
-            Me.BindPort(_dvc, "outp", "D18in_Con_Use_Redrive", ErrList)
+        For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block2")
+            Me.BindPort(DestCore, "outp", "D18in_Con_Use_Redrive", ErrList)
         Next
 
     End Sub

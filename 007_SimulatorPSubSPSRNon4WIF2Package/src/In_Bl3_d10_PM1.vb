@@ -38,22 +38,22 @@ Public Class In_Bl3_d10_PM1_InputComboBox_In_SubS_P_SR_Non_4W_IF_2
     ''' Unbinds first, so repeated Bind calls do not keep older links.
     ''' </summary>
     Public Overrides Sub Bind(ErrList As OErrorList)
-        Dim _dvc As OSimDeviceCore = Nothing
+        Dim DestCore As OSimDeviceCore = Nothing
         Me.UnBind()
 
         ' Inside the machine's own block, the value arrives at D35in_PM_Position.
-        For Each _dvc In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_2_1_PM_1_Crucial")
-            Me.BindPort(_dvc, "outp", "D35in_PM_Position", ErrList)
+        For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_2_1_PM_1_Crucial")
+            Me.BindPort(DestCore, "outp", "D35in_PM_Position", ErrList)
         Next
 
         ' Block_3 and Block_4 both take it on D22in_PM1_Crucial_Position. A port rename in
         ' either one must be mirrored here.
-        For Each _dvc In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_3")
-            Me.BindPort(_dvc, "outp", "D22in_PM1_Crucial_Position", ErrList)
+        For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_3")
+            Me.BindPort(DestCore, "outp", "D22in_PM1_Crucial_Position", ErrList)
         Next
 
-        For Each _dvc In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_4")
-            Me.BindPort(_dvc, "outp", "D22in_PM1_Crucial_Position", ErrList)
+        For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_4")
+            Me.BindPort(DestCore, "outp", "D22in_PM1_Crucial_Position", ErrList)
         Next
 
     End Sub

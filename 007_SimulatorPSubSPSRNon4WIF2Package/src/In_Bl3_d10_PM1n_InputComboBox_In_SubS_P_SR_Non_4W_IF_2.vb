@@ -36,20 +36,20 @@ Public Class In_Bl3_d10_PM1n_InputComboBox_In_SubS_P_SR_Non_4W_IF_2
     ''' Unbinds first. Target names with no matching core bind nothing.
     ''' </summary>
     Public Overrides Sub Bind(ErrList As OErrorList)
-        Dim _dvc As OSimDeviceCore = Nothing
+        Dim DestCore As OSimDeviceCore = Nothing
         Me.UnBind()
 
-        For Each _dvc In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_2_2_PM_1n_Crucial")
-            Me.BindPort(_dvc, "outp", "D35in_PM_Position", ErrList)
+        For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_2_2_PM_1n_Crucial")
+            Me.BindPort(DestCore, "outp", "D35in_PM_Position", ErrList)
         Next
 
         ' Block_3 and Block_4 share the input name D23in_PM1n_Crucial_Position.
-        For Each _dvc In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_3")
-            Me.BindPort(_dvc, "outp", "D23in_PM1n_Crucial_Position", ErrList)
+        For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_3")
+            Me.BindPort(DestCore, "outp", "D23in_PM1n_Crucial_Position", ErrList)
         Next
 
-        For Each _dvc In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_4")
-            Me.BindPort(_dvc, "outp", "D23in_PM1n_Crucial_Position", ErrList)
+        For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_4")
+            Me.BindPort(DestCore, "outp", "D23in_PM1n_Crucial_Position", ErrList)
         Next
 
     End Sub

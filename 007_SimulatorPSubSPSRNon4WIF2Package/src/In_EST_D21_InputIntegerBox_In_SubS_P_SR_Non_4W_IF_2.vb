@@ -10,12 +10,12 @@ Public Class In_EST_D21_InputIntegerBox_In_SubS_P_SR_Non_4W_IF_2
 
 
     Public Overrides Sub Bind(ByVal ErrList As OErrorList)
-        Dim P As OSimDeviceCore = Nothing
+        Dim DestCore As OSimDeviceCore = Nothing
         Me.UnBind()
 
-        For Each P In Me.GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.F_EST_Gen")
+        For Each DestCore In Me.GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.F_EST_Gen")
             ' Links to every core named F_EST_Gen. If none exists, nothing is bound.
-            Me.BindPort(P, "outp", "D21in_Con_tmax_No_Maintenance", ErrList)
+            Me.BindPort(DestCore, "outp", "D21in_Con_tmax_No_Maintenance", ErrList)
         Next
     End Sub
 

@@ -10,12 +10,12 @@ Public Class In_EST_T3_PulseButton_In_SubS_P_SR_Non_4W_IF_2
 
 
     Public Overrides Sub Bind(ByVal ErrList As OErrorList)
-        Dim P As OSimDeviceCore = Nothing
+        Dim DestCore As OSimDeviceCore = Nothing
         Me.UnBind()
 
-        For Each P In Me.GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.F_EST_Gen")
+        For Each DestCore In Me.GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.F_EST_Gen")
             ' All cores named F_EST_Gen get the link. If there are none, nothing is bound.
-            Me.BindPort(P, "outp", "T3in_Reset", ErrList)
+            Me.BindPort(DestCore, "outp", "T3in_Reset", ErrList)
         Next
     End Sub
 

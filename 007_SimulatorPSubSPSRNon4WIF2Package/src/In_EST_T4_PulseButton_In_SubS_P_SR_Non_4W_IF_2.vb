@@ -10,12 +10,12 @@ Public Class In_EST_T4_PulseButton_In_SubS_P_SR_Non_4W_IF_2
 
 
     Public Overrides Sub Bind(ByVal ErrList As OErrorList)
-        Dim P As OSimDeviceCore = Nothing
+        Dim DestCore As OSimDeviceCore = Nothing
         Me.UnBind()
 
-        For Each P In Me.GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.F_EST_Gen")
+        For Each DestCore In Me.GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.F_EST_Gen")
             ' Links to every core named F_EST_Gen. With none present, the loop does nothing.
-            Me.BindPort(P, "outp", "T4in_Booted", ErrList)
+            Me.BindPort(DestCore, "outp", "T4in_Booted", ErrList)
         Next
     End Sub
 

@@ -10,12 +10,12 @@ Public Class In_EST_T5_PulseButton_In_SubS_P_SR_Non_4W_IF_2
 
 
     Public Overrides Sub Bind(ByVal ErrList As OErrorList)
-        Dim P As OSimDeviceCore = Nothing
+        Dim DestCore As OSimDeviceCore = Nothing
         Me.UnBind()
 
-        For Each P In Me.GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.F_EST_Gen")
+        For Each DestCore In Me.GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.F_EST_Gen")
             ' Each core named F_EST_Gen receives the link. When none exists, nothing is bound.
-            Me.BindPort(P, "outp", "T5in_SIL_Not_Fulfilled", ErrList)
+            Me.BindPort(DestCore, "outp", "T5in_SIL_Not_Fulfilled", ErrList)
         Next
     End Sub
 

@@ -10,12 +10,12 @@ Public Class In_EST_T7_PulseButton_In_SubS_P_SR_Non_4W_IF_2
 
 
     Public Overrides Sub Bind(ByVal ErrList As OErrorList)
-        Dim P As OSimDeviceCore = Nothing
+        Dim DestCore As OSimDeviceCore = Nothing
         Me.UnBind()
 
-        For Each P In Me.GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.F_EST_Gen")
+        For Each DestCore In Me.GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.F_EST_Gen")
             ' Every core named F_EST_Gen is linked. If none exists, the port stays unbound.
-            Me.BindPort(P, "outp", "T7in_Invalid_Or_Missing_Basic_Data", ErrList)
+            Me.BindPort(DestCore, "outp", "T7in_Invalid_Or_Missing_Basic_Data", ErrList)
         Next
     End Sub
 

@@ -5,8 +5,8 @@ Class In_S_SCI_T45_PulseButton_In_SubS_P_SR_Non_4W_IF_2
         'Scan in State machine: State MachineZ_Status_OF inside State2 in SimTask T2 in task group SubS_P_SR_Non_4W_IF_2.S_SCI_Gen
         Dim DstPort1 As SySimFWK.OSimDeviceCore = Nothing
         UnBind()
-        For Each SimCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.S_SCI_Gen")
-            DstPort1 = SimCore
+        For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.S_SCI_Gen")
+            DstPort1 = DestCore
             BindPort(DstPort1, "outp", "T45in_Reset_Severe_Error", ErrList)
         Next
     End Sub ' End Bind
@@ -74,8 +74,8 @@ Class In_S_SCI_T47_PulseButton_In_SubS_P_SR_Non_4W_IF_2
         'Scan in State machine: State MachineZ_Status_OF inside State2 in SimTask T2 in task group SubS_P_SR_Non_4W_IF_2.S_SCI_Gen
         Dim DstPort1 As SySimFWK.OSimDeviceCore = Nothing
         UnBind()
-        For Each SimCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.S_SCI_Gen")
-            DstPort1 = SimCore
+        For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.S_SCI_Gen")
+            DstPort1 = DestCore
             BindPort(DstPort1, "outp", "T47in_Con_Other_PDI_Version_Available", ErrList)
         Next
     End Sub ' End Bind
@@ -143,8 +143,8 @@ Class In_S_SCI_T48_PulseButton_In_SubS_P_SR_Non_4W_IF_2
         'Scan in State machine: State MachineZ_Status_OF inside State2 in SimTask T2 in task group SubS_P_SR_Non_4W_IF_2.S_SCI_Gen
         Dim DstPort1 As SySimFWK.OSimDeviceCore = Nothing
         UnBind()
-        For Each SimCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.S_SCI_Gen")
-            DstPort1 = SimCore
+        For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.S_SCI_Gen")
+            DstPort1 = DestCore
             BindPort(DstPort1, "outp", "T48in_Disable_Or_Disconnect_PDI_EfeS", ErrList)
         Next
     End Sub ' End Bind
@@ -212,8 +212,8 @@ Class In_S_SCI_T49_PulseButton_In_SubS_P_SR_Non_4W_IF_2
         'Scan in State machine: State MachineZ_Status_OF inside State2 in SimTask T2 in task group SubS_P_SR_Non_4W_IF_2.S_SCI_Gen
         Dim DstPort1 As SySimFWK.OSimDeviceCore = Nothing
         UnBind()
-        For Each SimCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.S_SCI_Gen")
-            DstPort1 = SimCore
+        For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.S_SCI_Gen")
+            DstPort1 = DestCore
             BindPort(DstPort1, "outp", "T49in_Enable_Or_Connect_PDI_EfeS", ErrList)
         Next
     End Sub ' End Bind
@@ -281,8 +281,8 @@ Class In_SCI_D3_InputIntegerBox_In_SubS_P_SR_Non_4W_IF_2
         'Scan in State machine: State MachineZ_Status_OF inside State2 in SimTask T2 in task group SubS_P_SR_Non_4W_IF_2.F_SCI_Gen
         Dim DstPort1 As SySimFWK.OSimDeviceCore = Nothing
         UnBind()
-        For Each SimCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.F_SCI_Gen")
-            DstPort1 = SimCore
+        For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.F_SCI_Gen")
+            DstPort1 = DestCore
             BindPort(DstPort1, "outp", "D3in_Con_PDI_Version", ErrList)
         Next
     End Sub ' End Bind
@@ -350,8 +350,8 @@ Class In_SCI_D4_InputIntegerBox_In_SubS_P_SR_Non_4W_IF_2
         'Scan in State machine: State MachineZ_Status_OF inside State2 in SimTask T2 in task group SubS_P_SR_Non_4W_IF_2.F_SCI_Gen
         Dim DstPort1 As SySimFWK.OSimDeviceCore = Nothing
         UnBind()
-        For Each SimCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.F_SCI_Gen")
-            DstPort1 = SimCore
+        For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.F_SCI_Gen")
+            DstPort1 = DestCore
             BindPort(DstPort1, "outp", "D4in_Con_Checksum_Data", ErrList)
         Next
     End Sub ' End Bind
@@ -420,12 +420,12 @@ Class In_SCI_T10_PulseButton_In_SubS_P_SR_Non_4W_IF_2
         'Scan in State machine: State MachineZ_Status_OF inside State2 in SimTask T2 in task group SubS_P_SR_Non_4W_IF_2.S_SCI_Gen
         Dim DstPort1 As SySimFWK.OSimDeviceCore = Nothing
         UnBind()
-        For Each SimCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.F_SCI_Gen")
-            DstPort1 = SimCore
+        For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.F_SCI_Gen")
+            DstPort1 = DestCore
             BindPort(DstPort1, "outp", "T10in_SCP_Connection_Terminated", ErrList)
         Next
-        For Each SimCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.S_SCI_Gen")
-            DstPort1 = SimCore
+        For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.S_SCI_Gen")
+            DstPort1 = DestCore
             BindPort(DstPort1, "outp", "T10in_SCP_Connection_Terminated", ErrList)
         Next
     End Sub ' End Bind
@@ -493,8 +493,8 @@ Class In_SCI_T20_PulseButton_In_SubS_P_SR_Non_4W_IF_2
         'Scan in State machine: State MachineZ_Status_OF inside State2 in SimTask T2 in task group SubS_P_SR_Non_4W_IF_2.F_SCI_Gen
         Dim DstPort1 As SySimFWK.OSimDeviceCore = Nothing
         UnBind()
-        For Each SimCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.F_SCI_Gen")
-            DstPort1 = SimCore
+        For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.F_SCI_Gen")
+            DstPort1 = DestCore
             BindPort(DstPort1, "outp", "T20in_Protocol_Error", ErrList)
         Next
     End Sub ' End Bind

@@ -6,11 +6,11 @@ Public Class In_SCI_T21_PulseButton_In_SubS_P_SR_Non_4W_IF_2
     Inherits SySimFWK.OSimDeviceCore
 
     Public Overrides Sub Bind(ErrList As OErrorList)
-        Dim S1 As SySimFWK.OSimDeviceCore = Nothing
+        Dim DestCore As SySimFWK.OSimDeviceCore = Nothing
         MyBase.UnBind()
 
-        For Each S1 In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.F_SCI_Gen")
-            MyBase.BindPort(S1, "outp", "T21in_Formal_Telegram_Error", ErrList)
+        For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.F_SCI_Gen")
+            MyBase.BindPort(DestCore, "outp", "T21in_Formal_Telegram_Error", ErrList)
         Next
 
     End Sub

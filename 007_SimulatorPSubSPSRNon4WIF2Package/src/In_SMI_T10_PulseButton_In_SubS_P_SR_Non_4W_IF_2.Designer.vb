@@ -6,11 +6,11 @@ Public Class In_SMI_T10_PulseButton_In_SubS_P_SR_Non_4W_IF_2
     Inherits SySimFWK.OSimDeviceCore
 
     Public Overrides Sub Bind(ErrList As OErrorList)
-        Dim S1 As SySimFWK.OSimDeviceCore = Nothing
+        Dim DestCore As SySimFWK.OSimDeviceCore = Nothing
         MyBase.UnBind()
 
-        For Each S1 In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Help1")
-            MyBase.BindPort(S1, "outp", "HilfMDM_Triggered_Reset", ErrList)
+        For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Help1")
+            MyBase.BindPort(DestCore, "outp", "HilfMDM_Triggered_Reset", ErrList)
         Next
 
     End Sub

@@ -45,14 +45,14 @@ Public Class In_S_SCI_D3_InputIntegerBox_In_SubS_P_SR_Non_4W_IF_2
     Inherits SySimFWK.OSimDeviceCore
     'WGBDeviceCoreConstructor_0D7BEBD2E371452EA4212DDBB03C43B8
     Public Overrides Sub Bind(ErrList As SySimFWK.OErrorList)
-        Dim tCore As SySimFWK.OSimDeviceCore = Nothing
+        Dim DestCore As SySimFWK.OSimDeviceCore = Nothing
         UnBind()
 
         'WGBBind_0D7BEBD2E371452EA4212DDBB03C43B8
         'WGBBindingConnectionsCode_0D7BEBD2E371452EA4212DDBB03C43B8
 
-        For Each tCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.S_SCI_Gen")
-            Me.BindPort(tCore, "outp", "D3in_Con_PDI_Version", ErrList)
+        For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.S_SCI_Gen")
+            Me.BindPort(DestCore, "outp", "D3in_Con_PDI_Version", ErrList)
         Next
 
     End Sub
@@ -119,14 +119,14 @@ Public Class In_S_SCI_D39_BoolSlider_In_SubS_P_SR_Non_4W_IF_2
     Inherits SySimFWK.OSimDeviceCore
     'WGBDeviceCoreConstructor_0D7BEBD2E371452EA4212DDBB03C43B8
     Public Overrides Sub Bind(ErrList As SySimFWK.OErrorList)
-        Dim tCore As SySimFWK.OSimDeviceCore = Nothing
+        Dim DestCore As SySimFWK.OSimDeviceCore = Nothing
         UnBind()
 
         'WGBBind_0D7BEBD2E371452EA4212DDBB03C43B8
         'WGBBindingConnectionsCode_0D7BEBD2E371452EA4212DDBB03C43B8
 
-        For Each tCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.S_SCI_Gen")
-            Me.BindPort(tCore, "outp", "D39in_Con_Last_PDI_Version", ErrList)
+        For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.S_SCI_Gen")
+            Me.BindPort(DestCore, "outp", "D39in_Con_Last_PDI_Version", ErrList)
         Next
 
     End Sub
@@ -193,14 +193,14 @@ Public Class In_S_SCI_D4_InputIntegerBox_In_SubS_P_SR_Non_4W_IF_2
     Inherits SySimFWK.OSimDeviceCore
     'WGBDeviceCoreConstructor_0D7BEBD2E371452EA4212DDBB03C43B8
     Public Overrides Sub Bind(ErrList As SySimFWK.OErrorList)
-        Dim tCore As SySimFWK.OSimDeviceCore = Nothing
+        Dim DestCore As SySimFWK.OSimDeviceCore = Nothing
         UnBind()
 
         'WGBBind_0D7BEBD2E371452EA4212DDBB03C43B8
         'WGBBindingConnectionsCode_0D7BEBD2E371452EA4212DDBB03C43B8
 
-        For Each tCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.S_SCI_Gen")
-            Me.BindPort(tCore, "outp", "D4in_Con_Checksum_Data", ErrList)
+        For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.S_SCI_Gen")
+            Me.BindPort(DestCore, "outp", "D4in_Con_Checksum_Data", ErrList)
         Next
 
     End Sub
@@ -267,14 +267,14 @@ Public Class In_S_SCI_T20_PulseButton_In_SubS_P_SR_Non_4W_IF_2
     Inherits SySimFWK.OSimDeviceCore
     'WGBDeviceCoreConstructor_0D7BEBD2E371452EA4212DDBB03C43B8
     Public Overrides Sub Bind(ErrList As SySimFWK.OErrorList)
-        Dim tCore As SySimFWK.OSimDeviceCore = Nothing
+        Dim DestCore As SySimFWK.OSimDeviceCore = Nothing
         UnBind()
 
         'WGBBind_0D7BEBD2E371452EA4212DDBB03C43B8
         'WGBBindingConnectionsCode_0D7BEBD2E371452EA4212DDBB03C43B8
 
-        For Each tCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.S_SCI_Gen")
-            Me.BindPort(tCore, "outp", "T20in_Protocol_Error", ErrList)
+        For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.S_SCI_Gen")
+            Me.BindPort(DestCore, "outp", "T20in_Protocol_Error", ErrList)
         Next
 
     End Sub
@@ -341,14 +341,14 @@ Public Class In_S_SCI_T21_PulseButton_In_SubS_P_SR_Non_4W_IF_2
     Inherits SySimFWK.OSimDeviceCore
     'WGBDeviceCoreConstructor_0D7BEBD2E371452EA4212DDBB03C43B8
     Public Overrides Sub Bind(ErrList As SySimFWK.OErrorList)
-        Dim tCore As SySimFWK.OSimDeviceCore = Nothing
+        Dim DestCore As SySimFWK.OSimDeviceCore = Nothing
         UnBind()
 
         'WGBBind_0D7BEBD2E371452EA4212DDBB03C43B8
         'WGBBindingConnectionsCode_0D7BEBD2E371452EA4212DDBB03C43B8
 
-        For Each tCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.S_SCI_Gen")
-            Me.BindPort(tCore, "outp", "T21in_Formal_Telegram_Error", ErrList)
+        For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.S_SCI_Gen")
+            Me.BindPort(DestCore, "outp", "T21in_Formal_Telegram_Error", ErrList)
         Next
 
     End Sub
@@ -415,14 +415,14 @@ Public Class In_S_SCI_T22_PulseButton_In_SubS_P_SR_Non_4W_IF_2
     Inherits SySimFWK.OSimDeviceCore
     'WGBDeviceCoreConstructor_0D7BEBD2E371452EA4212DDBB03C43B8
     Public Overrides Sub Bind(ErrList As SySimFWK.OErrorList)
-        Dim tCore As SySimFWK.OSimDeviceCore = Nothing
+        Dim DestCore As SySimFWK.OSimDeviceCore = Nothing
         UnBind()
 
         'WGBBind_0D7BEBD2E371452EA4212DDBB03C43B8
         'WGBBindingConnectionsCode_0D7BEBD2E371452EA4212DDBB03C43B8
 
-        For Each tCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.S_SCI_Gen")
-            Me.BindPort(tCore, "outp", "T22in_Content_Telegram_Error", ErrList)
+        For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.S_SCI_Gen")
+            Me.BindPort(DestCore, "outp", "T22in_Content_Telegram_Error", ErrList)
         Next
 
     End Sub
@@ -489,14 +489,14 @@ Public Class In_S_SCI_T44_PulseButton_In_SubS_P_SR_Non_4W_IF_2
     Inherits SySimFWK.OSimDeviceCore
     'WGBDeviceCoreConstructor_0D7BEBD2E371452EA4212DDBB03C43B8
     Public Overrides Sub Bind(ErrList As SySimFWK.OErrorList)
-        Dim tCore As SySimFWK.OSimDeviceCore = Nothing
+        Dim DestCore As SySimFWK.OSimDeviceCore = Nothing
         UnBind()
 
         'WGBBind_0D7BEBD2E371452EA4212DDBB03C43B8
         'WGBBindingConnectionsCode_0D7BEBD2E371452EA4212DDBB03C43B8
 
-        For Each tCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.S_SCI_Gen")
-            Me.BindPort(tCore, "outp", "T44in_Initiate_Maintenance", ErrList)
+        For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.S_SCI_Gen")
+            Me.BindPort(DestCore, "outp", "T44in_Initiate_Maintenance", ErrList)
         Next
 
     End Sub

@@ -10,12 +10,12 @@ Public Class In_S_SCI_D2_InputIntegerBox_In_SubS_P_SR_Non_4W_IF_2
 
 
     Public Overrides Sub Bind(ByVal ErrList As OErrorList)
-        Dim P As OSimDeviceCore = Nothing
+        Dim DestCore As OSimDeviceCore = Nothing
         Me.UnBind()
 
-        For Each P In Me.GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.S_SCI_Gen")
+        For Each DestCore In Me.GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.S_SCI_Gen")
             ' Every core named S_SCI_Gen gets the link. With none present, nothing is bound.
-            Me.BindPort(P, "outp", "D2in_Con_tmax_PDI_Connection", ErrList)
+            Me.BindPort(DestCore, "outp", "D2in_Con_tmax_PDI_Connection", ErrList)
         Next
     End Sub
 

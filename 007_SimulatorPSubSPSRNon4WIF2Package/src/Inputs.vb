@@ -64,13 +64,13 @@ Public Class In_Bl5_d19_PM2n_InputComboBox_In_SubS_P_SR_Non_4W_IF_2
     '''</summary>
     Public Overrides Sub Bind(ByVal ErrList As OErrorList)
 
-        Dim lCore As OSimDeviceCore = Nothing
+        Dim DestCore As OSimDeviceCore = Nothing
 
         '''Always unbind before bind
         UnBind()
 
-        For Each lCore In Me.GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_5")
-            BindPort(lCore, "outp", "D32in_Ability_To_Move_PM2n_Non_Crucial", ErrList)
+        For Each DestCore In Me.GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_5")
+            BindPort(DestCore, "outp", "D32in_Ability_To_Move_PM2n_Non_Crucial", ErrList)
         Next
     End Sub
 
@@ -153,13 +153,13 @@ Public Class In_Bl7_d30_InputComboBox_In_SubS_P_SR_Non_4W_IF_2
     '''</summary>
     Public Overrides Sub Bind(ByVal ErrList As OErrorList)
 
-        Dim lCore As OSimDeviceCore = Nothing
+        Dim DestCore As OSimDeviceCore = Nothing
 
         '''Always unbind before bind
         UnBind()
 
-        For Each lCore In Me.GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block7_1")
-            BindPort(lCore, "outp", "d2in_Move_Point", ErrList)
+        For Each DestCore In Me.GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block7_1")
+            BindPort(DestCore, "outp", "d2in_Move_Point", ErrList)
         Next
     End Sub
 
@@ -242,13 +242,13 @@ Public Class In_Bl7_t30_PulseButton_In_SubS_P_SR_Non_4W_IF_2
     '''</summary>
     Public Overrides Sub Bind(ByVal ErrList As OErrorList)
 
-        Dim lCore As OSimDeviceCore = Nothing
+        Dim DestCore As OSimDeviceCore = Nothing
 
         '''Always unbind before bind
         UnBind()
 
-        For Each lCore In Me.GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block7_1")
-            BindPort(lCore, "outp", "t1in_Move_Point", ErrList)
+        For Each DestCore In Me.GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block7_1")
+            BindPort(DestCore, "outp", "t1in_Move_Point", ErrList)
         Next
     End Sub
 
@@ -331,13 +331,13 @@ Public Class In_BL_2_2_d44_BoolSlider_In_SubS_P_SR_Non_4W_IF_2
     '''</summary>
     Public Overrides Sub Bind(ByVal ErrList As OErrorList)
 
-        Dim lCore As OSimDeviceCore = Nothing
+        Dim DestCore As OSimDeviceCore = Nothing
 
         '''Always unbind before bind
         UnBind()
 
-        For Each lCore In Me.GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_2_2_PM_1n_Crucial")
-            BindPort(lCore, "outp", "D36in_Con_Drive_Capability", ErrList)
+        For Each DestCore In Me.GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_2_2_PM_1n_Crucial")
+            BindPort(DestCore, "outp", "D36in_Con_Drive_Capability", ErrList)
         Next
     End Sub
 
@@ -420,13 +420,13 @@ Public Class In_Bl_2_3_d44_BoolSlider_In_SubS_P_SR_Non_4W_IF_2
     '''</summary>
     Public Overrides Sub Bind(ByVal ErrList As OErrorList)
 
-        Dim lCore As OSimDeviceCore = Nothing
+        Dim DestCore As OSimDeviceCore = Nothing
 
         '''Always unbind before bind
         UnBind()
 
-        For Each lCore In Me.GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_2_3_PM_2_Non_Crucial")
-            BindPort(lCore, "outp", "D36in_Con_Drive_Capability", ErrList)
+        For Each DestCore In Me.GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_2_3_PM_2_Non_Crucial")
+            BindPort(DestCore, "outp", "D36in_Con_Drive_Capability", ErrList)
         Next
     End Sub
 
@@ -509,13 +509,13 @@ Public Class In_BL_2_4_d44_BoolSlider_In_SubS_P_SR_Non_4W_IF_2
     '''</summary>
     Public Overrides Sub Bind(ByVal ErrList As OErrorList)
 
-        Dim lCore As OSimDeviceCore = Nothing
+        Dim DestCore As OSimDeviceCore = Nothing
 
         '''Always unbind before bind
         UnBind()
 
-        For Each lCore In Me.GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_2_4_PM_2n_Non_Crucial")
-            BindPort(lCore, "outp", "D36in_Con_Drive_Capability", ErrList)
+        For Each DestCore In Me.GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_2_4_PM_2n_Non_Crucial")
+            BindPort(DestCore, "outp", "D36in_Con_Drive_Capability", ErrList)
         Next
     End Sub
 
@@ -598,13 +598,13 @@ Public Class In_EST_D20_BoolSlider_In_SubS_P_SR_Non_4W_IF_2
     '''</summary>
     Public Overrides Sub Bind(ByVal ErrList As OErrorList)
 
-        Dim lCore As OSimDeviceCore = Nothing
+        Dim DestCore As OSimDeviceCore = Nothing
 
         '''Always unbind before bind
         UnBind()
 
-        For Each lCore In Me.GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.F_EST_Gen")
-            BindPort(lCore, "outp", "D20in_Con_MDM_Used", ErrList)
+        For Each DestCore In Me.GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.F_EST_Gen")
+            BindPort(DestCore, "outp", "D20in_Con_MDM_Used", ErrList)
         Next
     End Sub
 

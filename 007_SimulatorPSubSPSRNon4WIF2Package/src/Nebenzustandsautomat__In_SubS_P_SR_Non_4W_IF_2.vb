@@ -5,13 +5,13 @@
 Public Class Help1_Hilfsblock_In_SubS_P_SR_Non_4W_IF_2
 Inherits SySimFWK.OSimDeviceCore
 Public Overrides Sub Bind(ErrList as SySimFWK.OErrorList)
-    dim SC as SySimFWK.OSimDeviceCore = nothing
+    dim DestCore as SySimFWK.OSimDeviceCore = nothing
     ' Old links are cleared first so that a repeated Bind does not link SMI_Gen twice.
     me.UnBind()
-    for each SC in GetSimMaster().GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.F_EST_Gen")
+    for each DestCore in GetSimMaster().GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.F_EST_Gen")
         ' Links SMI_Gen on this block to F_EST_Gen's p3inout. If no core of that name exists,
         ' nothing is bound.
-        Me.BindIOPort(SC, "SMI_Gen", "p3inout", ErrList)
+        Me.BindIOPort(DestCore, "SMI_Gen", "p3inout", ErrList)
     next
 End Sub
 ''' <summary>

@@ -17,25 +17,25 @@ Public Class PM2_Active_BoolSlider_In_SubS_P_SR_Non_4W_IF_2
         outp.SetStudioId("1d3aab8f-317d-43a8-98e5-655d3cf31110")
     End Sub
     Public Overrides Sub Bind(ByVal ErrList As OErrorList)
-        Dim MyCore As OSimDeviceCore
-        MyCore = Nothing
+        Dim DestCore As OSimDeviceCore
+        DestCore = Nothing
         ' Unbinding comes before any BindPort, so the links made below are the ones that
         ' remain.
         MyBase.UnBind()
         ' Every core found under a name gets a link; a name with no core gives no link.
-        For Each MyCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_2_3_PM_2_Non_Crucial")
-            BindPort(MyCore, "outp", "D40in_Con_Active", ErrList)
+        For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_2_3_PM_2_Non_Crucial")
+            BindPort(DestCore, "outp", "D40in_Con_Active", ErrList)
         Next
         ' Blocks 3, 4 and 5 share one input name for this signal, unlike the machine block
         ' above.
-        For Each MyCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_3")
-            BindPort(MyCore, "outp", "D27in_Con_PM2_Non_Crucial_Activation", ErrList)
+        For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_3")
+            BindPort(DestCore, "outp", "D27in_Con_PM2_Non_Crucial_Activation", ErrList)
         Next
-        For Each MyCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_4")
-            BindPort(MyCore, "outp", "D27in_Con_PM2_Non_Crucial_Activation", ErrList)
+        For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_4")
+            BindPort(DestCore, "outp", "D27in_Con_PM2_Non_Crucial_Activation", ErrList)
         Next
-        For Each MyCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_5")
-            BindPort(MyCore, "outp", "D27in_Con_PM2_Non_Crucial_Activation", ErrList)
+        For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_5")
+            BindPort(DestCore, "outp", "D27in_Con_PM2_Non_Crucial_Activation", ErrList)
         Next
     End Sub
     Public Class OutputPort_outp

@@ -10,7 +10,7 @@ Public Class S_SCI_Gen_S_SCI_EfeS_Prim_In_SubS_P_SR_Non_4W_IF_2
     ''' this method.
     ''' </summary>
     Public Overrides Sub Bind(ErrList As SySimFWK.OErrorList)
-        Dim CrosslinkedDeviceNamedObj As SySimFWK.OSimDeviceCore = Nothing
+        Dim DestCore As SySimFWK.OSimDeviceCore = Nothing
 
         ' Runs before any BindPort call, so every binding below is made after it.
         MyBase.UnBind()
@@ -18,34 +18,34 @@ Public Class S_SCI_Gen_S_SCI_EfeS_Prim_In_SubS_P_SR_Non_4W_IF_2
         ' Each lookup may return no device, one device or several. With none, the loop does
         ' nothing. With several, the same port is bound to each one. The same ErrList goes to
         ' every call.
-        For Each CrosslinkedDeviceNamedObj In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Out_S_SCI_d50")
+        For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Out_S_SCI_d50")
             ' The second name must match the port name given in the constructor, and "inp" names
             ' the port on the target device. Renaming a port means changing the constructor, this
             ' call and the lookup in S_SCI_Gen together.
-            MyBase.BindPort(CrosslinkedDeviceNamedObj, "d50out_PDI_Connection_State", "inp", ErrList)
-        Next CrosslinkedDeviceNamedObj
+            MyBase.BindPort(DestCore, "d50out_PDI_Connection_State", "inp", ErrList)
+        Next DestCore
 
-        For Each CrosslinkedDeviceNamedObj In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Out_S_SCI_D60")
-            MyBase.BindPort(CrosslinkedDeviceNamedObj, "d60out_PDI_Close_Reason", "inp", ErrList)
-        Next CrosslinkedDeviceNamedObj
+        For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Out_S_SCI_D60")
+            MyBase.BindPort(DestCore, "d60out_PDI_Close_Reason", "inp", ErrList)
+        Next DestCore
 
         ' P1inout is bound by the same name on both sides. It is the one port built as conjugated,
         ' with the conjugated check turned on.
-        For Each CrosslinkedDeviceNamedObj In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.F_SCI_Gen")
-            MyBase.BindIOPort(CrosslinkedDeviceNamedObj, "P1inout", "P1inout", ErrList)
-        Next CrosslinkedDeviceNamedObj
+        For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.F_SCI_Gen")
+            MyBase.BindIOPort(DestCore, "P1inout", "P1inout", ErrList)
+        Next DestCore
 
-        For Each CrosslinkedDeviceNamedObj In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Out_S_SCI_T12")
-            MyBase.BindPort(CrosslinkedDeviceNamedObj, "T12out_Terminate_SCP_Connection", "inp", ErrList)
-        Next CrosslinkedDeviceNamedObj
+        For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Out_S_SCI_T12")
+            MyBase.BindPort(DestCore, "T12out_Terminate_SCP_Connection", "inp", ErrList)
+        Next DestCore
 
-        For Each CrosslinkedDeviceNamedObj In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Out_S_SCI_T46")
-            MyBase.BindPort(CrosslinkedDeviceNamedObj, "T46out_Con_Other_PDI_Version_Request", "inp", ErrList)
-        Next CrosslinkedDeviceNamedObj
+        For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Out_S_SCI_T46")
+            MyBase.BindPort(DestCore, "T46out_Con_Other_PDI_Version_Request", "inp", ErrList)
+        Next DestCore
 
-        For Each CrosslinkedDeviceNamedObj In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Out_S_SCI_T6")
-            MyBase.BindPort(CrosslinkedDeviceNamedObj, "T6out_Establish_SCP_Connection", "inp", ErrList)
-        Next CrosslinkedDeviceNamedObj
+        For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Out_S_SCI_T6")
+            MyBase.BindPort(DestCore, "T6out_Establish_SCP_Connection", "inp", ErrList)
+        Next DestCore
 
 
     End Sub 'Bind

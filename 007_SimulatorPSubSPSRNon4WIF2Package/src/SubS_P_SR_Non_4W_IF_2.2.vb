@@ -161,7 +161,7 @@ Public Class Block_3_F_Observe_Overall_Point_Position_In_SubS_P_SR_Non_4W_IF_2
  ''' </summary>
  Public Overrides Sub Bind(ByVal ErrList As OErrorList)
 
-   Dim FoundMasterSimCore As OSimDeviceCore = Nothing
+   Dim DestCore As OSimDeviceCore = Nothing
 
    ' UnBind stays ahead of every BindPort; placed after them it would act on the connections just
    ' made.
@@ -171,23 +171,23 @@ Public Class Block_3_F_Observe_Overall_Point_Position_In_SubS_P_SR_Non_4W_IF_2
   ' order. When no core has the given name the loop does nothing and adds nothing to ErrList
   ' here. A target name with no match therefore leaves that connection unmade without an error
   ' from this method.
-  For Each FoundMasterSimCore In GetSimMaster().GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block2")
-     BindPort(FoundMasterSimCore, "d14out_Observed_Point_Position", "d14in_Observed_Point_Position", ErrList)
+  For Each DestCore In GetSimMaster().GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block2")
+     BindPort(DestCore, "d14out_Observed_Point_Position", "d14in_Observed_Point_Position", ErrList)
   Next
   ' d14out fans out to four targets. Each target name is looked up on its own, so one name with
   ' no match does not affect the others.
-  For Each FoundMasterSimCore In GetSimMaster().GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_4")
-     BindPort(FoundMasterSimCore, "d14out_Observed_Point_Position", "d14in_Observed_Point_Position", ErrList)
+  For Each DestCore In GetSimMaster().GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_4")
+     BindPort(DestCore, "d14out_Observed_Point_Position", "d14in_Observed_Point_Position", ErrList)
   Next
-  For Each FoundMasterSimCore In GetSimMaster().GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_6_1")
-     BindPort(FoundMasterSimCore, "d14out_Observed_Point_Position", "d14in_Observed_Point_Position", ErrList)
+  For Each DestCore In GetSimMaster().GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_6_1")
+     BindPort(DestCore, "d14out_Observed_Point_Position", "d14in_Observed_Point_Position", ErrList)
   Next
-  For Each FoundMasterSimCore In GetSimMaster().GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_Timer")
-     BindPort(FoundMasterSimCore, "d14out_Observed_Point_Position", "d14in_Observed_Point_Position", ErrList)
+  For Each DestCore In GetSimMaster().GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_Timer")
+     BindPort(DestCore, "d14out_Observed_Point_Position", "d14in_Observed_Point_Position", ErrList)
   Next
   ' d19out goes to Block2 alone, as a second connection to those cores after d14out above.
-  For Each FoundMasterSimCore In GetSimMaster().GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block2")
-   BindPort(FoundMasterSimCore, "d19out_Observed_Last_Point_End_Position", "d19in_Observed_Last_Point_End_Position", ErrList)
+  For Each DestCore In GetSimMaster().GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block2")
+   BindPort(DestCore, "d19out_Observed_Last_Point_End_Position", "d19in_Observed_Last_Point_End_Position", ErrList)
   Next
 
  End Sub
@@ -408,12 +408,12 @@ Public Class Block_4_F_Observe_Degraded_Point_Position_In_SubS_P_SR_Non_4W_IF_2
  ''' </summary>
  Public Overrides Sub Bind(ByVal ErrList As OErrorList)
 
-   Dim FoundMasterSimCore As OSimDeviceCore = Nothing
+   Dim DestCore As OSimDeviceCore = Nothing
 
    MyBase.UnBind()
 
-  For Each FoundMasterSimCore In GetSimMaster().GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_6_1")
-     BindPort(FoundMasterSimCore, "d30out_Observed_Degraded_Point_Position", "d17in_Observed_Degraded_Point_Position", ErrList)
+  For Each DestCore In GetSimMaster().GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_6_1")
+     BindPort(DestCore, "d30out_Observed_Degraded_Point_Position", "d17in_Observed_Degraded_Point_Position", ErrList)
   Next
 
  End Sub

@@ -283,18 +283,18 @@ Public Class t30in_Movement_Failed_PulseButton_In_SubS_P_SR_Non_4W_IF_2
 
     '' Methods
     Public Overrides Sub Bind(ByVal ErrList As OErrorList)
-        Dim tmp_Dev As OSimDeviceCore = Nothing
+        Dim DestCore As OSimDeviceCore = Nothing
 
         UnBind() 'Requested by Designer
 
         ' Every core with exactly this name is linked. If none is found, no link is made and
         ' this loop adds nothing to ErrList. If several are found, the pulse goes to each of
         ' them.
-        For Each tmp_Dev In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_Timer")
+        For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Block_Timer")
 
             ' "outp" must match the port name registered in the constructor below. ErrList is
             ' passed on so that BindPort can record a failed link.
-            BindPort(tmp_Dev, "outp", "t21in_Movement_Failed", ErrList)
+            BindPort(DestCore, "outp", "t21in_Movement_Failed", ErrList)
         Next
 
     End Sub

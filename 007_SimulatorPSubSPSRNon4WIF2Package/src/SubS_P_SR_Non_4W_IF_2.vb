@@ -102,18 +102,18 @@ Public Class Block_2_1_PM_1_Crucial_F_Control_Non4W_PM_In_SubS_P_SR_Non_4W_IF_2
     ''' adding more.
     ''' </summary>
     Public Overrides Sub Bind(ErrList As OErrorList)
-        Dim Dev As OSimDeviceCore = Nothing
+        Dim DestCore As OSimDeviceCore = Nothing
         MyBase.UnBind()
         ' Every core registered under this name is bound. No match binds nothing, and several
         ' matches connect the output to each of them. Failures go to ErrList.
-        For Each Dev In MyBase.GetSimMaster().GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Stop_PM1")
-            MyBase.BindPort(Dev, "d34out_Drive_Stop", "inp", ErrList)
+        For Each DestCore In MyBase.GetSimMaster().GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Stop_PM1")
+            MyBase.BindPort(DestCore, "d34out_Drive_Stop", "inp", ErrList)
         Next
-        For Each Dev In MyBase.GetSimMaster().GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Out_Bl2_1_d22")
-            MyBase.BindPort(Dev, "D38out_Move_Right", "inp", ErrList)
+        For Each DestCore In MyBase.GetSimMaster().GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Out_Bl2_1_d22")
+            MyBase.BindPort(DestCore, "D38out_Move_Right", "inp", ErrList)
         Next
-        For Each Dev In MyBase.GetSimMaster().GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Out_Bl2_1_d21")
-            MyBase.BindPort(Dev, "D39out_Move_Left", "inp", ErrList)
+        For Each DestCore In MyBase.GetSimMaster().GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Out_Bl2_1_d21")
+            MyBase.BindPort(DestCore, "D39out_Move_Left", "inp", ErrList)
         Next
     End Sub
 
@@ -298,16 +298,16 @@ Public Class Block_2_2_PM_1n_Crucial_F_Control_Non4W_PM_In_SubS_P_SR_Non_4W_IF_2
     ''' would drive the other point machine's outputs.
     ''' </summary>
     Public Overrides Sub Bind(ErrList As OErrorList)
-        Dim Dev As OSimDeviceCore = Nothing
+        Dim DestCore As OSimDeviceCore = Nothing
         MyBase.UnBind()
-        For Each Dev In MyBase.GetSimMaster().GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Stop_PM1n")
-            MyBase.BindPort(Dev, "d34out_Drive_Stop", "inp", ErrList)
+        For Each DestCore In MyBase.GetSimMaster().GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Stop_PM1n")
+            MyBase.BindPort(DestCore, "d34out_Drive_Stop", "inp", ErrList)
         Next
-        For Each Dev In MyBase.GetSimMaster().GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Out_Bl2_2_d22")
-            MyBase.BindPort(Dev, "D38out_Move_Right", "inp", ErrList)
+        For Each DestCore In MyBase.GetSimMaster().GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Out_Bl2_2_d22")
+            MyBase.BindPort(DestCore, "D38out_Move_Right", "inp", ErrList)
         Next
-        For Each Dev In MyBase.GetSimMaster().GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Out_Bl2_2_d21")
-            MyBase.BindPort(Dev, "D39out_Move_Left", "inp", ErrList)
+        For Each DestCore In MyBase.GetSimMaster().GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.Out_Bl2_2_d21")
+            MyBase.BindPort(DestCore, "D39out_Move_Left", "inp", ErrList)
         Next
     End Sub
 

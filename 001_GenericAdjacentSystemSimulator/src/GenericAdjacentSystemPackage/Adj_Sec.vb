@@ -15,7 +15,7 @@ Namespace GenericAdjacentSystemPackage
         ''' overriden OSimDeviceCore Bind is called to bind it to its surrounding
         ''' </summary>
         Public Overrides Sub Bind(ErrList As SySimFWK.OErrorList)
-            Dim D As SySimFWK.OSimDeviceCore = Nothing
+            Dim DestCore As SySimFWK.OSimDeviceCore = Nothing
             ' UnBind runs before any port is bound, so each call to Bind rebuilds the bindings
             ' from the loops below.
             MyBase.UnBind()
@@ -23,32 +23,32 @@ Namespace GenericAdjacentSystemPackage
             ' Every core registered under this name is bound, so duplicate names bind the port
             ' once per match. When no core has the name, the loop body never runs and the port
             ' gets no binding from here. The output is bound to the target's port named "inp".
-            For Each D In MyBase.GetSimMaster.GetAllSimCoreNamed("GenericAdjacentSystem.SCI_Sec_D50X")
-                MyBase.BindPort(D, "D50out_PDI_Connection_State", "inp", ErrList)
+            For Each DestCore In MyBase.GetSimMaster.GetAllSimCoreNamed("GenericAdjacentSystem.SCI_Sec_D50X")
+                MyBase.BindPort(DestCore, "D50out_PDI_Connection_State", "inp", ErrList)
             Next
-            For Each D In MyBase.GetSimMaster.GetAllSimCoreNamed("GenericAdjacentSystem.Sec_d60_PDI_Close_Reason")
-                MyBase.BindPort(D, "d60_PDI_Close_Reason", "inp", ErrList)
+            For Each DestCore In MyBase.GetSimMaster.GetAllSimCoreNamed("GenericAdjacentSystem.Sec_d60_PDI_Close_Reason")
+                MyBase.BindPort(DestCore, "d60_PDI_Close_Reason", "inp", ErrList)
             Next
-            For Each D In MyBase.GetSimMaster.GetAllSimCoreNamed("GenericAdjacentSystem.Adj_Prim")
+            For Each DestCore In MyBase.GetSimMaster.GetAllSimCoreNamed("GenericAdjacentSystem.Adj_Prim")
                 ' Pairs P1inout with the port of the same name on Adj_Prim.
-                MyBase.BindIOPort(D, "P1inout", "P1inout", ErrList)
+                MyBase.BindIOPort(DestCore, "P1inout", "P1inout", ErrList)
             Next
             ' Help1's own Bind names the same p2inout pair from its side. This block's p2inout is
             ' conjugated and Help1's is not.
-            For Each D In MyBase.GetSimMaster.GetAllSimCoreNamed("GenericAdjacentSystem.Help1")
-                MyBase.BindIOPort(D, "p2inout", "p2inout", ErrList)
+            For Each DestCore In MyBase.GetSimMaster.GetAllSimCoreNamed("GenericAdjacentSystem.Help1")
+                MyBase.BindIOPort(DestCore, "p2inout", "p2inout", ErrList)
             Next
 
-            For Each D In MyBase.GetSimMaster.GetAllSimCoreNamed("GenericAdjacentSystem.T11out_PDI_Connection_Established")
-                MyBase.BindPort(D, "T11out_PDI_Connection_Established", "inp", ErrList)
+            For Each DestCore In MyBase.GetSimMaster.GetAllSimCoreNamed("GenericAdjacentSystem.T11out_PDI_Connection_Established")
+                MyBase.BindPort(DestCore, "T11out_PDI_Connection_Established", "inp", ErrList)
             Next
 
-            For Each D In MyBase.GetSimMaster.GetAllSimCoreNamed("GenericAdjacentSystem.T17out_PDI_Connection_Closed")
-                MyBase.BindPort(D, "T17out_PDI_Connection_Closed", "inp", ErrList)
+            For Each DestCore In MyBase.GetSimMaster.GetAllSimCoreNamed("GenericAdjacentSystem.T17out_PDI_Connection_Closed")
+                MyBase.BindPort(DestCore, "T17out_PDI_Connection_Closed", "inp", ErrList)
             Next
 
-            For Each D In MyBase.GetSimMaster.GetAllSimCoreNamed("GenericAdjacentSystem.SCI_Sec_T27X")
-                MyBase.BindPort(D, "T27out_Check_Prim_Status", "inp", ErrList)
+            For Each DestCore In MyBase.GetSimMaster.GetAllSimCoreNamed("GenericAdjacentSystem.SCI_Sec_T27X")
+                MyBase.BindPort(DestCore, "T27out_Check_Prim_Status", "inp", ErrList)
             Next
         End Sub
 

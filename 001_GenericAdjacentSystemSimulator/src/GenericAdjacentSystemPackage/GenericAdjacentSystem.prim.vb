@@ -109,17 +109,17 @@ Namespace GenericAdjacentSystemPackage
         End Sub
 
         Public Overrides Sub Bind(ErrList As OErrorList)
-            Dim csp As OSimDeviceCore = Nothing
+            Dim DestCore As OSimDeviceCore = Nothing
             ' Clears earlier connections first, so calling Bind again does not leave old links
             ' beside the new ones.
             UnBind()
             ' Connects to every core registered under this name. If none is found, the loop does
             ' not run and the output stays unconnected. The name must match the one the primary
             ' adjacent block gives its own core.
-            For Each csp In GetSimMaster().GetAllSimCoreNamed("GenericAdjacentSystem.Adj_Prim")
+            For Each DestCore In GetSimMaster().GetAllSimCoreNamed("GenericAdjacentSystem.Adj_Prim")
                 ' The third argument names the input on the target core that receives this value.
                 ' Binding problems are reported through ErrList.
-                BindPort(csp, "outp", "D2in_Con_tmax_PDI_Connection", ErrList)
+                BindPort(DestCore, "outp", "D2in_Con_tmax_PDI_Connection", ErrList)
             Next
         End Sub
 
@@ -182,10 +182,10 @@ Namespace GenericAdjacentSystemPackage
         End Sub
 
         Public Overrides Sub Bind(ErrList As OErrorList)
-            Dim csp As OSimDeviceCore = Nothing
+            Dim DestCore As OSimDeviceCore = Nothing
             UnBind()
-            For Each csp In GetSimMaster().GetAllSimCoreNamed("GenericAdjacentSystem.Adj_Prim")
-                BindPort(csp, "outp", "D3in_Con_PDI_Version", ErrList)
+            For Each DestCore In GetSimMaster().GetAllSimCoreNamed("GenericAdjacentSystem.Adj_Prim")
+                BindPort(DestCore, "outp", "D3in_Con_PDI_Version", ErrList)
             Next
         End Sub
 
@@ -241,10 +241,10 @@ Namespace GenericAdjacentSystemPackage
         End Sub
 
         Public Overrides Sub Bind(ErrList As OErrorList)
-            Dim csp As OSimDeviceCore = Nothing
+            Dim DestCore As OSimDeviceCore = Nothing
             UnBind()
-            For Each csp In GetSimMaster().GetAllSimCoreNamed("GenericAdjacentSystem.Adj_Prim")
-                BindPort(csp, "outp", "D4in_Con_Checksum_Data", ErrList)
+            For Each DestCore In GetSimMaster().GetAllSimCoreNamed("GenericAdjacentSystem.Adj_Prim")
+                BindPort(DestCore, "outp", "D4in_Con_Checksum_Data", ErrList)
             Next
         End Sub
 
@@ -364,10 +364,10 @@ Namespace GenericAdjacentSystemPackage
         End Sub
 
         Public Overrides Sub Bind(ErrList As OErrorList)
-            Dim csp As OSimDeviceCore = Nothing
+            Dim DestCore As OSimDeviceCore = Nothing
             UnBind()
-            For Each csp In GetSimMaster().GetAllSimCoreNamed("GenericAdjacentSystem.Adj_Prim")
-                BindPort(csp, "outp", "T20in_Protocol_Error", ErrList)
+            For Each DestCore In GetSimMaster().GetAllSimCoreNamed("GenericAdjacentSystem.Adj_Prim")
+                BindPort(DestCore, "outp", "T20in_Protocol_Error", ErrList)
             Next
         End Sub
 
@@ -427,10 +427,10 @@ Namespace GenericAdjacentSystemPackage
         End Sub
 
         Public Overrides Sub Bind(ErrList As OErrorList)
-            Dim csp As OSimDeviceCore = Nothing
+            Dim DestCore As OSimDeviceCore = Nothing
             UnBind()
-            For Each csp In GetSimMaster().GetAllSimCoreNamed("GenericAdjacentSystem.Adj_Prim")
-                BindPort(csp, "outp", "T21in_Formal_Telegram_Error", ErrList)
+            For Each DestCore In GetSimMaster().GetAllSimCoreNamed("GenericAdjacentSystem.Adj_Prim")
+                BindPort(DestCore, "outp", "T21in_Formal_Telegram_Error", ErrList)
             Next
         End Sub
 
@@ -486,10 +486,10 @@ Namespace GenericAdjacentSystemPackage
         End Sub
 
         Public Overrides Sub Bind(ErrList As OErrorList)
-            Dim csp As OSimDeviceCore = Nothing
+            Dim DestCore As OSimDeviceCore = Nothing
             UnBind()
-            For Each csp In GetSimMaster().GetAllSimCoreNamed("GenericAdjacentSystem.Adj_Prim")
-                BindPort(csp, "outp", "T22in_Content_Telegram_Error", ErrList)
+            For Each DestCore In GetSimMaster().GetAllSimCoreNamed("GenericAdjacentSystem.Adj_Prim")
+                BindPort(DestCore, "outp", "T22in_Content_Telegram_Error", ErrList)
             Next
         End Sub
 

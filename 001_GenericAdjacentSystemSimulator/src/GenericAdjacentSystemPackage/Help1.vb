@@ -15,19 +15,19 @@ Namespace GenericAdjacentSystemPackage
         ''' overriden OSimDeviceCore Bind is called to bind it to its surrounding
         ''' </summary>
         Public Overrides Sub Bind(ErrList As SySimFWK.OErrorList)
-            Dim D As SySimFWK.OSimDeviceCore = Nothing
+            Dim DestCore As SySimFWK.OSimDeviceCore = Nothing
             ' Clears earlier bindings so that each Bind call starts afresh.
             MyBase.UnBind()
 
             ' Binds the p1inout and p2inout pair with every core named Adj_Prim. None found means
             ' no binding.
-            For Each D In MyBase.GetSimMaster.GetAllSimCoreNamed("GenericAdjacentSystem.Adj_Prim")
-                MyBase.BindIOPort(D, "p1inout", "p2inout", ErrList)
+            For Each DestCore In MyBase.GetSimMaster.GetAllSimCoreNamed("GenericAdjacentSystem.Adj_Prim")
+                MyBase.BindIOPort(DestCore, "p1inout", "p2inout", ErrList)
             Next
             ' Adj_Sec names the same p2inout pair in its own Bind, so this link is declared from
             ' both sides.
-            For Each D In MyBase.GetSimMaster.GetAllSimCoreNamed("GenericAdjacentSystem.Adj_Sec")
-                MyBase.BindIOPort(D, "p2inout", "p2inout", ErrList)
+            For Each DestCore In MyBase.GetSimMaster.GetAllSimCoreNamed("GenericAdjacentSystem.Adj_Sec")
+                MyBase.BindIOPort(DestCore, "p2inout", "p2inout", ErrList)
             Next
 
         End Sub

@@ -30,12 +30,12 @@ Namespace GenericAdjacentSystemPackage
     End Sub
 
     Public Overrides Sub Bind(ByVal ErrList As OErrorList)
-      Dim cFrom As OSimDeviceCore = Nothing
+      Dim DestCore As OSimDeviceCore = Nothing
       ' Unbinding first keeps repeated Bind calls from stacking connections. If no core matches,
       ' the output stays unconnected.
       Me.UnBind()
-      For Each cFrom In GetSimMaster.GetAllSimCoreNamed("GenericAdjacentSystem.Adj_Sec")
-        BindPort(cFrom, "outp", "T21in_Formal_Telegram_Error", ErrList)
+      For Each DestCore In GetSimMaster.GetAllSimCoreNamed("GenericAdjacentSystem.Adj_Sec")
+        BindPort(DestCore, "outp", "T21in_Formal_Telegram_Error", ErrList)
       Next
     End Sub
 

@@ -27,11 +27,11 @@ Namespace GenericAdjacentSystemPackage
     End Sub
 
     Public Overrides Sub Bind(ByVal ErrList As OErrorList)
-      Dim cFrom As OSimDeviceCore = Nothing
+      Dim DestCore As OSimDeviceCore = Nothing
       ' Old links are cleared first so that a second Bind does not duplicate them.
       Me.UnBind()
-      For Each cFrom In GetSimMaster.GetAllSimCoreNamed("GenericAdjacentSystem.Adj_Sec")
-        BindPort(cFrom, "outp", "T22in_Content_Telegram_Error", ErrList)
+      For Each DestCore In GetSimMaster.GetAllSimCoreNamed("GenericAdjacentSystem.Adj_Sec")
+        BindPort(DestCore, "outp", "T22in_Content_Telegram_Error", ErrList)
       Next
     End Sub
 

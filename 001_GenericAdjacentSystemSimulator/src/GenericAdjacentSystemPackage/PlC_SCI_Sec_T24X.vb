@@ -29,12 +29,12 @@ Namespace GenericAdjacentSystemPackage
     End Sub
 
     Public Overrides Sub Bind(ByVal ErrList As OErrorList)
-      Dim cFrom As OSimDeviceCore = Nothing
+      Dim DestCore As OSimDeviceCore = Nothing
       ' Rebinding always starts from no links. No matching core leaves the output unbound, and
       ' several matches bind it to each one.
       Me.UnBind()
-      For Each cFrom In GetSimMaster.GetAllSimCoreNamed("GenericAdjacentSystem.Adj_Sec")
-        BindPort(cFrom, "outp", "T25in_Prim_Status_Report_Complete", ErrList)
+      For Each DestCore In GetSimMaster.GetAllSimCoreNamed("GenericAdjacentSystem.Adj_Sec")
+        BindPort(DestCore, "outp", "T25in_Prim_Status_Report_Complete", ErrList)
       Next
     End Sub
 

@@ -29,14 +29,14 @@ Namespace GenericAdjacentSystemPackage
     End Sub
 
     Public Overrides Sub Bind(ByVal ErrList As OErrorList)
-      Dim cFrom As OSimDeviceCore = Nothing
+      Dim DestCore As OSimDeviceCore = Nothing
       Me.UnBind()
       ' Primary cores are bound before secondary ones, and both use the same target input name.
-      For Each cFrom In GetSimMaster.GetAllSimCoreNamed("GenericAdjacentSystem.Adj_Prim")
-        BindPort(cFrom, "outp", "T10in_SCP_Connection_Terminated", ErrList)
+      For Each DestCore In GetSimMaster.GetAllSimCoreNamed("GenericAdjacentSystem.Adj_Prim")
+        BindPort(DestCore, "outp", "T10in_SCP_Connection_Terminated", ErrList)
       Next
-      For Each cFrom In GetSimMaster.GetAllSimCoreNamed("GenericAdjacentSystem.Adj_Sec")
-        BindPort(cFrom, "outp", "T10in_SCP_Connection_Terminated", ErrList)
+      For Each DestCore In GetSimMaster.GetAllSimCoreNamed("GenericAdjacentSystem.Adj_Sec")
+        BindPort(DestCore, "outp", "T10in_SCP_Connection_Terminated", ErrList)
       Next
     End Sub
 

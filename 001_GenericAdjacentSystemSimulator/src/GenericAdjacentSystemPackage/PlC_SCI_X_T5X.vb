@@ -29,15 +29,15 @@ Namespace GenericAdjacentSystemPackage
     End Sub
 
     Public Overrides Sub Bind(ByVal ErrList As OErrorList)
-      Dim cFrom As OSimDeviceCore = Nothing
+      Dim DestCore As OSimDeviceCore = Nothing
       Me.UnBind()
       ' The same output is bound to every primary core and then to every secondary core. Either
       ' group may be empty.
-      For Each cFrom In GetSimMaster.GetAllSimCoreNamed("GenericAdjacentSystem.Adj_Prim")
-        BindPort(cFrom, "outp", "T5in_SCP_Connection_Established", ErrList)
+      For Each DestCore In GetSimMaster.GetAllSimCoreNamed("GenericAdjacentSystem.Adj_Prim")
+        BindPort(DestCore, "outp", "T5in_SCP_Connection_Established", ErrList)
       Next
-      For Each cFrom In GetSimMaster.GetAllSimCoreNamed("GenericAdjacentSystem.Adj_Sec")
-        BindPort(cFrom, "outp", "T5in_SCP_Connection_Established", ErrList)
+      For Each DestCore In GetSimMaster.GetAllSimCoreNamed("GenericAdjacentSystem.Adj_Sec")
+        BindPort(DestCore, "outp", "T5in_SCP_Connection_Established", ErrList)
       Next
     End Sub
 

@@ -6,10 +6,10 @@ Namespace GenericAdjacentSystemPackage
 Public Class SCI_Prim_T25X_PulseButton_In_GenericAdjacentSystem
     Inherits OSimDeviceCore
     Public Overrides Sub Bind(ByVal ErrList As OErrorList)
-        Dim dOwner As OSimDeviceCore = Nothing
+        Dim DestCore As OSimDeviceCore = Nothing
         UnBind()
-        For Each dOwner In GetSimMaster.GetAllSimCoreNamed("GenericAdjacentSystem.Adj_Prim")
-            BindPort(dOwner, "outp", "T25in_Sec_Status_Report_Complete", ErrList)
+        For Each DestCore In GetSimMaster.GetAllSimCoreNamed("GenericAdjacentSystem.Adj_Prim")
+            BindPort(DestCore, "outp", "T25in_Sec_Status_Report_Complete", ErrList)
         Next
     End Sub
 

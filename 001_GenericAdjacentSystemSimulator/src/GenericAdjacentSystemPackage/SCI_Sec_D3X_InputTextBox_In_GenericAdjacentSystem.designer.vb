@@ -6,10 +6,10 @@ Namespace GenericAdjacentSystemPackage
 Public Class SCI_Sec_D3X_InputTextBox_In_GenericAdjacentSystem
     Inherits OSimDeviceCore
     Public Overrides Sub Bind(ByVal ErrList As OErrorList)
-        Dim dOwner As OSimDeviceCore = Nothing
+        Dim DestCore As OSimDeviceCore = Nothing
         UnBind()
-        For Each dOwner In GetSimMaster.GetAllSimCoreNamed("GenericAdjacentSystem.Adj_Sec")
-            BindPort(dOwner, "outp", "D3in_Con_PDI_Version", ErrList)
+        For Each DestCore In GetSimMaster.GetAllSimCoreNamed("GenericAdjacentSystem.Adj_Sec")
+            BindPort(DestCore, "outp", "D3in_Con_PDI_Version", ErrList)
         Next
     End Sub
 

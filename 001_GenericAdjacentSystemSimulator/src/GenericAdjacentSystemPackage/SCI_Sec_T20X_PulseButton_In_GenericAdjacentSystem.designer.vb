@@ -6,10 +6,10 @@ Namespace GenericAdjacentSystemPackage
 Public Class SCI_Sec_T20X_PulseButton_In_GenericAdjacentSystem
     Inherits OSimDeviceCore
     Public Overrides Sub Bind(ByVal ErrList As OErrorList)
-        Dim dOwner As OSimDeviceCore = Nothing
+        Dim DestCore As OSimDeviceCore = Nothing
         UnBind()
-        For Each dOwner In GetSimMaster.GetAllSimCoreNamed("GenericAdjacentSystem.Adj_Sec")
-            BindPort(dOwner, "outp", "T20in_Protocol_Error", ErrList)
+        For Each DestCore In GetSimMaster.GetAllSimCoreNamed("GenericAdjacentSystem.Adj_Sec")
+            BindPort(DestCore, "outp", "T20in_Protocol_Error", ErrList)
         Next
     End Sub
 

@@ -24,10 +24,10 @@ End Class
 Public Class Con_MDM_used_BoolSlider_In_GenericFieldElementSubsystemNew
     Inherits OSimDeviceCore
     Public Overrides Sub Bind(ErrList As OErrorList)
-        Dim Nd As OSimDeviceCore = Nothing
+        Dim DestCore As OSimDeviceCore = Nothing
         Call MyBase.UnBind()
-        For Each Nd In MyBase.GetSimMaster.GetAllSimCoreNamed("GenericFieldElementSubsystemNew.ESTNEU1")
-            Call MyBase.BindPort(Nd, "outp", "D20in_Con_MDM_Used", ErrList)
+        For Each DestCore In MyBase.GetSimMaster.GetAllSimCoreNamed("GenericFieldElementSubsystemNew.ESTNEU1")
+            Call MyBase.BindPort(DestCore, "outp", "D20in_Con_MDM_Used", ErrList)
         Next
 
     End Sub

@@ -24,10 +24,10 @@ End Class
 Public Class EST_D21in_InputIntegerBox_In_GenericFieldElementSubsystemNew
     Inherits OSimDeviceCore
     Public Overrides Sub Bind(ErrList As OErrorList)
-        Dim Nd As OSimDeviceCore = Nothing
+        Dim DestCore As OSimDeviceCore = Nothing
         Call MyBase.UnBind()
-        For Each Nd In MyBase.GetSimMaster.GetAllSimCoreNamed("GenericFieldElementSubsystemNew.ESTNEU1")
-            Call MyBase.BindPort(Nd, "outp", "D21in_Con_tmax_No_Maintenence", ErrList)
+        For Each DestCore In MyBase.GetSimMaster.GetAllSimCoreNamed("GenericFieldElementSubsystemNew.ESTNEU1")
+            Call MyBase.BindPort(DestCore, "outp", "D21in_Con_tmax_No_Maintenence", ErrList)
         Next
 
     End Sub

@@ -24,10 +24,10 @@ End Class
 Public Class EST_T2X_PulseButton_In_GenericFieldElementSubsystemNew
     Inherits OSimDeviceCore
     Public Overrides Sub Bind(ErrList As OErrorList)
-        Dim Nd As OSimDeviceCore = Nothing
+        Dim DestCore As OSimDeviceCore = Nothing
         Call MyBase.UnBind()
-        For Each Nd In MyBase.GetSimMaster.GetAllSimCoreNamed("GenericFieldElementSubsystemNew.ESTNEU1")
-            Call MyBase.BindPort(Nd, "outp", "T2in_Power_Off_Detected", ErrList)
+        For Each DestCore In MyBase.GetSimMaster.GetAllSimCoreNamed("GenericFieldElementSubsystemNew.ESTNEU1")
+            Call MyBase.BindPort(DestCore, "outp", "T2in_Power_Off_Detected", ErrList)
         Next
 
     End Sub

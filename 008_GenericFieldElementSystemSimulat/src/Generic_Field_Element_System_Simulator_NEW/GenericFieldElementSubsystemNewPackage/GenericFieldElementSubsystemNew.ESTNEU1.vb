@@ -18,28 +18,28 @@ Public Class ESTNEU1_F_EST_EfeS_In_GenericFieldElementSubsystemNew
     ''' body never runs and the port stays unbound. ErrList is passed to every bind call.
     ''' </summary>
     Public Overrides Sub Bind(ByVal ErrList As OErrorList)
-        Dim TempSimCore As OSimDeviceCore = Nothing
+        Dim DestCore As OSimDeviceCore = Nothing
 
         Call UnBind() 'Do this first to Unbind Ports if called more than once.
 
-        For Each TempSimCore In GetSimMaster.GetAllSimCoreNamed("GenericFieldElementSubsystemNew.EST_D51X")
+        For Each DestCore In GetSimMaster.GetAllSimCoreNamed("GenericFieldElementSubsystemNew.EST_D51X")
             ' The first port name belongs to this core and the second to the matched core, so
             ' d51out_EST_EfeS_State feeds "inp" on each EST_D51X core.
-            Call BindPort(TempSimCore, "d51out_EST_EfeS_State", "inp", ErrList)
+            Call BindPort(DestCore, "d51out_EST_EfeS_State", "inp", ErrList)
         Next
         ' The lookup name and port names are plain strings matched as written. Renaming either
         ' side breaks the link without any compile error.
-        For Each TempSimCore In GetSimMaster.GetAllSimCoreNamed("GenericFieldElementSubsystemNew.d52out_EST_EfeS_init_Substae")
-            Call BindPort(TempSimCore, "d52out_EST_EfeS_init_SubState", "inp", ErrList)
+        For Each DestCore In GetSimMaster.GetAllSimCoreNamed("GenericFieldElementSubsystemNew.d52out_EST_EfeS_init_Substae")
+            Call BindPort(DestCore, "d52out_EST_EfeS_init_SubState", "inp", ErrList)
         Next
-        For Each TempSimCore In GetSimMaster.GetAllSimCoreNamed("GenericFieldElementSubsystemNew.SCI_Sec_NEU")
+        For Each DestCore In GetSimMaster.GetAllSimCoreNamed("GenericFieldElementSubsystemNew.SCI_Sec_NEU")
             ' Bidirectional link; p2inout is joined to the port of the same name on SCI_Sec_NEU.
-            Call BindIOPort(TempSimCore, "p2inout", "p2inout", ErrList)
+            Call BindIOPort(DestCore, "p2inout", "p2inout", ErrList)
         Next
 
         ' The remote port here is SMI_Gen, not p3inout.
-        For Each TempSimCore In GetSimMaster.GetAllSimCoreNamed("GenericFieldElementSubsystemNew.Hilfe1")
-            Call BindIOPort(TempSimCore, "p3inout", "SMI_Gen", ErrList)
+        For Each DestCore In GetSimMaster.GetAllSimCoreNamed("GenericFieldElementSubsystemNew.Hilfe1")
+            Call BindIOPort(DestCore, "p3inout", "SMI_Gen", ErrList)
         Next
 
     End Sub ' Bind

@@ -14,14 +14,14 @@ Namespace Generic_Field_Element_System_Simulator_NEW.GenericFieldElementSubsyste
 Public Class EST_T5X_PulseButton_In_GenericFieldElementSubsystemNew
     Inherits OSimDeviceCore
     Public Overrides Sub Bind(ByVal ErrList As OErrorList)
-        Dim TempSimCore As OSimDeviceCore = Nothing
+        Dim DestCore As OSimDeviceCore = Nothing
 
         Call UnBind() 'Do this first to Unbind Ports if called more than once.
 
-        For Each TempSimCore In GetSimMaster.GetAllSimCoreNamed("GenericFieldElementSubsystemNew.ESTNEU1")
+        For Each DestCore In GetSimMaster.GetAllSimCoreNamed("GenericFieldElementSubsystemNew.ESTNEU1")
             ' ESTNEU1's own Bind leaves T5in_SIL_Not_Fulfilled alone, so this is the only shown
             ' link to it. Without it, the input receives no pulses.
-            Call BindPort(TempSimCore, "outp", "T5in_SIL_Not_Fulfilled", ErrList)
+            Call BindPort(DestCore, "outp", "T5in_SIL_Not_Fulfilled", ErrList)
         Next
 
     End Sub ' Bind

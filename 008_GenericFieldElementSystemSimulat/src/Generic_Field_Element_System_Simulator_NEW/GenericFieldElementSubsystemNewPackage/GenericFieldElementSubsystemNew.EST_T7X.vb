@@ -14,14 +14,14 @@ Namespace Generic_Field_Element_System_Simulator_NEW.GenericFieldElementSubsyste
 Public Class EST_T7X_PulseButton_In_GenericFieldElementSubsystemNew
     Inherits OSimDeviceCore
     Public Overrides Sub Bind(ByVal ErrList As OErrorList)
-        Dim TempSimCore As OSimDeviceCore = Nothing
+        Dim DestCore As OSimDeviceCore = Nothing
 
         Call UnBind() 'Do this first to Unbind Ports if called more than once.
 
-        For Each TempSimCore In GetSimMaster.GetAllSimCoreNamed("GenericFieldElementSubsystemNew.ESTNEU1")
+        For Each DestCore In GetSimMaster.GetAllSimCoreNamed("GenericFieldElementSubsystemNew.ESTNEU1")
             ' This is the only shown link to ESTNEU1's T7in_Invalid_Or_Missing_Basic_Data, since
             ' ESTNEU1's Bind does not bind it. If it is removed, that input gets no pulses.
-            Call BindPort(TempSimCore, "outp", "T7in_Invalid_Or_Missing_Basic_Data", ErrList)
+            Call BindPort(DestCore, "outp", "T7in_Invalid_Or_Missing_Basic_Data", ErrList)
         Next
 
     End Sub ' Bind

@@ -13,14 +13,14 @@ Namespace Generic_Field_Element_System_Simulator_NEW.GenericFieldElementSubsyste
 Public Class Finished_Data_Update_PulseButton_In_GenericFieldElementSubsystemNew
     Inherits OSimDeviceCore
     Public Overrides Sub Bind(ByVal ErrList As OErrorList)
-        Dim TempSimCore As OSimDeviceCore = Nothing
+        Dim DestCore As OSimDeviceCore = Nothing
 
         Call UnBind() 'Do this first to Unbind Ports if called more than once.
 
-        For Each TempSimCore In GetSimMaster.GetAllSimCoreNamed("GenericFieldElementSubsystemNew.Hilfe1")
+        For Each DestCore In GetSimMaster.GetAllSimCoreNamed("GenericFieldElementSubsystemNew.Hilfe1")
             ' Feeds the HilfFinished_Data_Update port on every Hilfe1 core. If no Hilfe1 core
             ' exists, outp stays unbound.
-            Call BindPort(TempSimCore, "outp", "HilfFinished_Data_Update", ErrList)
+            Call BindPort(DestCore, "outp", "HilfFinished_Data_Update", ErrList)
         Next
 
     End Sub ' Bind

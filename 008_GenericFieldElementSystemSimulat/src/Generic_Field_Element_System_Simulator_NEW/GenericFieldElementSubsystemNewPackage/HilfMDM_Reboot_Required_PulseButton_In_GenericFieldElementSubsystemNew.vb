@@ -16,14 +16,14 @@ Public Class HilfMDM_Reboot_Required_PulseButton_In_GenericFieldElementSubsystem
     Inherits SySimFWK.OSimDeviceCore
 
     Public Overrides Sub Bind(ErrList As SySimFWK.OErrorList)
-        Dim SimCore As SySimFWK.OSimDeviceCore = Nothing
+        Dim DestCore As SySimFWK.OSimDeviceCore = Nothing
 
         UnBind
 
-        For Each SimCore In GetSimMaster.GetAllSimCoreNamed("GenericFieldElementSubsystemNew.Hilfe1")
+        For Each DestCore In GetSimMaster.GetAllSimCoreNamed("GenericFieldElementSubsystemNew.Hilfe1")
             ' Binds outp to the Hilfe1 input with the same name. Renaming either side leaves this
             ' button unbound.
-            BindPort(SimCore, "outp", "HilfMDM_Reboot_Required", ErrList)
+            BindPort(DestCore, "outp", "HilfMDM_Reboot_Required", ErrList)
         Next
     End Sub
 

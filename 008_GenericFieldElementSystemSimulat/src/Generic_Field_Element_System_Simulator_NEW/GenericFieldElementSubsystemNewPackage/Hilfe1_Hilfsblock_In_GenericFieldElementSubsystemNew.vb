@@ -12,7 +12,7 @@ Public Class Hilfe1_Hilfsblock_In_GenericFieldElementSubsystemNew
     Inherits SySimFWK.OSimDeviceCore
 
     Public Overrides Sub Bind(ErrList As SySimFWK.OErrorList)
-        Dim SimCore As SySimFWK.OSimDeviceCore = Nothing
+        Dim DestCore As SySimFWK.OSimDeviceCore = Nothing
 
         ' UnBind runs first so that a repeated Bind starts over instead of adding to bindings from
         ' an earlier call.
@@ -20,14 +20,14 @@ Public Class Hilfe1_Hilfsblock_In_GenericFieldElementSubsystemNew
 
         ' Binds to every core registered under this name. If there is none, the loop does nothing
         ' and this method adds no error.
-        For Each SimCore In GetSimMaster.GetAllSimCoreNamed("GenericFieldElementSubsystemNew.SCI_Sec_NEU")
+        For Each DestCore In GetSimMaster.GetAllSimCoreNamed("GenericFieldElementSubsystemNew.SCI_Sec_NEU")
             ' Joins this block's F_Specific to the peer's p3inout port. SMI_Gen below uses a peer
             ' port of the same name on a different core.
-            BindIOPort(SimCore, "F_Specific", "p3inout", ErrList)
+            BindIOPort(DestCore, "F_Specific", "p3inout", ErrList)
         Next
 
-        For Each SimCore In GetSimMaster.GetAllSimCoreNamed("GenericFieldElementSubsystemNew.ESTNEU1")
-            BindIOPort(SimCore, "SMI_Gen", "p3inout", ErrList)
+        For Each DestCore In GetSimMaster.GetAllSimCoreNamed("GenericFieldElementSubsystemNew.ESTNEU1")
+            BindIOPort(DestCore, "SMI_Gen", "p3inout", ErrList)
         Next
     End Sub
 

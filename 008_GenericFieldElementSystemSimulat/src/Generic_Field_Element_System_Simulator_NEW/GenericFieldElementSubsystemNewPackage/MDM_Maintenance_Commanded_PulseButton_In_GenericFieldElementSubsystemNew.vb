@@ -16,14 +16,14 @@ Public Class MDM_Maintenance_Commanded_PulseButton_In_GenericFieldElementSubsyst
     Inherits SySimFWK.OSimDeviceCore
 
     Public Overrides Sub Bind(ErrList As SySimFWK.OErrorList)
-        Dim SimCore As SySimFWK.OSimDeviceCore = Nothing
+        Dim DestCore As SySimFWK.OSimDeviceCore = Nothing
 
         UnBind
 
-        For Each SimCore In GetSimMaster.GetAllSimCoreNamed("GenericFieldElementSubsystemNew.Hilfe1")
+        For Each DestCore In GetSimMaster.GetAllSimCoreNamed("GenericFieldElementSubsystemNew.Hilfe1")
             ' Binds to every Hilfe1 core. If no core carries that name, nothing is bound and no
             ' error is added here.
-            BindPort(SimCore, "outp", "HilfMDM_Maintenance_Commanded", ErrList)
+            BindPort(DestCore, "outp", "HilfMDM_Maintenance_Commanded", ErrList)
         Next
     End Sub
 

@@ -16,14 +16,14 @@ Public Class PrimD39in_Con_Last_PDI_Version_BoolSlider_In_GenericFieldElementSub
     Inherits SySimFWK.OSimDeviceCore
 
     Public Overrides Sub Bind(ErrList As SySimFWK.OErrorList)
-        Dim SimCore As SySimFWK.OSimDeviceCore = Nothing
+        Dim DestCore As SySimFWK.OSimDeviceCore = Nothing
 
         UnBind
 
-        For Each SimCore In GetSimMaster.GetAllSimCoreNamed("GenericFieldElementSubsystemNew.SCI_Prim_Neu")
+        For Each DestCore In GetSimMaster.GetAllSimCoreNamed("GenericFieldElementSubsystemNew.SCI_Prim_Neu")
             ' Binds to every core with that name. If there is none, nothing is bound and no error
             ' is added here.
-            BindPort(SimCore, "outp", "D39in_Con_Last_PDI_Version", ErrList)
+            BindPort(DestCore, "outp", "D39in_Con_Last_PDI_Version", ErrList)
         Next
     End Sub
 

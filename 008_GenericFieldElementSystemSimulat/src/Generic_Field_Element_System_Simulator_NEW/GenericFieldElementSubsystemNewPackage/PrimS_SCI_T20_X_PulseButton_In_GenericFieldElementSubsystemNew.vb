@@ -9,8 +9,8 @@ Public Class PrimS_SCI_T20_X_PulseButton_In_GenericFieldElementSubsystemNew
         ' Links are cleared first so each Bind starts from an unbound core.
         MyBase.UnBind()
         ' Every core with this name gets the link; if none exists, the button stays unlinked.
-        For Each SimCoreObj As SySimFWK.OSimDeviceCore In GetSimMaster.GetAllSimCoreNamed("GenericFieldElementSubsystemNew.SCI_Prim_Neu")
-            OPort = SimCoreObj
+        For Each DestCore As SySimFWK.OSimDeviceCore In GetSimMaster.GetAllSimCoreNamed("GenericFieldElementSubsystemNew.SCI_Prim_Neu")
+            OPort = DestCore
             MyBase.BindPort(OPort, "outp", "T20in_Protocol_Error", ErrList)
 
         Next

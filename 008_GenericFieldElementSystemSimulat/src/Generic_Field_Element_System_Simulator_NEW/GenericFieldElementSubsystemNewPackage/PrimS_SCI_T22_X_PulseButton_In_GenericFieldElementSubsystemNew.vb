@@ -7,12 +7,12 @@ Namespace Generic_Field_Element_System_Simulator_NEW.GenericFieldElementSubsyste
         Inherits OSimDeviceCore
         Public Overrides Sub Bind(ByVal ErrList As OErrorList)
             ' Bind different ports to external
-            Dim StreamSourceCore As OSimDeviceCore = Nothing
+            Dim DestCore As OSimDeviceCore = Nothing
             ' UnBind comes first. outp is then bound to T22in_Content_Telegram_Error on every core
             ' with this name, and if none exists nothing is bound.
             MyBase.UnBind()
-            For Each StreamSourceCore In GetSimMaster.GetAllSimCoreNamed("GenericFieldElementSubsystemNew.SCI_Prim_Neu")
-                BindPort(StreamSourceCore, "outp", "T22in_Content_Telegram_Error", ErrList)
+            For Each DestCore In GetSimMaster.GetAllSimCoreNamed("GenericFieldElementSubsystemNew.SCI_Prim_Neu")
+                BindPort(DestCore, "outp", "T22in_Content_Telegram_Error", ErrList)
             Next
         End Sub
         Public Sub New(ByVal N As String, ByVal D As EULYNX_Profile.Controls.PulseButton.PulseButton)

@@ -7,12 +7,12 @@ Namespace Generic_Field_Element_System_Simulator_NEW.GenericFieldElementSubsyste
         Inherits OSimDeviceCore
         Public Overrides Sub Bind(ByVal ErrList As OErrorList)
             ' Bind different ports to external
-            Dim StreamSourceCore As OSimDeviceCore = Nothing
+            Dim DestCore As OSimDeviceCore = Nothing
             ' After UnBind, outp is bound to T44in_Initiate_Maintenance on every core carrying
             ' this name. Several matches give several bindings, and none gives none.
             MyBase.UnBind()
-            For Each StreamSourceCore In GetSimMaster.GetAllSimCoreNamed("GenericFieldElementSubsystemNew.SCI_Prim_Neu")
-                BindPort(StreamSourceCore, "outp", "T44in_Initiate_Maintenance", ErrList)
+            For Each DestCore In GetSimMaster.GetAllSimCoreNamed("GenericFieldElementSubsystemNew.SCI_Prim_Neu")
+                BindPort(DestCore, "outp", "T44in_Initiate_Maintenance", ErrList)
             Next
         End Sub
         Public Sub New(ByVal N As String, ByVal D As EULYNX_Profile.Controls.PulseButton.PulseButton)

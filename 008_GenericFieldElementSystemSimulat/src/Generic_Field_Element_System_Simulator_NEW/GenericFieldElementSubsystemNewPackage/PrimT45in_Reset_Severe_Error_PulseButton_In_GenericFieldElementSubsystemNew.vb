@@ -7,12 +7,12 @@ Namespace Generic_Field_Element_System_Simulator_NEW.GenericFieldElementSubsyste
         Inherits OSimDeviceCore
         Public Overrides Sub Bind(ByVal ErrList As OErrorList)
             ' Bind different ports to external
-            Dim StreamSourceCore As OSimDeviceCore = Nothing
+            Dim DestCore As OSimDeviceCore = Nothing
             ' UnBind runs first, then outp goes to T45in_Reset_Severe_Error on each core of this
             ' name. With no such core nothing is bound.
             MyBase.UnBind()
-            For Each StreamSourceCore In GetSimMaster.GetAllSimCoreNamed("GenericFieldElementSubsystemNew.SCI_Prim_Neu")
-                BindPort(StreamSourceCore, "outp", "T45in_Reset_Severe_Error", ErrList)
+            For Each DestCore In GetSimMaster.GetAllSimCoreNamed("GenericFieldElementSubsystemNew.SCI_Prim_Neu")
+                BindPort(DestCore, "outp", "T45in_Reset_Severe_Error", ErrList)
             Next
         End Sub
         Public Sub New(ByVal N As String, ByVal D As EULYNX_Profile.Controls.PulseButton.PulseButton)

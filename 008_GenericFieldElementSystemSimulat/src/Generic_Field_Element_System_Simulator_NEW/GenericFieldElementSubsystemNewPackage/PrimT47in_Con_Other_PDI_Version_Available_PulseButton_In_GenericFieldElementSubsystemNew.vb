@@ -7,12 +7,12 @@ Namespace Generic_Field_Element_System_Simulator_NEW.GenericFieldElementSubsyste
         Inherits OSimDeviceCore
         Public Overrides Sub Bind(ByVal ErrList As OErrorList)
             ' Bind different ports to external
-            Dim StreamSourceCore As OSimDeviceCore = Nothing
+            Dim DestCore As OSimDeviceCore = Nothing
             ' UnBind comes first. Each core with this name then gets outp bound to
             ' T47in_Con_Other_PDI_Version_Available, and no such core means no binding.
             MyBase.UnBind()
-            For Each StreamSourceCore In GetSimMaster.GetAllSimCoreNamed("GenericFieldElementSubsystemNew.SCI_Prim_Neu")
-                BindPort(StreamSourceCore, "outp", "T47in_Con_Other_PDI_Version_Available", ErrList)
+            For Each DestCore In GetSimMaster.GetAllSimCoreNamed("GenericFieldElementSubsystemNew.SCI_Prim_Neu")
+                BindPort(DestCore, "outp", "T47in_Con_Other_PDI_Version_Available", ErrList)
             Next
         End Sub
         Public Sub New(ByVal N As String, ByVal D As EULYNX_Profile.Controls.PulseButton.PulseButton)

@@ -7,14 +7,14 @@ Namespace Generic_Field_Element_System_Simulator_NEW.GenericFieldElementSubsyste
         Inherits OSimDeviceCore
         Public Overrides Sub Bind(ByVal ErrList As OErrorList)
             ' Bind different ports to external
-            Dim StreamSourceCore As OSimDeviceCore = Nothing
+            Dim DestCore As OSimDeviceCore = Nothing
             ' UnBind runs first. Each core of this name then gets outp bound, and with none found
             ' nothing is bound.
             MyBase.UnBind()
-            For Each StreamSourceCore In GetSimMaster.GetAllSimCoreNamed("GenericFieldElementSubsystemNew.SCI_Prim_Neu")
+            For Each DestCore In GetSimMaster.GetAllSimCoreNamed("GenericFieldElementSubsystemNew.SCI_Prim_Neu")
                 ' The target port is T48in_Disable_Or_Disconnect_PDI_EfeS, not the name this class
                 ' carries, and binding uses the string as written.
-                BindPort(StreamSourceCore, "outp", "T48in_Disable_Or_Disconnect_PDI_EfeS", ErrList)
+                BindPort(DestCore, "outp", "T48in_Disable_Or_Disconnect_PDI_EfeS", ErrList)
             Next
         End Sub
         Public Sub New(ByVal N As String, ByVal D As EULYNX_Profile.Controls.PulseButton.PulseButton)

@@ -7,10 +7,10 @@ Namespace Generic_Field_Element_System_Simulator_NEW.GenericFieldElementSubsyste
     Public Class PrimT49in_Connect_PDI_EfeS_PulseButton_In_GenericFieldElementSubsystemNew
         Inherits OSimDeviceCore
         Public Overrides Sub Bind(ByVal ErrList As OErrorList)
-            Dim StreamSourceCore As OSimDeviceCore = Nothing
+            Dim DestCore As OSimDeviceCore = Nothing
             MyBase.UnBind()
-            For Each StreamSourceCore In GetSimMaster.GetAllSimCoreNamed("GenericFieldElementSubsystemNew.SCI_Prim_Neu")
-                BindPort(StreamSourceCore, "outp", "T49in_Enable_Or_Connect_PDI_EfeS", ErrList)
+            For Each DestCore In GetSimMaster.GetAllSimCoreNamed("GenericFieldElementSubsystemNew.SCI_Prim_Neu")
+                BindPort(DestCore, "outp", "T49in_Enable_Or_Connect_PDI_EfeS", ErrList)
             Next
         End Sub
         Public Sub New(ByVal N As String, ByVal D As EULYNX_Profile.Controls.PulseButton.PulseButton)

@@ -20,12 +20,12 @@ Public Class SCI_D3X_InputTextBox_In_GenericFieldElementSubsystemNew
   End Sub
 
   Public Overrides Sub Bind(ByVal ErrList As OErrorList)
-    Dim Dummy As OSimDeviceCore = Nothing
+    Dim DestCore As OSimDeviceCore = Nothing
 
     Call MyBase.UnBind()
     ' Binds outp to every core with this name. With none, outp stays unbound.
-    For Each Dummy In GetSimMaster().GetAllSimCoreNamed("GenericFieldElementSubsystemNew.SCI_Sec_NEU")
-      Call BindPort(Dummy, "outp", "D4in_Con_Checksum_Data", ErrList)
+    For Each DestCore In GetSimMaster().GetAllSimCoreNamed("GenericFieldElementSubsystemNew.SCI_Sec_NEU")
+      Call BindPort(DestCore, "outp", "D4in_Con_Checksum_Data", ErrList)
     Next
   End Sub
 

@@ -8,12 +8,12 @@ Public Class SCI_D3X_InputTextBox_In_GenericFieldElementSubsystemNew
     Inherits OSimDeviceCore
 
     Public Overrides Sub Bind(ErrList As OErrorList)
-        Dim ES As OSimDeviceCore = Nothing
+        Dim DestCore As OSimDeviceCore = Nothing
         UnBind()
         ' This name must match the one SCI_Sec_NEU gives its core in GetSimCore. If the name
         ' matches no core, nothing is bound.
-        For Each ES In GetSimMaster.GetAllSimCoreNamed("GenericFieldElementSubsystemNew.SCI_Sec_NEU")
-            Me.BindPort(ES, "outp", "D3in_Con_PDI_Version", ErrList)
+        For Each DestCore In GetSimMaster.GetAllSimCoreNamed("GenericFieldElementSubsystemNew.SCI_Sec_NEU")
+            Me.BindPort(DestCore, "outp", "D3in_Con_PDI_Version", ErrList)
         Next
     End Sub
 

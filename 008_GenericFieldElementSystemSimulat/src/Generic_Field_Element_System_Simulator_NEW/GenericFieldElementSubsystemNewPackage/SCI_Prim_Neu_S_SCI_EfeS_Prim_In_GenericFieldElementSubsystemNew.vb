@@ -10,25 +10,25 @@ Public Class SCI_Prim_Neu_S_SCI_EfeS_Prim_In_GenericFieldElementSubsystemNew
     Inherits OSimDeviceCore
 
     Public Overrides Sub Bind(ByVal ErrList As OErrorList)
-        Dim ES As OSimDeviceCore = Nothing
+        Dim DestCore As OSimDeviceCore = Nothing
         UnBind()
-        For Each ES In GetSimMaster.GetAllSimCoreNamed("GenericFieldElementSubsystemNew.PrimS_SCI_D50X")
-            BindPort(ES, "d50out_PDI_Connection_State", "inp", ErrList)
+        For Each DestCore In GetSimMaster.GetAllSimCoreNamed("GenericFieldElementSubsystemNew.PrimS_SCI_D50X")
+            BindPort(DestCore, "d50out_PDI_Connection_State", "inp", ErrList)
         Next
-        For Each ES In GetSimMaster.GetAllSimCoreNamed("GenericFieldElementSubsystemNew.PrimD60out_PDI_Impermissible_Reason")
-            BindPort(ES, "d60out_PDI_Close_Reason", "inp", ErrList)
+        For Each DestCore In GetSimMaster.GetAllSimCoreNamed("GenericFieldElementSubsystemNew.PrimD60out_PDI_Impermissible_Reason")
+            BindPort(DestCore, "d60out_PDI_Close_Reason", "inp", ErrList)
         Next
-        For Each ES In GetSimMaster.GetAllSimCoreNamed("GenericFieldElementSubsystemNew.PrimS_SCI_T6X")
-            BindPort(ES, "T6out_Establish_SCP_Connection", "inp", ErrList)
+        For Each DestCore In GetSimMaster.GetAllSimCoreNamed("GenericFieldElementSubsystemNew.PrimS_SCI_T6X")
+            BindPort(DestCore, "T6out_Establish_SCP_Connection", "inp", ErrList)
         Next
-        For Each ES In GetSimMaster.GetAllSimCoreNamed("GenericFieldElementSubsystemNew.PrimS_SCI_T12X")
-            BindPort(ES, "T12out_Terminate_SCP_Connection", "inp", ErrList)
+        For Each DestCore In GetSimMaster.GetAllSimCoreNamed("GenericFieldElementSubsystemNew.PrimS_SCI_T12X")
+            BindPort(DestCore, "T12out_Terminate_SCP_Connection", "inp", ErrList)
         Next
-        For Each ES In GetSimMaster.GetAllSimCoreNamed("GenericFieldElementSubsystemNew.PrimT46out_Con_Other_PDI_Version_Request")
-            BindPort(ES, "T46out_Con_Other_PDI_Version_Request", "inp", ErrList)
+        For Each DestCore In GetSimMaster.GetAllSimCoreNamed("GenericFieldElementSubsystemNew.PrimT46out_Con_Other_PDI_Version_Request")
+            BindPort(DestCore, "T46out_Con_Other_PDI_Version_Request", "inp", ErrList)
         Next
-        For Each ES In GetSimMaster.GetAllSimCoreNamed("GenericFieldElementSubsystemNew.SCI_Sec_NEU")
-            BindIOPort(ES, "P1inout", "P1inout", ErrList)
+        For Each DestCore In GetSimMaster.GetAllSimCoreNamed("GenericFieldElementSubsystemNew.SCI_Sec_NEU")
+            BindIOPort(DestCore, "P1inout", "P1inout", ErrList)
         Next
     End Sub
 

@@ -15,26 +15,26 @@ Public Class SCI_Sec_NEU_F_SCI_EfeS_Sec_In_GenericFieldElementSubsystemNew
     ''' bind to them, as SCI_D3X's core does for D3in_Con_PDI_Version.
     ''' </summary>
     Public Overrides Sub Bind(ErrList As OErrorList)
-        Dim ES As OSimDeviceCore = Nothing
+        Dim DestCore As OSimDeviceCore = Nothing
         UnBind()
-        For Each ES In GetSimMaster.GetAllSimCoreNamed("GenericFieldElementSubsystemNew.SCI_D50X")
-            Me.BindPort(ES, "d50out_PDI_Connection_State", "inp", ErrList)
+        For Each DestCore In GetSimMaster.GetAllSimCoreNamed("GenericFieldElementSubsystemNew.SCI_D50X")
+            Me.BindPort(DestCore, "d50out_PDI_Connection_State", "inp", ErrList)
         Next
-        For Each ES In GetSimMaster.GetAllSimCoreNamed("GenericFieldElementSubsystemNew.SCI_d60out_X")
-            Me.BindPort(ES, "d60out_PDI_Close_Reason", "inp", ErrList)
+        For Each DestCore In GetSimMaster.GetAllSimCoreNamed("GenericFieldElementSubsystemNew.SCI_d60out_X")
+            Me.BindPort(DestCore, "d60out_PDI_Close_Reason", "inp", ErrList)
         Next
-        For Each ES In GetSimMaster.GetAllSimCoreNamed("GenericFieldElementSubsystemNew.SCI_Prim_Neu")
-            Me.BindIOPort(ES, "P1inout", "P1inout", ErrList)
+        For Each DestCore In GetSimMaster.GetAllSimCoreNamed("GenericFieldElementSubsystemNew.SCI_Prim_Neu")
+            Me.BindIOPort(DestCore, "P1inout", "P1inout", ErrList)
         Next
-        For Each ES In GetSimMaster.GetAllSimCoreNamed("GenericFieldElementSubsystemNew.ESTNEU1")
-            Me.BindIOPort(ES, "p2inout", "p2inout", ErrList)
+        For Each DestCore In GetSimMaster.GetAllSimCoreNamed("GenericFieldElementSubsystemNew.ESTNEU1")
+            Me.BindIOPort(DestCore, "p2inout", "p2inout", ErrList)
         Next
-        For Each ES In GetSimMaster.GetAllSimCoreNamed("GenericFieldElementSubsystemNew.Hilfe1")
+        For Each DestCore In GetSimMaster.GetAllSimCoreNamed("GenericFieldElementSubsystemNew.Hilfe1")
             ' p3inout is bound to a port with a different name, "F_Specific", on the Hilfe1 core.
-            Me.BindIOPort(ES, "p3inout", "F_Specific", ErrList)
+            Me.BindIOPort(DestCore, "p3inout", "F_Specific", ErrList)
         Next
-        For Each ES In GetSimMaster.GetAllSimCoreNamed("GenericFieldElementSubsystemNew.SCI_T12X")
-            Me.BindPort(ES, "T12out_Terminate_SCP_Connection", "inp", ErrList)
+        For Each DestCore In GetSimMaster.GetAllSimCoreNamed("GenericFieldElementSubsystemNew.SCI_T12X")
+            Me.BindPort(DestCore, "T12out_Terminate_SCP_Connection", "inp", ErrList)
         Next
     End Sub
 

@@ -20,13 +20,13 @@ Public Class SCI_T21X_PulseButton_In_GenericFieldElementSubsystemNew
   End Sub
 
   Public Overrides Sub Bind(ByVal ErrList As OErrorList)
-    Dim Dummy As OSimDeviceCore = Nothing
+    Dim DestCore As OSimDeviceCore = Nothing
 
     Call MyBase.UnBind()
     ' Binds outp to the T21in_Formal_Telegram_Error port of every core with this name. With none,
     ' outp stays unbound.
-    For Each Dummy In GetSimMaster().GetAllSimCoreNamed("GenericFieldElementSubsystemNew.SCI_Sec_NEU")
-      Call BindPort(Dummy, "outp", "T21in_Formal_Telegram_Error", ErrList)
+    For Each DestCore In GetSimMaster().GetAllSimCoreNamed("GenericFieldElementSubsystemNew.SCI_Sec_NEU")
+      Call BindPort(DestCore, "outp", "T21in_Formal_Telegram_Error", ErrList)
     Next
   End Sub
 
