@@ -4,7 +4,6 @@ Public Class Out_Bl2_3_d21_BoolIndicator_In_SubS_P_SR_Non_4W_IF_2
     Inherits OSimDeviceCore
 
     Public Overrides Sub Bind(ErrList As OErrorList)
-        Dim CommunicatingCore As OSimDeviceCore = Nothing
         UnBind()
 
     End Sub

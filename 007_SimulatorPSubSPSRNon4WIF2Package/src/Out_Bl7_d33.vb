@@ -30,7 +30,6 @@ Public Class Out_Bl7_d33_OutputTextBox_In_SubS_P_SR_Non_4W_IF_2
     End Class
 
     Public Overrides Sub Bind(ErrList As OErrorList)
-        Dim Port As OSimDeviceCore = Nothing
         ' Bind / Connect to internal ports of the parent and / or to the virtual ports
         'SMGStart
         MyBase.UnBind()

@@ -8,7 +8,6 @@ Public Class Stop_PM1_BoolIndicator_In_SubS_P_SR_Non_4W_IF_2
     ''' No port is bound from this device; Bind only unbinds.
     ''' </summary>
     Public Overrides Sub Bind(ErrList As SySimFWK.OErrorList)
-        Dim CrosslinkedDeviceNamedObj As SySimFWK.OSimDeviceCore = Nothing
 
         MyBase.UnBind()
 

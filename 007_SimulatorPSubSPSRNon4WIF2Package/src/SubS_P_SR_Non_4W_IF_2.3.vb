@@ -9,7 +9,6 @@ Imports System.ComponentModel
 ''' </summary>
 Public Class Out_S_SCI_D60_OutputTextBox_In_SubS_P_SR_Non_4W_IF_2 : Inherits OSimDeviceCore
     Public Overrides Sub Bind(ByVal ErrList As OErrorList)
-        Dim TempCore As OSimDeviceCore = Nothing
         MyBase.UnBind()
 
     End Sub
@@ -101,7 +100,6 @@ End Class
 ''' </summary>
 Public Class Out_S_SCI_T12_PulseIndicator_In_SubS_P_SR_Non_4W_IF_2 : Inherits OSimDeviceCore
     Public Overrides Sub Bind(ByVal ErrList As OErrorList)
-        Dim TempCore As OSimDeviceCore = Nothing
         MyBase.UnBind()
 
     End Sub
@@ -206,7 +204,6 @@ End Class
 ''' </summary>
 Public Class Out_S_SCI_T46_PulseIndicator_In_SubS_P_SR_Non_4W_IF_2 : Inherits OSimDeviceCore
     Public Overrides Sub Bind(ByVal ErrList As OErrorList)
-        Dim TempCore As OSimDeviceCore = Nothing
         MyBase.UnBind()
 
     End Sub
@@ -301,7 +298,6 @@ End Class
 ''' </summary>
 Public Class Out_S_SCI_T6_PulseIndicator_In_SubS_P_SR_Non_4W_IF_2 : Inherits OSimDeviceCore
     Public Overrides Sub Bind(ByVal ErrList As OErrorList)
-        Dim TempCore As OSimDeviceCore = Nothing
         MyBase.UnBind()
 
     End Sub
@@ -395,7 +391,6 @@ End Class
 ''' </summary>
 Public Class Out_SCI_d50_OutputTextBox_In_SubS_P_SR_Non_4W_IF_2 : Inherits OSimDeviceCore
     Public Overrides Sub Bind(ByVal ErrList As OErrorList)
-        Dim TempCore As OSimDeviceCore = Nothing
         MyBase.UnBind()
 
     End Sub
@@ -467,7 +462,6 @@ End Class
 ''' </summary>
 Public Class Out_SCI_d60_OutputTextBox_In_SubS_P_SR_Non_4W_IF_2 : Inherits OSimDeviceCore
     Public Overrides Sub Bind(ByVal ErrList As OErrorList)
-        Dim TempCore As OSimDeviceCore = Nothing
         MyBase.UnBind()
 
     End Sub
@@ -540,7 +534,6 @@ End Class
 ''' </summary>
 Public Class Out_SCI_T12_PulseIndicator_In_SubS_P_SR_Non_4W_IF_2 : Inherits OSimDeviceCore
     Public Overrides Sub Bind(ByVal ErrList As OErrorList)
-        Dim TempCore As OSimDeviceCore = Nothing
         MyBase.UnBind()
 
     End Sub

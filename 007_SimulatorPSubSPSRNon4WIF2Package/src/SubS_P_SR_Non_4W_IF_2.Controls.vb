@@ -70,7 +70,6 @@ Public Class Stop_PM1n_BoolIndicator_In_SubS_P_SR_Non_4W_IF_2
 
     '' Methods
     Public Overrides Sub Bind(ByVal ErrList As OErrorList)
-        Dim tmp_Dev As OSimDeviceCore = Nothing
 
         ' Keep UnBind as the first step, so that any linking added later in this method is not
         ' undone by it.
@@ -148,7 +147,6 @@ Public Class Stop_PM2_BoolIndicator_In_SubS_P_SR_Non_4W_IF_2
 
     '' Methods
     Public Overrides Sub Bind(ByVal ErrList As OErrorList)
-        Dim tmp_Dev As OSimDeviceCore = Nothing
 
         UnBind() 'Requested by Designer
 
@@ -215,7 +213,6 @@ Public Class Stop_PM2n_BoolIndicator_In_SubS_P_SR_Non_4W_IF_2
 
     '' Methods
     Public Overrides Sub Bind(ByVal ErrList As OErrorList)
-        Dim tmp_Dev As OSimDeviceCore = Nothing
 
         UnBind() 'Requested by Designer
 
@@ -365,7 +362,6 @@ Public Class Test1_OutputTextBox_In_SubS_P_SR_Non_4W_IF_2
 
     '' Methods
     Public Overrides Sub Bind(ByVal ErrList As OErrorList)
-        Dim tmp_Dev As OSimDeviceCore = Nothing
 
         UnBind() 'Requested by Designer
 
@@ -433,7 +429,6 @@ Public Class Test2_OutputTextBox_In_SubS_P_SR_Non_4W_IF_2
 
     '' Methods
     Public Overrides Sub Bind(ByVal ErrList As OErrorList)
-        Dim tmp_Dev As OSimDeviceCore = Nothing
 
         UnBind() 'Requested by Designer
 
@@ -500,7 +495,6 @@ Public Class Test3_OutputTextBox_In_SubS_P_SR_Non_4W_IF_2
 
     '' Methods
     Public Overrides Sub Bind(ByVal ErrList As OErrorList)
-        Dim tmp_Dev As OSimDeviceCore = Nothing
 
         UnBind() 'Requested by Designer
 

@@ -18,7 +18,6 @@ Namespace GenericAdjacentSystemPackage
             ' Only clears earlier bindings, because this block has a single input and makes no
             ' bindings of its own. In the shown blocks, bindings are made from the output side
             ' onto a core's "inp" port.
-            Dim D As SySimFWK.OSimDeviceCore = Nothing
             MyBase.UnBind()
 
         End Sub

@@ -303,7 +303,6 @@ Namespace GenericAdjacentSystemPackage
         End Sub
 
         Public Overrides Sub Bind(ErrList As OErrorList)
-            Dim csp As OSimDeviceCore = Nothing
             ' This core makes no outgoing connection, because its only port is an input; Bind just
             ' drops any existing links.
             UnBind()

@@ -27,7 +27,6 @@ Namespace GenericAdjacentSystemPackage
     End Sub
 
     Public Overrides Sub Bind(ByVal ErrList As OErrorList)
-      Dim cFrom As OSimDeviceCore = Nothing
       ' There are no outgoing links to make, so unbinding alone resets the core.
       Me.UnBind()
     End Sub

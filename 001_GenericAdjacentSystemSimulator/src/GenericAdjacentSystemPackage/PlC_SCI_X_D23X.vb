@@ -29,7 +29,6 @@ Namespace GenericAdjacentSystemPackage
     End Sub
 
     Public Overrides Sub Bind(ByVal ErrList As OErrorList)
-      Dim cFrom As OSimDeviceCore = Nothing
       Me.UnBind()
     End Sub
 

@@ -6,7 +6,6 @@ Namespace GenericAdjacentSystemPackage
 Partial Public Class SCI_Prim_T22X_PulseButton_In_GenericAdjacentSystem
     Inherits OSimDeviceCore
     Public Overrides Sub Bind(ByVal ErrList As OErrorList)
-        Dim dOwner As OSimDeviceCore = Nothing
         UnBind()
     End Sub
 

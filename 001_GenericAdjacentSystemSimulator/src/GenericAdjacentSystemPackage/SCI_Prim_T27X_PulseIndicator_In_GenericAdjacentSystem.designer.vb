@@ -6,7 +6,6 @@ Namespace GenericAdjacentSystemPackage
 Public Class SCI_Prim_T27X_PulseIndicator_In_GenericAdjacentSystem
     Inherits OSimDeviceCore
     Public Overrides Sub Bind(ByVal ErrList As OErrorList)
-        Dim dOwner As OSimDeviceCore = Nothing
         UnBind()
     End Sub
 

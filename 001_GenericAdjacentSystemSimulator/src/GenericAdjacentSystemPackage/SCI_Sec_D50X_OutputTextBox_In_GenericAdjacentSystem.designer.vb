@@ -6,7 +6,6 @@ Namespace GenericAdjacentSystemPackage
 Public Class SCI_Sec_D50X_OutputTextBox_In_GenericAdjacentSystem
     Inherits OSimDeviceCore
     Public Overrides Sub Bind(ByVal ErrList As OErrorList)
-        Dim dOwner As OSimDeviceCore = Nothing
         UnBind()
     End Sub
 

@@ -24,7 +24,6 @@ End Class
 Public Class EST_D51X_OutputTextBox_In_GenericFieldElementSubsystemNew
     Inherits OSimDeviceCore
     Public Overrides Sub Bind(ErrList As OErrorList)
-        Dim Nd As OSimDeviceCore = Nothing
         Call MyBase.UnBind()
     End Sub
 

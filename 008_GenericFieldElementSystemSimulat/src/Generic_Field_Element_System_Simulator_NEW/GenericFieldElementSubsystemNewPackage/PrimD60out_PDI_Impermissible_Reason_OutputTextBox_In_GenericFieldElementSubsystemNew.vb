@@ -16,7 +16,6 @@ Public Class PrimD60out_PDI_Impermissible_Reason_OutputTextBox_In_GenericFieldEl
     ''' when some other core binds to it.
     ''' </summary>
     Public Overrides Sub Bind(ErrList As SySimFWK.OErrorList)
-        Dim SimCore As SySimFWK.OSimDeviceCore = Nothing
 
         UnBind
 

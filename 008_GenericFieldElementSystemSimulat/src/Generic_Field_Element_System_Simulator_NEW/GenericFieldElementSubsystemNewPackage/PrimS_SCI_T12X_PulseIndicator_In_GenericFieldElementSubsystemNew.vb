@@ -4,7 +4,6 @@ Namespace Generic_Field_Element_System_Simulator_NEW.GenericFieldElementSubsyste
 Public Class PrimS_SCI_T12X_PulseIndicator_In_GenericFieldElementSubsystemNew
     Inherits OSimDeviceCore
     Public Overrides Sub Bind(ErrList As OErrorList)
-        Dim OPort As SySimFWK.OSimDeviceCore = Nothing
 
         ' This core makes no links of its own; it only drops the ones it held before.
         MyBase.UnBind()

@@ -7,7 +7,6 @@ Namespace Generic_Field_Element_System_Simulator_NEW.GenericFieldElementSubsyste
         Inherits OSimDeviceCore
         Public Overrides Sub Bind(ByVal ErrList As OErrorList)
             ' Bind different ports to external
-            Dim StreamSourceCore As OSimDeviceCore = Nothing
             ' Only UnBind runs here, and this core binds no port of its own.
             MyBase.UnBind()
         End Sub

@@ -7,7 +7,6 @@ Namespace Generic_Field_Element_System_Simulator_NEW.GenericFieldElementSubsyste
         Inherits OSimDeviceCore
         Public Overrides Sub Bind(ByVal ErrList As OErrorList)
             ' Bind different ports to external
-            Dim StreamSourceCore As OSimDeviceCore = Nothing
             ' This core only unbinds and makes no binding for inp itself.
             MyBase.UnBind()
         End Sub

@@ -21,7 +21,6 @@ Public Class SCI_T12X_PulseIndicator_In_GenericFieldElementSubsystemNew
   End Sub
 
   Public Overrides Sub Bind(ByVal ErrList As OErrorList)
-    Dim Dummy As OSimDeviceCore = Nothing
 
     ' Only UnBind runs: this core has just an input port and makes no bindings itself.
     Call MyBase.UnBind()

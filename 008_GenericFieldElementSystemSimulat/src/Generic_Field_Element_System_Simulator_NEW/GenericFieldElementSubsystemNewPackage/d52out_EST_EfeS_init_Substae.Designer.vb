@@ -24,7 +24,6 @@ End Class
 Public Class d52out_EST_EfeS_init_Substae_OutputTextBox_In_GenericFieldElementSubsystemNew
     Inherits OSimDeviceCore
     Public Overrides Sub Bind(ErrList As OErrorList)
-        Dim Nd As OSimDeviceCore = Nothing
         Call MyBase.UnBind()
     End Sub
 
