@@ -3,11 +3,10 @@ Class In_S_SCI_T45_PulseButton_In_SubS_P_SR_Non_4W_IF_2
 
     Public Overrides Sub Bind(ByVal ErrList As SySimFWK.OErrorList)
         'Scan in State machine: State MachineZ_Status_OF inside State2 in SimTask T2 in task group SubS_P_SR_Non_4W_IF_2.S_SCI_Gen
-        Dim DstPort1 As SySimFWK.OSimDeviceCore = Nothing
+        Dim DestCore As SySimFWK.OSimDeviceCore = Nothing
         UnBind()
         For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.S_SCI_Gen")
-            DstPort1 = DestCore
-            BindPort(DstPort1, "outp", "T45in_Reset_Severe_Error", ErrList)
+            BindPort(DestCore, "outp", "T45in_Reset_Severe_Error", ErrList)
         Next
     End Sub ' End Bind
 
@@ -72,11 +71,10 @@ Class In_S_SCI_T47_PulseButton_In_SubS_P_SR_Non_4W_IF_2
 
     Public Overrides Sub Bind(ByVal ErrList As SySimFWK.OErrorList)
         'Scan in State machine: State MachineZ_Status_OF inside State2 in SimTask T2 in task group SubS_P_SR_Non_4W_IF_2.S_SCI_Gen
-        Dim DstPort1 As SySimFWK.OSimDeviceCore = Nothing
+        Dim DestCore As SySimFWK.OSimDeviceCore = Nothing
         UnBind()
         For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.S_SCI_Gen")
-            DstPort1 = DestCore
-            BindPort(DstPort1, "outp", "T47in_Con_Other_PDI_Version_Available", ErrList)
+            BindPort(DestCore, "outp", "T47in_Con_Other_PDI_Version_Available", ErrList)
         Next
     End Sub ' End Bind
 
@@ -141,11 +139,10 @@ Class In_S_SCI_T48_PulseButton_In_SubS_P_SR_Non_4W_IF_2
 
     Public Overrides Sub Bind(ByVal ErrList As SySimFWK.OErrorList)
         'Scan in State machine: State MachineZ_Status_OF inside State2 in SimTask T2 in task group SubS_P_SR_Non_4W_IF_2.S_SCI_Gen
-        Dim DstPort1 As SySimFWK.OSimDeviceCore = Nothing
+        Dim DestCore As SySimFWK.OSimDeviceCore = Nothing
         UnBind()
         For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.S_SCI_Gen")
-            DstPort1 = DestCore
-            BindPort(DstPort1, "outp", "T48in_Disable_Or_Disconnect_PDI_EfeS", ErrList)
+            BindPort(DestCore, "outp", "T48in_Disable_Or_Disconnect_PDI_EfeS", ErrList)
         Next
     End Sub ' End Bind
 
@@ -210,11 +207,10 @@ Class In_S_SCI_T49_PulseButton_In_SubS_P_SR_Non_4W_IF_2
 
     Public Overrides Sub Bind(ByVal ErrList As SySimFWK.OErrorList)
         'Scan in State machine: State MachineZ_Status_OF inside State2 in SimTask T2 in task group SubS_P_SR_Non_4W_IF_2.S_SCI_Gen
-        Dim DstPort1 As SySimFWK.OSimDeviceCore = Nothing
+        Dim DestCore As SySimFWK.OSimDeviceCore = Nothing
         UnBind()
         For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.S_SCI_Gen")
-            DstPort1 = DestCore
-            BindPort(DstPort1, "outp", "T49in_Enable_Or_Connect_PDI_EfeS", ErrList)
+            BindPort(DestCore, "outp", "T49in_Enable_Or_Connect_PDI_EfeS", ErrList)
         Next
     End Sub ' End Bind
 
@@ -279,11 +275,10 @@ Class In_SCI_D3_InputIntegerBox_In_SubS_P_SR_Non_4W_IF_2
 
     Public Overrides Sub Bind(ByVal ErrList As SySimFWK.OErrorList)
         'Scan in State machine: State MachineZ_Status_OF inside State2 in SimTask T2 in task group SubS_P_SR_Non_4W_IF_2.F_SCI_Gen
-        Dim DstPort1 As SySimFWK.OSimDeviceCore = Nothing
+        Dim DestCore As SySimFWK.OSimDeviceCore = Nothing
         UnBind()
         For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.F_SCI_Gen")
-            DstPort1 = DestCore
-            BindPort(DstPort1, "outp", "D3in_Con_PDI_Version", ErrList)
+            BindPort(DestCore, "outp", "D3in_Con_PDI_Version", ErrList)
         Next
     End Sub ' End Bind
 
@@ -348,11 +343,10 @@ Class In_SCI_D4_InputIntegerBox_In_SubS_P_SR_Non_4W_IF_2
 
     Public Overrides Sub Bind(ByVal ErrList As SySimFWK.OErrorList)
         'Scan in State machine: State MachineZ_Status_OF inside State2 in SimTask T2 in task group SubS_P_SR_Non_4W_IF_2.F_SCI_Gen
-        Dim DstPort1 As SySimFWK.OSimDeviceCore = Nothing
+        Dim DestCore As SySimFWK.OSimDeviceCore = Nothing
         UnBind()
         For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.F_SCI_Gen")
-            DstPort1 = DestCore
-            BindPort(DstPort1, "outp", "D4in_Con_Checksum_Data", ErrList)
+            BindPort(DestCore, "outp", "D4in_Con_Checksum_Data", ErrList)
         Next
     End Sub ' End Bind
 
@@ -418,15 +412,13 @@ Class In_SCI_T10_PulseButton_In_SubS_P_SR_Non_4W_IF_2
     Public Overrides Sub Bind(ByVal ErrList As SySimFWK.OErrorList)
         'Scan in State machine: State MachineZ_Status_OF inside State2 in SimTask T2 in task group SubS_P_SR_Non_4W_IF_2.F_SCI_Gen
         'Scan in State machine: State MachineZ_Status_OF inside State2 in SimTask T2 in task group SubS_P_SR_Non_4W_IF_2.S_SCI_Gen
-        Dim DstPort1 As SySimFWK.OSimDeviceCore = Nothing
+        Dim DestCore As SySimFWK.OSimDeviceCore = Nothing
         UnBind()
         For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.F_SCI_Gen")
-            DstPort1 = DestCore
-            BindPort(DstPort1, "outp", "T10in_SCP_Connection_Terminated", ErrList)
+            BindPort(DestCore, "outp", "T10in_SCP_Connection_Terminated", ErrList)
         Next
         For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.S_SCI_Gen")
-            DstPort1 = DestCore
-            BindPort(DstPort1, "outp", "T10in_SCP_Connection_Terminated", ErrList)
+            BindPort(DestCore, "outp", "T10in_SCP_Connection_Terminated", ErrList)
         Next
     End Sub ' End Bind
 
@@ -491,11 +483,10 @@ Class In_SCI_T20_PulseButton_In_SubS_P_SR_Non_4W_IF_2
 
     Public Overrides Sub Bind(ByVal ErrList As SySimFWK.OErrorList)
         'Scan in State machine: State MachineZ_Status_OF inside State2 in SimTask T2 in task group SubS_P_SR_Non_4W_IF_2.F_SCI_Gen
-        Dim DstPort1 As SySimFWK.OSimDeviceCore = Nothing
+        Dim DestCore As SySimFWK.OSimDeviceCore = Nothing
         UnBind()
         For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_P_SR_Non_4W_IF_2.F_SCI_Gen")
-            DstPort1 = DestCore
-            BindPort(DstPort1, "outp", "T20in_Protocol_Error", ErrList)
+            BindPort(DestCore, "outp", "T20in_Protocol_Error", ErrList)
         Next
     End Sub ' End Bind
 
