@@ -27,18 +27,18 @@ Public Class Block2
       SimCore = New Block2_F_Control_Point_In_SubS_P_SR_Non_4W_IF_2("SubS_P_SR_Non_4W_IF_2.Block2", Me)
 
       'Locate the attribute declaration in the inherited device
-      Dim ct As Type
-      ct = Me.GetType
+      Dim CurrentType As Type
+      CurrentType = Me.GetType
       ' The inherited device has its own SimCore property, which the Shadows field here hides.
       ' Each base type's property is set to this same core so the base code works with it.
       ' IgnoreCase also matches names cased differently.
-      Do Until ct.BaseType Is Nothing
-        Dim pp As System.Reflection.PropertyInfo = ct.BaseType.GetProperty("SimCore", Reflection.BindingFlags.Instance Or
+      Do Until CurrentType.BaseType Is Nothing
+        Dim SimCoreProperty As System.Reflection.PropertyInfo = CurrentType.BaseType.GetProperty("SimCore", Reflection.BindingFlags.Instance Or
                                                                       Reflection.BindingFlags.Public Or
                                                                       Reflection.BindingFlags.NonPublic Or
                                                                       Reflection.BindingFlags.IgnoreCase)
-        If pp IsNot Nothing Then pp.SetValue(Me, SimCore, Nothing)
-        ct = ct.BaseType
+        If SimCoreProperty IsNot Nothing Then SimCoreProperty.SetValue(Me, SimCore, Nothing)
+        CurrentType = CurrentType.BaseType
       Loop
 
       ' These lookups need the core created above. Each name must match the name given to that

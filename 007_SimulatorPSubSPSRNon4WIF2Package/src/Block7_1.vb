@@ -27,17 +27,17 @@ Public Class Block7_1
       SimCore = New Block7_1_S_SCI_P_Command_In_SubS_P_SR_Non_4W_IF_2("SubS_P_SR_Non_4W_IF_2.Block7_1", Me)
 
       'Locate the attribute declaration in the inherited device
-      Dim ct As Type
-      ct = Me.GetType
+      Dim CurrentType As Type
+      CurrentType = Me.GetType
       ' Walks every base type up to Object and gives this core to any SimCore property it finds.
       ' The Shadows declaration hides the property the inherited device reads.
-      Do Until ct.BaseType Is Nothing
-        Dim pp As System.Reflection.PropertyInfo = ct.BaseType.GetProperty("SimCore", Reflection.BindingFlags.Instance Or
+      Do Until CurrentType.BaseType Is Nothing
+        Dim SimCoreProperty As System.Reflection.PropertyInfo = CurrentType.BaseType.GetProperty("SimCore", Reflection.BindingFlags.Instance Or
                                                                       Reflection.BindingFlags.Public Or
                                                                       Reflection.BindingFlags.NonPublic Or
                                                                       Reflection.BindingFlags.IgnoreCase)
-        If pp IsNot Nothing Then pp.SetValue(Me, SimCore, Nothing)
-        ct = ct.BaseType
+        If SimCoreProperty IsNot Nothing Then SimCoreProperty.SetValue(Me, SimCore, Nothing)
+        CurrentType = CurrentType.BaseType
       Loop
 
       ' These lookups depend on the core existing. Each name must match the name passed to the

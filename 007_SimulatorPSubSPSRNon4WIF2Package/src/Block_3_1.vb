@@ -79,10 +79,10 @@ Public Class Help_Point
             ' Pushes the new core into every ancestor property called SimCore, so the helper
             ' base shares it.
             Do Until CurDevType Is Nothing
-                Dim pi As Reflection.PropertyInfo = CurDevType.GetProperty("SimCore", Reflection.BindingFlags.IgnoreCase Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic)
+                Dim SimCoreProperty As Reflection.PropertyInfo = CurDevType.GetProperty("SimCore", Reflection.BindingFlags.IgnoreCase Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic)
 
-                If pi IsNot Nothing Then
-                    pi.SetValue(Me, SimCore, Nothing)
+                If SimCoreProperty IsNot Nothing Then
+                    SimCoreProperty.SetValue(Me, SimCore, Nothing)
                 End If
 
                 CurDevType = CurDevType.BaseType

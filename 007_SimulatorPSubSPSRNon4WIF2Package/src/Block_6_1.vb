@@ -25,17 +25,17 @@ Public Class Block_6_1
       ' DXXin_Con_Observe_Ability_To_Move bind to Block_6_1 by it, so renaming it breaks those
       ' links.
       SimCore = New Block_6_1_F_SCI_P_Report_In_SubS_P_SR_Non_4W_IF_2("SubS_P_SR_Non_4W_IF_2.Block_6_1", Me)
-      Dim t As System.Type = Me.GetType
-      Dim bt As System.Type = t.BaseType
-      Do While bt IsNot Nothing
+      Dim ThisType As System.Type = Me.GetType
+      Dim CurrentType As System.Type = ThisType.BaseType
+      Do While CurrentType IsNot Nothing
         ' Gives the same core to every base-class property called SimCore, matched
         ' case-insensitively, public or not, so base code and this class share one core.
-        Dim p = bt.GetProperty("SimCore", Reflection.BindingFlags.IgnoreCase _
+        Dim SimCoreProperty = CurrentType.GetProperty("SimCore", Reflection.BindingFlags.IgnoreCase _
                                   Or Reflection.BindingFlags.NonPublic _
                                   Or Reflection.BindingFlags.Public _
                                   Or Reflection.BindingFlags.Instance)
-        If p IsNot Nothing Then p.SetValue(Me, SimCore)
-        bt = bt.BaseType
+        If SimCoreProperty IsNot Nothing Then SimCoreProperty.SetValue(Me, SimCore)
+        CurrentType = CurrentType.BaseType
       Loop
       d11in_Observed_Ability_To_Move = SimCore.GetInPorts("d11in_Observed_Ability_To_Move")
       d13in_Observed_Movement_Failed = SimCore.GetInPorts("d13in_Observed_Movement_Failed")

@@ -92,15 +92,15 @@ Public Class Block_8
     ' The core is built only once. Later calls return it with its ports already resolved.
     If SimCore Is Nothing Then
       SimCore = New Block_8_F_SCI_P_Recieve_In_SubS_P_SR_Non_4W_IF_2("SubS_P_SR_Non_4W_IF_2.Block_8", Me)
-      Dim t As System.Type = Me.GetType
-      Dim bt As System.Type = t.BaseType
-      Do While bt IsNot Nothing
-        Dim p = bt.GetProperty("SimCore", Reflection.BindingFlags.IgnoreCase _
+      Dim ThisType As System.Type = Me.GetType
+      Dim CurrentType As System.Type = ThisType.BaseType
+      Do While CurrentType IsNot Nothing
+        Dim SimCoreProperty = CurrentType.GetProperty("SimCore", Reflection.BindingFlags.IgnoreCase _
                                   Or Reflection.BindingFlags.NonPublic _
                                   Or Reflection.BindingFlags.Public _
                                   Or Reflection.BindingFlags.Instance)
-        If p IsNot Nothing Then p.SetValue(Me, SimCore)
-        bt = bt.BaseType
+        If SimCoreProperty IsNot Nothing Then SimCoreProperty.SetValue(Me, SimCore)
+        CurrentType = CurrentType.BaseType
       Loop
       ' These names must match the names given to the ports in the core constructor, or the
       ' lookups do not find them.

@@ -95,17 +95,17 @@ Public Class Block_Timer
       ' Block_Timer's own lookups use the name format "SubS_P_SR_Non_4W_IF_2.<block>"; this name
       ' must keep that format for other cores to find it.
       SimCore = New Block_Timer_F_Observe_Movement_Failed_In_SubS_P_SR_Non_4W_IF_2("SubS_P_SR_Non_4W_IF_2.Block_Timer", Me)
-      Dim t As System.Type = Me.GetType
-      Dim bt As System.Type = t.BaseType
+      Dim ThisType As System.Type = Me.GetType
+      Dim CurrentType As System.Type = ThisType.BaseType
       ' The loop walks the whole base chain, not just the direct base, so a SimCore property
       ' declared at any level receives this core.
-      Do While bt IsNot Nothing
-        Dim p = bt.GetProperty("SimCore", Reflection.BindingFlags.IgnoreCase _
+      Do While CurrentType IsNot Nothing
+        Dim SimCoreProperty = CurrentType.GetProperty("SimCore", Reflection.BindingFlags.IgnoreCase _
                                   Or Reflection.BindingFlags.NonPublic _
                                   Or Reflection.BindingFlags.Public _
                                   Or Reflection.BindingFlags.Instance)
-        If p IsNot Nothing Then p.SetValue(Me, SimCore)
-        bt = bt.BaseType
+        If SimCoreProperty IsNot Nothing Then SimCoreProperty.SetValue(Me, SimCore)
+        CurrentType = CurrentType.BaseType
       Loop
       ' These names must match the names given in the core constructor above, including the
       ' capital D in D20in.

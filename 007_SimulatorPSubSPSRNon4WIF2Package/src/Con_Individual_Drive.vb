@@ -64,17 +64,17 @@ Public Class Con_Individual_Drive
       ' Only the name given here identifies this control to the rest of the simulation; cores
       ' looking it up must use this exact string.
       SimCore = New Con_Individual_Drive_BoolSlider_In_SubS_P_SR_Non_4W_IF_2("SubS_P_SR_Non_4W_IF_2.Con_Individual_Drive", Me)
-      Dim t As System.Type = Me.GetType
-      Dim bt As System.Type = t.BaseType
-      Do While bt IsNot Nothing
-        Dim p = bt.GetProperty("SimCore", Reflection.BindingFlags.IgnoreCase _
+      Dim ThisType As System.Type = Me.GetType
+      Dim CurrentType As System.Type = ThisType.BaseType
+      Do While CurrentType IsNot Nothing
+        Dim SimCoreProperty = CurrentType.GetProperty("SimCore", Reflection.BindingFlags.IgnoreCase _
                                   Or Reflection.BindingFlags.NonPublic _
                                   Or Reflection.BindingFlags.Public _
                                   Or Reflection.BindingFlags.Instance)
         ' This sets SimCore on any base type that declares it, so base-class code sees this same
         ' core.
-        If p IsNot Nothing Then p.SetValue(Me, SimCore)
-        bt = bt.BaseType
+        If SimCoreProperty IsNot Nothing Then SimCoreProperty.SetValue(Me, SimCore)
+        CurrentType = CurrentType.BaseType
       Loop
       outp = SimCore.GetOutPorts("outp")
     End If

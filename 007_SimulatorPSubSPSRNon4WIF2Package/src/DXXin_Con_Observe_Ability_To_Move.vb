@@ -15,19 +15,19 @@ Public Class DXXin_Con_Observe_Ability_To_Move
             ' Other cores find this one by this name.
             SimCore = New DXXin_Con_Observe_Ability_To_Move_BoolSlider_In_SubS_P_SR_Non_4W_IF_2("SubS_P_SR_Non_4W_IF_2.DXXin_Con_Observe_Ability_To_Move", Me)
             ' it is NECESSARY to establish SimCore backreference in sim core hierarchy to this control in all classes from actual to base BoolSlider
-            Dim ADevice As Type
-            Dim ip As Reflection.PropertyInfo
-            ADevice = Me.GetType
-            Dim DType As Type
-            DType = ADevice.BaseType
+            Dim ThisType As Type
+            Dim SimCoreProperty As Reflection.PropertyInfo
+            ThisType = Me.GetType
+            Dim CurrentType As Type
+            CurrentType = ThisType.BaseType
             ' Same base-type walk as in F_EST_Gen, so the BoolSlider Handles methods receive the
             ' core too.
-            Do Until DType Is Nothing
-                ip = DType.GetProperty("SimCore", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.IgnoreCase)
-                If ip IsNot Nothing Then
-                    ip.SetValue(Me, SimCore, Nothing)
+            Do Until CurrentType Is Nothing
+                SimCoreProperty = CurrentType.GetProperty("SimCore", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.IgnoreCase)
+                If SimCoreProperty IsNot Nothing Then
+                    SimCoreProperty.SetValue(Me, SimCore, Nothing)
                 End If
-                DType = DType.BaseType
+                CurrentType = CurrentType.BaseType
             Loop
 
             ' This must match the output port name the core creates.

@@ -29,25 +29,25 @@ Partial Public Class Block_2_2_PM_1n_Crucial
             ' this call.
             SimCore = New _
         Block_2_2_PM_1n_Crucial_F_Control_Non4W_PM_In_SubS_P_SR_Non_4W_IF_2("SubS_P_SR_Non_4W_IF_2.Block_2_2_PM_1n_Crucial", Me)
-            Dim t As Type = Me.GetType()
+            Dim ThisType As Type = Me.GetType()
 
-            Dim [ctype] = t.BaseType
+            Dim CurrentType = ThisType.BaseType
 
             ' Walks every base type up to Object so that base-class code sees the same core as
             ' this class. The search ignores case and includes non-public instance properties, so
             ' any property spelled "simcore" in any case is overwritten.
-            While [ctype] IsNot Nothing
-                Dim pi = [ctype].GetProperty("SimCore",
+            While CurrentType IsNot Nothing
+                Dim SimCoreProperty = CurrentType.GetProperty("SimCore",
                     System.Reflection.BindingFlags.IgnoreCase Or
                     System.Reflection.BindingFlags.NonPublic Or
                                   System.Reflection.BindingFlags.Public Or
                                   System.Reflection.BindingFlags.Instance)
                 ' A base type without such a property is skipped, so the loop ends quietly when no
                 ' base class declares one.
-                If pi IsNot Nothing Then
-                    pi.SetValue(Me, SimCore, Nothing)
+                If SimCoreProperty IsNot Nothing Then
+                    SimCoreProperty.SetValue(Me, SimCore, Nothing)
                 End If
-                [ctype] = [ctype].BaseType
+                CurrentType = CurrentType.BaseType
             End While
 
             ' Each lookup key must match exactly the port name given when the core was built. The
@@ -323,22 +323,22 @@ Partial Public Class Block_2_3_PM_2_Non_Crucial
             ' this class.
             SimCore = New _
         Block_2_3_PM_2_Non_Crucial_F_Control_Non4W_PM_In_SubS_P_SR_Non_4W_IF_2("SubS_P_SR_Non_4W_IF_2.Block_2_3_PM_2_Non_Crucial", Me)
-            Dim t As Type = Me.GetType()
+            Dim ThisType As Type = Me.GetType()
 
-            Dim [ctype] = t.BaseType
+            Dim CurrentType = ThisType.BaseType
 
             ' Shares the one core with every base type that has a property named SimCore in any
             ' case, public or not.
-            While [ctype] IsNot Nothing
-                Dim pi = [ctype].GetProperty("SimCore",
+            While CurrentType IsNot Nothing
+                Dim SimCoreProperty = CurrentType.GetProperty("SimCore",
                     System.Reflection.BindingFlags.IgnoreCase Or
                     System.Reflection.BindingFlags.NonPublic Or
                                   System.Reflection.BindingFlags.Public Or
                                   System.Reflection.BindingFlags.Instance)
-                If pi IsNot Nothing Then
-                    pi.SetValue(Me, SimCore, Nothing)
+                If SimCoreProperty IsNot Nothing Then
+                    SimCoreProperty.SetValue(Me, SimCore, Nothing)
                 End If
-                [ctype] = [ctype].BaseType
+                CurrentType = CurrentType.BaseType
             End While
 
             ' These names must match the names used in this core's constructor exactly.

@@ -26,20 +26,20 @@ Public Class F_EST_Gen
             ' Bind elsewhere finds this core by this exact name.
             SimCore = New F_EST_Gen_F_EST_EfeS_In_SubS_P_SR_Non_4W_IF_2("SubS_P_SR_Non_4W_IF_2.F_EST_Gen", Me)
             ' it is NECESSARY to establish SimCore backreference in sim core hierarchy to this control in all classes from actual to base F_EST_EfeS
-            Dim ADevice As Type
-            Dim ip As Reflection.PropertyInfo
-            ADevice = Me.GetType
-            Dim DType As Type
-            DType = ADevice.BaseType
+            Dim ThisType As Type
+            Dim SimCoreProperty As Reflection.PropertyInfo
+            ThisType = Me.GetType
+            Dim CurrentType As Type
+            CurrentType = ThisType.BaseType
             ' VB exposes a WithEvents field as a property. Setting it in each base type also
             ' attaches that type's Handles methods. The walk starts at BaseType because this
             ' class's own field is already set.
-            Do Until DType Is Nothing
-                ip = DType.GetProperty("SimCore", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.IgnoreCase)
-                If ip IsNot Nothing Then
-                    ip.SetValue(Me, SimCore, Nothing)
+            Do Until CurrentType Is Nothing
+                SimCoreProperty = CurrentType.GetProperty("SimCore", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.IgnoreCase)
+                If SimCoreProperty IsNot Nothing Then
+                    SimCoreProperty.SetValue(Me, SimCore, Nothing)
                 End If
-                DType = DType.BaseType
+                CurrentType = CurrentType.BaseType
             Loop
 
             ' These names must match the ones passed to the port constructors in the core.

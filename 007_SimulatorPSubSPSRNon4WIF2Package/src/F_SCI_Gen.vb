@@ -36,15 +36,15 @@ Public Class F_SCI_Gen
     ' they bind.
     If SimCore Is Nothing Then
         SimCore = New F_SCI_Gen_F_SCI_EfeS_Sec_In_SubS_P_SR_Non_4W_IF_2("SubS_P_SR_Non_4W_IF_2.F_SCI_Gen",Me)
-        Dim T As Type = Me.GetType()
+        Dim CurrentType As Type = Me.GetType()
         ' Walks up the base types and sets any property named SimCore, of any visibility and in
         ' any letter case, so the base classes use this same core.
-        While T.BaseType IsNot Nothing
-            Dim Prop As PropertyInfo = T.BaseType.GetProperty("SimCore", BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.IgnoreCase)
+        While CurrentType.BaseType IsNot Nothing
+            Dim Prop As PropertyInfo = CurrentType.BaseType.GetProperty("SimCore", BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.IgnoreCase)
             If Not (Prop Is Nothing) Then
                 Prop.SetValue(Me, SimCore, Nothing)
             End If
-            T = T.BaseType
+            CurrentType = CurrentType.BaseType
         End While
         'Bind Port References 
         D3in_Con_PDI_Version = Me.SimCore.GetInPorts("D3in_Con_PDI_Version")

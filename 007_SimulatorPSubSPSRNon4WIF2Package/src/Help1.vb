@@ -29,10 +29,10 @@ Public Class Help1
             ' Sets each ancestor property named SimCore, in any letter case, so base-class
             ' code uses this same core.
             Do Until CurDevType Is Nothing
-                Dim pi As Reflection.PropertyInfo = CurDevType.GetProperty("SimCore", Reflection.BindingFlags.IgnoreCase Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic)
+                Dim SimCoreProperty As Reflection.PropertyInfo = CurDevType.GetProperty("SimCore", Reflection.BindingFlags.IgnoreCase Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic)
 
-                If pi IsNot Nothing Then
-                    pi.SetValue(Me, SimCore, Nothing)
+                If SimCoreProperty IsNot Nothing Then
+                    SimCoreProperty.SetValue(Me, SimCore, Nothing)
                 End If
 
                 CurDevType = CurDevType.BaseType

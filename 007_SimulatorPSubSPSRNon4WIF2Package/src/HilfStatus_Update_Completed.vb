@@ -74,10 +74,10 @@ Public Class HilfStatus_Update_Completed
             ' Walks the base types and sets any SimCore property there, so the button base
             ' uses this core.
             Do Until CurDevType Is Nothing
-                Dim pi As Reflection.PropertyInfo = CurDevType.GetProperty("SimCore", Reflection.BindingFlags.IgnoreCase Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic)
+                Dim SimCoreProperty As Reflection.PropertyInfo = CurDevType.GetProperty("SimCore", Reflection.BindingFlags.IgnoreCase Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic)
 
-                If pi IsNot Nothing Then
-                    pi.SetValue(Me, SimCore, Nothing)
+                If SimCoreProperty IsNot Nothing Then
+                    SimCoreProperty.SetValue(Me, SimCore, Nothing)
                 End If
 
                 CurDevType = CurDevType.BaseType

@@ -38,18 +38,18 @@ Partial Public Class In_Bl3_d10_PM1n
             ' stay in step with the names used in the blocks' Bind methods.
             SimCore = New In_Bl3_d10_PM1n_InputComboBox_In_SubS_P_SR_Non_4W_IF_2("SubS_P_SR_Non_4W_IF_2.In_Bl3_d10_PM1n", Me)
 
-            Dim pi As System.Reflection.PropertyInfo
-            Dim obj As Type = Me.GetType
-            Dim bas As Type = obj.BaseType
+            Dim SimCoreProperty As System.Reflection.PropertyInfo
+            Dim ThisType As Type = Me.GetType
+            Dim CurrentType As Type = ThisType.BaseType
 
-            While bas IsNot Nothing
+            While CurrentType IsNot Nothing
                 ' Starting at the base type, every ancestor that declares a property named
                 ' SimCore, in any letter case and at any visibility, is given this same core.
                 ' Base-class code and this class then share one core instead of each holding
                 ' its own.
-                pi = bas.GetProperty("SimCore", System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.IgnoreCase)
-                If pi IsNot Nothing Then pi.SetValue(Me, SimCore, Nothing)
-                bas = bas.BaseType
+                SimCoreProperty = CurrentType.GetProperty("SimCore", System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.IgnoreCase)
+                If SimCoreProperty IsNot Nothing Then SimCoreProperty.SetValue(Me, SimCore, Nothing)
+                CurrentType = CurrentType.BaseType
             End While
 
             ' This caches the port that the core's constructor registered under "outp". The
@@ -136,16 +136,16 @@ Partial Public Class In_Bl3_d10_PM2
         If SimCore Is Nothing Then
             SimCore = New In_Bl3_d10_PM2_InputComboBox_In_SubS_P_SR_Non_4W_IF_2("SubS_P_SR_Non_4W_IF_2.In_Bl3_d10_PM2", Me)
 
-            Dim pi As System.Reflection.PropertyInfo
-            Dim obj As Type = Me.GetType
-            Dim bas As Type = obj.BaseType
+            Dim SimCoreProperty As System.Reflection.PropertyInfo
+            Dim ThisType As Type = Me.GetType
+            Dim CurrentType As Type = ThisType.BaseType
 
             ' This uses the same base-type walk as the other controls, so every ancestor with
             ' a SimCore property gets this core.
-            While bas IsNot Nothing
-                pi = bas.GetProperty("SimCore", System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.IgnoreCase)
-                If pi IsNot Nothing Then pi.SetValue(Me, SimCore, Nothing)
-                bas = bas.BaseType
+            While CurrentType IsNot Nothing
+                SimCoreProperty = CurrentType.GetProperty("SimCore", System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.IgnoreCase)
+                If SimCoreProperty IsNot Nothing Then SimCoreProperty.SetValue(Me, SimCore, Nothing)
+                CurrentType = CurrentType.BaseType
             End While
 
             ' The port name must match the one used in the core's constructor.
@@ -220,14 +220,14 @@ Partial Public Class In_Bl3_d10_PM2n
         If SimCore Is Nothing Then
             SimCore = New In_Bl3_d10_PM2n_InputComboBox_In_SubS_P_SR_Non_4W_IF_2("SubS_P_SR_Non_4W_IF_2.In_Bl3_d10_PM2n", Me)
 
-            Dim pi As System.Reflection.PropertyInfo
-            Dim obj As Type = Me.GetType
-            Dim bas As Type = obj.BaseType
+            Dim SimCoreProperty As System.Reflection.PropertyInfo
+            Dim ThisType As Type = Me.GetType
+            Dim CurrentType As Type = ThisType.BaseType
 
-            While bas IsNot Nothing
-                pi = bas.GetProperty("SimCore", System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.IgnoreCase)
-                If pi IsNot Nothing Then pi.SetValue(Me, SimCore, Nothing)
-                bas = bas.BaseType
+            While CurrentType IsNot Nothing
+                SimCoreProperty = CurrentType.GetProperty("SimCore", System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.IgnoreCase)
+                If SimCoreProperty IsNot Nothing Then SimCoreProperty.SetValue(Me, SimCore, Nothing)
+                CurrentType = CurrentType.BaseType
             End While
 
             outp = SimCore.GetOutPorts("outp")
@@ -299,14 +299,14 @@ Partial Public Class In_Bl3_d14
             ' when binding.
             SimCore = New In_Bl3_d14_BoolSlider_In_SubS_P_SR_Non_4W_IF_2("SubS_P_SR_Non_4W_IF_2.In_Bl3_d14", Me)
 
-            Dim pi As System.Reflection.PropertyInfo
-            Dim obj As Type = Me.GetType
-            Dim bas As Type = obj.BaseType
+            Dim SimCoreProperty As System.Reflection.PropertyInfo
+            Dim ThisType As Type = Me.GetType
+            Dim CurrentType As Type = ThisType.BaseType
 
-            While bas IsNot Nothing
-                pi = bas.GetProperty("SimCore", System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.IgnoreCase)
-                If pi IsNot Nothing Then pi.SetValue(Me, SimCore, Nothing)
-                bas = bas.BaseType
+            While CurrentType IsNot Nothing
+                SimCoreProperty = CurrentType.GetProperty("SimCore", System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.IgnoreCase)
+                If SimCoreProperty IsNot Nothing Then SimCoreProperty.SetValue(Me, SimCore, Nothing)
+                CurrentType = CurrentType.BaseType
             End While
 
             outp = SimCore.GetOutPorts("outp")
@@ -375,14 +375,14 @@ Partial Public Class In_BL5_d18
         If SimCore Is Nothing Then
             SimCore = New In_BL5_d18_BoolSlider_In_SubS_P_SR_Non_4W_IF_2("SubS_P_SR_Non_4W_IF_2.In_BL5_d18", Me)
 
-            Dim pi As System.Reflection.PropertyInfo
-            Dim obj As Type = Me.GetType
-            Dim bas As Type = obj.BaseType
+            Dim SimCoreProperty As System.Reflection.PropertyInfo
+            Dim ThisType As Type = Me.GetType
+            Dim CurrentType As Type = ThisType.BaseType
 
-            While bas IsNot Nothing
-                pi = bas.GetProperty("SimCore", System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.IgnoreCase)
-                If pi IsNot Nothing Then pi.SetValue(Me, SimCore, Nothing)
-                bas = bas.BaseType
+            While CurrentType IsNot Nothing
+                SimCoreProperty = CurrentType.GetProperty("SimCore", System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.IgnoreCase)
+                If SimCoreProperty IsNot Nothing Then SimCoreProperty.SetValue(Me, SimCore, Nothing)
+                CurrentType = CurrentType.BaseType
             End While
 
             outp = SimCore.GetOutPorts("outp")
@@ -450,14 +450,14 @@ Partial Public Class In_Bl5_d19_PM1
         If SimCore Is Nothing Then
             SimCore = New In_Bl5_d19_PM1_InputComboBox_In_SubS_P_SR_Non_4W_IF_2("SubS_P_SR_Non_4W_IF_2.In_Bl5_d19_PM1", Me)
 
-            Dim pi As System.Reflection.PropertyInfo
-            Dim obj As Type = Me.GetType
-            Dim bas As Type = obj.BaseType
+            Dim SimCoreProperty As System.Reflection.PropertyInfo
+            Dim ThisType As Type = Me.GetType
+            Dim CurrentType As Type = ThisType.BaseType
 
-            While bas IsNot Nothing
-                pi = bas.GetProperty("SimCore", System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.IgnoreCase)
-                If pi IsNot Nothing Then pi.SetValue(Me, SimCore, Nothing)
-                bas = bas.BaseType
+            While CurrentType IsNot Nothing
+                SimCoreProperty = CurrentType.GetProperty("SimCore", System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.IgnoreCase)
+                If SimCoreProperty IsNot Nothing Then SimCoreProperty.SetValue(Me, SimCore, Nothing)
+                CurrentType = CurrentType.BaseType
             End While
 
             outp = SimCore.GetOutPorts("outp")
@@ -523,14 +523,14 @@ Partial Public Class In_Bl5_d19_PM1n
         If SimCore Is Nothing Then
             SimCore = New In_Bl5_d19_PM1n_InputComboBox_In_SubS_P_SR_Non_4W_IF_2("SubS_P_SR_Non_4W_IF_2.In_Bl5_d19_PM1n", Me)
 
-            Dim pi As System.Reflection.PropertyInfo
-            Dim obj As Type = Me.GetType
-            Dim bas As Type = obj.BaseType
+            Dim SimCoreProperty As System.Reflection.PropertyInfo
+            Dim ThisType As Type = Me.GetType
+            Dim CurrentType As Type = ThisType.BaseType
 
-            While bas IsNot Nothing
-                pi = bas.GetProperty("SimCore", System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.IgnoreCase)
-                If pi IsNot Nothing Then pi.SetValue(Me, SimCore, Nothing)
-                bas = bas.BaseType
+            While CurrentType IsNot Nothing
+                SimCoreProperty = CurrentType.GetProperty("SimCore", System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.IgnoreCase)
+                If SimCoreProperty IsNot Nothing Then SimCoreProperty.SetValue(Me, SimCore, Nothing)
+                CurrentType = CurrentType.BaseType
             End While
 
             outp = SimCore.GetOutPorts("outp")

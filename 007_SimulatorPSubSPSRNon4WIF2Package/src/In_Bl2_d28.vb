@@ -73,10 +73,10 @@ Public Class In_Bl2_d28
             ' Shares the core with each ancestor property named SimCore, matched in any letter
             ' case.
             Do Until CurDevType Is Nothing
-                Dim pi As Reflection.PropertyInfo = CurDevType.GetProperty("SimCore", Reflection.BindingFlags.IgnoreCase Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic)
+                Dim SimCoreProperty As Reflection.PropertyInfo = CurDevType.GetProperty("SimCore", Reflection.BindingFlags.IgnoreCase Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic)
 
-                If pi IsNot Nothing Then
-                    pi.SetValue(Me, SimCore, Nothing)
+                If SimCoreProperty IsNot Nothing Then
+                    SimCoreProperty.SetValue(Me, SimCore, Nothing)
                 End If
 
                 CurDevType = CurDevType.BaseType

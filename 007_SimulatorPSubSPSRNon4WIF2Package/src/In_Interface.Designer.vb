@@ -48,15 +48,15 @@ Public Class In_S_SCI_T45
     Public Overridable Function GetSimCore() As SySimFWK.OSimDeviceCore Implements SySimFWK.OISimDevice.GetSimCore
         If SimCore Is Nothing Then
             SimCore = New In_S_SCI_T45_PulseButton_In_SubS_P_SR_Non_4W_IF_2("SubS_P_SR_Non_4W_IF_2.In_S_SCI_T45", Me)
-            Dim Tp As Type
-            Tp = Me.GetType()
-            Dim TpBase As Type = Tp.BaseType
-            Do While TpBase IsNot Nothing
-                Dim Pi2 As System.Reflection.PropertyInfo = TpBase.GetProperty("SimCore", System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.Instance)
-                If Not Pi2 Is Nothing Then
-                    Pi2.SetValue(Me, SimCore, Nothing)
+            Dim ThisType As Type
+            ThisType = Me.GetType()
+            Dim CurrentType As Type = ThisType.BaseType
+            Do While CurrentType IsNot Nothing
+                Dim SimCoreProperty As System.Reflection.PropertyInfo = CurrentType.GetProperty("SimCore", System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.Instance)
+                If Not SimCoreProperty Is Nothing Then
+                    SimCoreProperty.SetValue(Me, SimCore, Nothing)
                 End If
-                TpBase = TpBase.BaseType
+                CurrentType = CurrentType.BaseType
             Loop
             'Setup Read In Port
             Me.outp = SimCore.GetOutPorts("outp")
@@ -116,15 +116,15 @@ Public Class In_S_SCI_T47
     Public Overridable Function GetSimCore() As SySimFWK.OSimDeviceCore Implements SySimFWK.OISimDevice.GetSimCore
         If SimCore Is Nothing Then
             SimCore = New In_S_SCI_T47_PulseButton_In_SubS_P_SR_Non_4W_IF_2("SubS_P_SR_Non_4W_IF_2.In_S_SCI_T47", Me)
-            Dim Tp As Type
-            Tp = Me.GetType()
-            Dim TpBase As Type = Tp.BaseType
-            Do While TpBase IsNot Nothing
-                Dim Pi2 As System.Reflection.PropertyInfo = TpBase.GetProperty("SimCore", System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.Instance)
-                If Not Pi2 Is Nothing Then
-                    Pi2.SetValue(Me, SimCore, Nothing)
+            Dim ThisType As Type
+            ThisType = Me.GetType()
+            Dim CurrentType As Type = ThisType.BaseType
+            Do While CurrentType IsNot Nothing
+                Dim SimCoreProperty As System.Reflection.PropertyInfo = CurrentType.GetProperty("SimCore", System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.Instance)
+                If Not SimCoreProperty Is Nothing Then
+                    SimCoreProperty.SetValue(Me, SimCore, Nothing)
                 End If
-                TpBase = TpBase.BaseType
+                CurrentType = CurrentType.BaseType
             Loop
             'Setup Read In Port
             Me.outp = SimCore.GetOutPorts("outp")
@@ -184,15 +184,15 @@ Public Class In_S_SCI_T48
     Public Overridable Function GetSimCore() As SySimFWK.OSimDeviceCore Implements SySimFWK.OISimDevice.GetSimCore
         If SimCore Is Nothing Then
             SimCore = New In_S_SCI_T48_PulseButton_In_SubS_P_SR_Non_4W_IF_2("SubS_P_SR_Non_4W_IF_2.In_S_SCI_T48", Me)
-            Dim Tp As Type
-            Tp = Me.GetType()
-            Dim TpBase As Type = Tp.BaseType
-            Do While TpBase IsNot Nothing
-                Dim Pi2 As System.Reflection.PropertyInfo = TpBase.GetProperty("SimCore", System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.Instance)
-                If Not Pi2 Is Nothing Then
-                    Pi2.SetValue(Me, SimCore, Nothing)
+            Dim ThisType As Type
+            ThisType = Me.GetType()
+            Dim CurrentType As Type = ThisType.BaseType
+            Do While CurrentType IsNot Nothing
+                Dim SimCoreProperty As System.Reflection.PropertyInfo = CurrentType.GetProperty("SimCore", System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.Instance)
+                If Not SimCoreProperty Is Nothing Then
+                    SimCoreProperty.SetValue(Me, SimCore, Nothing)
                 End If
-                TpBase = TpBase.BaseType
+                CurrentType = CurrentType.BaseType
             Loop
             'Setup Read In Port
             Me.outp = SimCore.GetOutPorts("outp")
@@ -252,15 +252,15 @@ Public Class In_S_SCI_T49
     Public Overridable Function GetSimCore() As SySimFWK.OSimDeviceCore Implements SySimFWK.OISimDevice.GetSimCore
         If SimCore Is Nothing Then
             SimCore = New In_S_SCI_T49_PulseButton_In_SubS_P_SR_Non_4W_IF_2("SubS_P_SR_Non_4W_IF_2.In_S_SCI_T49", Me)
-            Dim Tp As Type
-            Tp = Me.GetType()
-            Dim TpBase As Type = Tp.BaseType
-            Do While TpBase IsNot Nothing
-                Dim Pi2 As System.Reflection.PropertyInfo = TpBase.GetProperty("SimCore", System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.Instance)
-                If Not Pi2 Is Nothing Then
-                    Pi2.SetValue(Me, SimCore, Nothing)
+            Dim ThisType As Type
+            ThisType = Me.GetType()
+            Dim CurrentType As Type = ThisType.BaseType
+            Do While CurrentType IsNot Nothing
+                Dim SimCoreProperty As System.Reflection.PropertyInfo = CurrentType.GetProperty("SimCore", System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.Instance)
+                If Not SimCoreProperty Is Nothing Then
+                    SimCoreProperty.SetValue(Me, SimCore, Nothing)
                 End If
-                TpBase = TpBase.BaseType
+                CurrentType = CurrentType.BaseType
             Loop
             'Setup Read In Port
             Me.outp = SimCore.GetOutPorts("outp")
@@ -320,15 +320,15 @@ Public Class In_SCI_D3
     Public Overridable Function GetSimCore() As SySimFWK.OSimDeviceCore Implements SySimFWK.OISimDevice.GetSimCore
         If SimCore Is Nothing Then
             SimCore = New In_SCI_D3_InputIntegerBox_In_SubS_P_SR_Non_4W_IF_2("SubS_P_SR_Non_4W_IF_2.In_SCI_D3", Me)
-            Dim Tp As Type
-            Tp = Me.GetType()
-            Dim TpBase As Type = Tp.BaseType
-            Do While TpBase IsNot Nothing
-                Dim Pi2 As System.Reflection.PropertyInfo = TpBase.GetProperty("SimCore", System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.Instance)
-                If Not Pi2 Is Nothing Then
-                    Pi2.SetValue(Me, SimCore, Nothing)
+            Dim ThisType As Type
+            ThisType = Me.GetType()
+            Dim CurrentType As Type = ThisType.BaseType
+            Do While CurrentType IsNot Nothing
+                Dim SimCoreProperty As System.Reflection.PropertyInfo = CurrentType.GetProperty("SimCore", System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.Instance)
+                If Not SimCoreProperty Is Nothing Then
+                    SimCoreProperty.SetValue(Me, SimCore, Nothing)
                 End If
-                TpBase = TpBase.BaseType
+                CurrentType = CurrentType.BaseType
             Loop
             'Setup Read In Port
             Me.outp = SimCore.GetOutPorts("outp")
@@ -388,15 +388,15 @@ Public Class In_SCI_D4
     Public Overridable Function GetSimCore() As SySimFWK.OSimDeviceCore Implements SySimFWK.OISimDevice.GetSimCore
         If SimCore Is Nothing Then
             SimCore = New In_SCI_D4_InputIntegerBox_In_SubS_P_SR_Non_4W_IF_2("SubS_P_SR_Non_4W_IF_2.In_SCI_D4", Me)
-            Dim Tp As Type
-            Tp = Me.GetType()
-            Dim TpBase As Type = Tp.BaseType
-            Do While TpBase IsNot Nothing
-                Dim Pi2 As System.Reflection.PropertyInfo = TpBase.GetProperty("SimCore", System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.Instance)
-                If Not Pi2 Is Nothing Then
-                    Pi2.SetValue(Me, SimCore, Nothing)
+            Dim ThisType As Type
+            ThisType = Me.GetType()
+            Dim CurrentType As Type = ThisType.BaseType
+            Do While CurrentType IsNot Nothing
+                Dim SimCoreProperty As System.Reflection.PropertyInfo = CurrentType.GetProperty("SimCore", System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.Instance)
+                If Not SimCoreProperty Is Nothing Then
+                    SimCoreProperty.SetValue(Me, SimCore, Nothing)
                 End If
-                TpBase = TpBase.BaseType
+                CurrentType = CurrentType.BaseType
             Loop
             'Setup Read In Port
             Me.outp = SimCore.GetOutPorts("outp")
@@ -460,15 +460,15 @@ Public Class In_SCI_T10
     Public Overridable Function GetSimCore() As SySimFWK.OSimDeviceCore Implements SySimFWK.OISimDevice.GetSimCore
         If SimCore Is Nothing Then
             SimCore = New In_SCI_T10_PulseButton_In_SubS_P_SR_Non_4W_IF_2("SubS_P_SR_Non_4W_IF_2.In_SCI_T10", Me)
-            Dim Tp As Type
-            Tp = Me.GetType()
-            Dim TpBase As Type = Tp.BaseType
-            Do While TpBase IsNot Nothing
-                Dim Pi2 As System.Reflection.PropertyInfo = TpBase.GetProperty("SimCore", System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.Instance)
-                If Not Pi2 Is Nothing Then
-                    Pi2.SetValue(Me, SimCore, Nothing)
+            Dim ThisType As Type
+            ThisType = Me.GetType()
+            Dim CurrentType As Type = ThisType.BaseType
+            Do While CurrentType IsNot Nothing
+                Dim SimCoreProperty As System.Reflection.PropertyInfo = CurrentType.GetProperty("SimCore", System.Reflection.BindingFlags.IgnoreCase Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.Instance)
+                If Not SimCoreProperty Is Nothing Then
+                    SimCoreProperty.SetValue(Me, SimCore, Nothing)
                 End If
-                TpBase = TpBase.BaseType
+                CurrentType = CurrentType.BaseType
             Loop
             'Setup Read In Port
             Me.outp = SimCore.GetOutPorts("outp")

@@ -19,15 +19,15 @@ Implements OISimDevice
         If SimCore Is Nothing Then
             SimCore = New In_SCI_T21_PulseButton_In_SubS_P_SR_Non_4W_IF_2("SubS_P_SR_Non_4W_IF_2.In_SCI_T21", Me)
 
-            Dim T = Me.GetType : Dim Tb = T.BaseType
-            Do Until Tb Is Nothing
+            Dim ThisType = Me.GetType : Dim CurrentType = ThisType.BaseType
+            Do Until CurrentType Is Nothing
                 ' Any SimCore property on a base type, found ignoring case and visibility, gets
                 ' this same core.
-                Dim P = Tb.GetProperty("SimCore", Reflection.BindingFlags.IgnoreCase Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-                If Not P Is Nothing Then
-                    P.SetValue(Me, SimCore)
+                Dim SimCoreProperty = CurrentType.GetProperty("SimCore", Reflection.BindingFlags.IgnoreCase Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                If Not SimCoreProperty Is Nothing Then
+                    SimCoreProperty.SetValue(Me, SimCore)
                 End If
-                Tb = Tb.BaseType
+                CurrentType = CurrentType.BaseType
             Loop
 
             ' "outp" must match the port name the core constructor registers.

@@ -23,15 +23,15 @@ Public Class In_S_SCI_D2
         If SimCore Is Nothing Then
             SimCore = New In_S_SCI_D2_InputIntegerBox_In_SubS_P_SR_Non_4W_IF_2("SubS_P_SR_Non_4W_IF_2.In_S_SCI_D2", Me)
             'WGBIFC
-            Dim mT As Type = Me.GetType()
-            Dim mB As Type = mT.BaseType
-            While mB IsNot Nothing
-                Dim pi As System.Reflection.PropertyInfo = mB.GetProperty("SimCore", Reflection.BindingFlags.IgnoreCase Or
+            Dim ThisType As Type = Me.GetType()
+            Dim CurrentType As Type = ThisType.BaseType
+            While CurrentType IsNot Nothing
+                Dim SimCoreProperty As System.Reflection.PropertyInfo = CurrentType.GetProperty("SimCore", Reflection.BindingFlags.IgnoreCase Or
                                                                                      Reflection.BindingFlags.Instance Or
                                                                                      Reflection.BindingFlags.Public Or
                                                                                      Reflection.BindingFlags.NonPublic)
-                If pi IsNot Nothing Then pi.SetValue(Me, SimCore, Nothing)
-                mB = mB.BaseType
+                If SimCoreProperty IsNot Nothing Then SimCoreProperty.SetValue(Me, SimCore, Nothing)
+                CurrentType = CurrentType.BaseType
             End While
             'WGBIFCE
             outp = SimCore.GetOutPorts("outp")
@@ -97,15 +97,15 @@ Public Class In_S_SCI_D3
         If SimCore Is Nothing Then
             SimCore = New In_S_SCI_D3_InputIntegerBox_In_SubS_P_SR_Non_4W_IF_2("SubS_P_SR_Non_4W_IF_2.In_S_SCI_D3", Me)
             'WGBIFC
-            Dim mT As Type = Me.GetType()
-            Dim mB As Type = mT.BaseType
-            While mB IsNot Nothing
-                Dim pi As System.Reflection.PropertyInfo = mB.GetProperty("SimCore", Reflection.BindingFlags.IgnoreCase Or
+            Dim ThisType As Type = Me.GetType()
+            Dim CurrentType As Type = ThisType.BaseType
+            While CurrentType IsNot Nothing
+                Dim SimCoreProperty As System.Reflection.PropertyInfo = CurrentType.GetProperty("SimCore", Reflection.BindingFlags.IgnoreCase Or
                                                                                      Reflection.BindingFlags.Instance Or
                                                                                      Reflection.BindingFlags.Public Or
                                                                                      Reflection.BindingFlags.NonPublic)
-                If pi IsNot Nothing Then pi.SetValue(Me, SimCore, Nothing)
-                mB = mB.BaseType
+                If SimCoreProperty IsNot Nothing Then SimCoreProperty.SetValue(Me, SimCore, Nothing)
+                CurrentType = CurrentType.BaseType
             End While
             'WGBIFCE
             outp = SimCore.GetOutPorts("outp")
@@ -171,15 +171,15 @@ Public Class In_S_SCI_D39
         If SimCore Is Nothing Then
             SimCore = New In_S_SCI_D39_BoolSlider_In_SubS_P_SR_Non_4W_IF_2("SubS_P_SR_Non_4W_IF_2.In_S_SCI_D39", Me)
             'WGBIFC
-            Dim mT As Type = Me.GetType()
-            Dim mB As Type = mT.BaseType
-            While mB IsNot Nothing
-                Dim pi As System.Reflection.PropertyInfo = mB.GetProperty("SimCore", Reflection.BindingFlags.IgnoreCase Or
+            Dim ThisType As Type = Me.GetType()
+            Dim CurrentType As Type = ThisType.BaseType
+            While CurrentType IsNot Nothing
+                Dim SimCoreProperty As System.Reflection.PropertyInfo = CurrentType.GetProperty("SimCore", Reflection.BindingFlags.IgnoreCase Or
                                                                                      Reflection.BindingFlags.Instance Or
                                                                                      Reflection.BindingFlags.Public Or
                                                                                      Reflection.BindingFlags.NonPublic)
-                If pi IsNot Nothing Then pi.SetValue(Me, SimCore, Nothing)
-                mB = mB.BaseType
+                If SimCoreProperty IsNot Nothing Then SimCoreProperty.SetValue(Me, SimCore, Nothing)
+                CurrentType = CurrentType.BaseType
             End While
             'WGBIFCE
             outp = SimCore.GetOutPorts("outp")
@@ -245,15 +245,15 @@ Public Class In_S_SCI_D4
         If SimCore Is Nothing Then
             SimCore = New In_S_SCI_D4_InputIntegerBox_In_SubS_P_SR_Non_4W_IF_2("SubS_P_SR_Non_4W_IF_2.In_S_SCI_D4", Me)
             'WGBIFC
-            Dim mT As Type = Me.GetType()
-            Dim mB As Type = mT.BaseType
-            While mB IsNot Nothing
-                Dim pi As System.Reflection.PropertyInfo = mB.GetProperty("SimCore", Reflection.BindingFlags.IgnoreCase Or
+            Dim ThisType As Type = Me.GetType()
+            Dim CurrentType As Type = ThisType.BaseType
+            While CurrentType IsNot Nothing
+                Dim SimCoreProperty As System.Reflection.PropertyInfo = CurrentType.GetProperty("SimCore", Reflection.BindingFlags.IgnoreCase Or
                                                                                      Reflection.BindingFlags.Instance Or
                                                                                      Reflection.BindingFlags.Public Or
                                                                                      Reflection.BindingFlags.NonPublic)
-                If pi IsNot Nothing Then pi.SetValue(Me, SimCore, Nothing)
-                mB = mB.BaseType
+                If SimCoreProperty IsNot Nothing Then SimCoreProperty.SetValue(Me, SimCore, Nothing)
+                CurrentType = CurrentType.BaseType
             End While
             'WGBIFCE
             outp = SimCore.GetOutPorts("outp")
@@ -319,15 +319,15 @@ Public Class In_S_SCI_T20
         If SimCore Is Nothing Then
             SimCore = New In_S_SCI_T20_PulseButton_In_SubS_P_SR_Non_4W_IF_2("SubS_P_SR_Non_4W_IF_2.In_S_SCI_T20", Me)
             'WGBIFC
-            Dim mT As Type = Me.GetType()
-            Dim mB As Type = mT.BaseType
-            While mB IsNot Nothing
-                Dim pi As System.Reflection.PropertyInfo = mB.GetProperty("SimCore", Reflection.BindingFlags.IgnoreCase Or
+            Dim ThisType As Type = Me.GetType()
+            Dim CurrentType As Type = ThisType.BaseType
+            While CurrentType IsNot Nothing
+                Dim SimCoreProperty As System.Reflection.PropertyInfo = CurrentType.GetProperty("SimCore", Reflection.BindingFlags.IgnoreCase Or
                                                                                      Reflection.BindingFlags.Instance Or
                                                                                      Reflection.BindingFlags.Public Or
                                                                                      Reflection.BindingFlags.NonPublic)
-                If pi IsNot Nothing Then pi.SetValue(Me, SimCore, Nothing)
-                mB = mB.BaseType
+                If SimCoreProperty IsNot Nothing Then SimCoreProperty.SetValue(Me, SimCore, Nothing)
+                CurrentType = CurrentType.BaseType
             End While
             'WGBIFCE
             outp = SimCore.GetOutPorts("outp")
@@ -393,15 +393,15 @@ Public Class In_S_SCI_T21
         If SimCore Is Nothing Then
             SimCore = New In_S_SCI_T21_PulseButton_In_SubS_P_SR_Non_4W_IF_2("SubS_P_SR_Non_4W_IF_2.In_S_SCI_T21", Me)
             'WGBIFC
-            Dim mT As Type = Me.GetType()
-            Dim mB As Type = mT.BaseType
-            While mB IsNot Nothing
-                Dim pi As System.Reflection.PropertyInfo = mB.GetProperty("SimCore", Reflection.BindingFlags.IgnoreCase Or
+            Dim ThisType As Type = Me.GetType()
+            Dim CurrentType As Type = ThisType.BaseType
+            While CurrentType IsNot Nothing
+                Dim SimCoreProperty As System.Reflection.PropertyInfo = CurrentType.GetProperty("SimCore", Reflection.BindingFlags.IgnoreCase Or
                                                                                      Reflection.BindingFlags.Instance Or
                                                                                      Reflection.BindingFlags.Public Or
                                                                                      Reflection.BindingFlags.NonPublic)
-                If pi IsNot Nothing Then pi.SetValue(Me, SimCore, Nothing)
-                mB = mB.BaseType
+                If SimCoreProperty IsNot Nothing Then SimCoreProperty.SetValue(Me, SimCore, Nothing)
+                CurrentType = CurrentType.BaseType
             End While
             'WGBIFCE
             outp = SimCore.GetOutPorts("outp")
@@ -467,15 +467,15 @@ Public Class In_S_SCI_T22
         If SimCore Is Nothing Then
             SimCore = New In_S_SCI_T22_PulseButton_In_SubS_P_SR_Non_4W_IF_2("SubS_P_SR_Non_4W_IF_2.In_S_SCI_T22", Me)
             'WGBIFC
-            Dim mT As Type = Me.GetType()
-            Dim mB As Type = mT.BaseType
-            While mB IsNot Nothing
-                Dim pi As System.Reflection.PropertyInfo = mB.GetProperty("SimCore", Reflection.BindingFlags.IgnoreCase Or
+            Dim ThisType As Type = Me.GetType()
+            Dim CurrentType As Type = ThisType.BaseType
+            While CurrentType IsNot Nothing
+                Dim SimCoreProperty As System.Reflection.PropertyInfo = CurrentType.GetProperty("SimCore", Reflection.BindingFlags.IgnoreCase Or
                                                                                      Reflection.BindingFlags.Instance Or
                                                                                      Reflection.BindingFlags.Public Or
                                                                                      Reflection.BindingFlags.NonPublic)
-                If pi IsNot Nothing Then pi.SetValue(Me, SimCore, Nothing)
-                mB = mB.BaseType
+                If SimCoreProperty IsNot Nothing Then SimCoreProperty.SetValue(Me, SimCore, Nothing)
+                CurrentType = CurrentType.BaseType
             End While
             'WGBIFCE
             outp = SimCore.GetOutPorts("outp")
@@ -541,15 +541,15 @@ Public Class In_S_SCI_T44
         If SimCore Is Nothing Then
             SimCore = New In_S_SCI_T44_PulseButton_In_SubS_P_SR_Non_4W_IF_2("SubS_P_SR_Non_4W_IF_2.In_S_SCI_T44", Me)
             'WGBIFC
-            Dim mT As Type = Me.GetType()
-            Dim mB As Type = mT.BaseType
-            While mB IsNot Nothing
-                Dim pi As System.Reflection.PropertyInfo = mB.GetProperty("SimCore", Reflection.BindingFlags.IgnoreCase Or
+            Dim ThisType As Type = Me.GetType()
+            Dim CurrentType As Type = ThisType.BaseType
+            While CurrentType IsNot Nothing
+                Dim SimCoreProperty As System.Reflection.PropertyInfo = CurrentType.GetProperty("SimCore", Reflection.BindingFlags.IgnoreCase Or
                                                                                      Reflection.BindingFlags.Instance Or
                                                                                      Reflection.BindingFlags.Public Or
                                                                                      Reflection.BindingFlags.NonPublic)
-                If pi IsNot Nothing Then pi.SetValue(Me, SimCore, Nothing)
-                mB = mB.BaseType
+                If SimCoreProperty IsNot Nothing Then SimCoreProperty.SetValue(Me, SimCore, Nothing)
+                CurrentType = CurrentType.BaseType
             End While
             'WGBIFCE
             outp = SimCore.GetOutPorts("outp")

@@ -39,11 +39,11 @@ Partial Public Class Out_Bl2_2_d21
         If SimCore Is Nothing Then
             SimCore = New Out_Bl2_2_d21_BoolIndicator_In_SubS_P_SR_Non_4W_IF_2("SubS_P_SR_Non_4W_IF_2.Out_Bl2_2_d21", Me)
             Dim MyType As Type = Me.GetType()
-            Dim ct As Type = MyType.BaseType
-            While ct IsNot Nothing
-                Dim pce = ct.GetProperty("SimCore", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.IgnoreCase)
-                If pce IsNot Nothing Then pce.SetValue(Me, SimCore, Nothing)
-                ct = ct.BaseType
+            Dim CurrentType As Type = MyType.BaseType
+            While CurrentType IsNot Nothing
+                Dim SimCoreProperty = CurrentType.GetProperty("SimCore", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.IgnoreCase)
+                If SimCoreProperty IsNot Nothing Then SimCoreProperty.SetValue(Me, SimCore, Nothing)
+                CurrentType = CurrentType.BaseType
             End While
             inp = SimCore.GetInPorts("inp")
         End If

@@ -69,10 +69,10 @@ Public Class Out_Bl7_t32
             ' Create the device's core class
             SimCore = New Out_Bl7_t32_PulseIndicator_In_SubS_P_SR_Non_4W_IF_2("SubS_P_SR_Non_4W_IF_2.Out_Bl7_t32", Me)
             'Set the SimCore property on the base classes of this control via reflection.
-            Dim Type = Me.GetType()
+            Dim ThisType = Me.GetType()
             ' Each ancestor type that declares a SimCore property, public or not and in any letter
             ' case, receives this same core.
-            Dim BaseType = Type.BaseType
+            Dim BaseType = ThisType.BaseType
             Do Until BaseType Is Nothing
                 Dim MyPropInfo = BaseType.GetProperty("SimCore", System.Reflection.BindingFlags.IgnoreCase Or
                                                    System.Reflection.BindingFlags.Instance Or

@@ -65,10 +65,10 @@ Public Class Out_EST_d51
             ' Create the device's core class
             SimCore = New Out_EST_d51_OutputTextBox_In_SubS_P_SR_Non_4W_IF_2("SubS_P_SR_Non_4W_IF_2.Out_EST_d51", Me)
             'Set the SimCore property on the base classes of this control via reflection.
-            Dim Type = Me.GetType()
+            Dim ThisType = Me.GetType()
             ' Each ancestor type that declares a SimCore property, public or not and in any letter
             ' case, receives this same core.
-            Dim BaseType = Type.BaseType
+            Dim BaseType = ThisType.BaseType
             Do Until BaseType Is Nothing
                 Dim MyPropInfo = BaseType.GetProperty("SimCore", System.Reflection.BindingFlags.IgnoreCase Or
                                                    System.Reflection.BindingFlags.Instance Or

@@ -33,23 +33,23 @@ Imports System.Reflection
             ' The core name is "package.control". Other cores find a device by this exact
             ' string, as the pulse button's Bind does with Block_Timer.
             SimCore = New Stop_PM1_BoolIndicator_In_SubS_P_SR_Non_4W_IF_2("SubS_P_SR_Non_4W_IF_2.Stop_PM1", Me)
-            Dim t As Type = Me.GetType()
+            Dim ThisType As Type = Me.GetType()
 
             ' The walk starts at the parent type. This class holds SimCore as a field, which
             ' GetProperty never returns, and that field is already set above.
-            Dim tb As Type = t.BaseType
-            While (tb IsNot Nothing)
+            Dim CurrentType As Type = ThisType.BaseType
+            While (CurrentType IsNot Nothing)
                 ' GetProperty also finds inherited members and ignores case, so every ancestor
                 ' level that sees a "SimCore" property receives the same core. Two properties
                 ' whose names match "SimCore" ignoring case would throw
                 ' AmbiguousMatchException.
-                Dim p As PropertyInfo = tb.GetProperty("SimCore", System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.IgnoreCase)
-                If p IsNot Nothing Then
+                Dim SimCoreProperty As PropertyInfo = CurrentType.GetProperty("SimCore", System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.IgnoreCase)
+                If SimCoreProperty IsNot Nothing Then
                     ' SimCore is assigned before this loop because its value is what gets
                     ' pushed into each base-class property.
-                    p.SetValue(Me, SimCore, Nothing)
+                    SimCoreProperty.SetValue(Me, SimCore, Nothing)
                 End If
-                tb = tb.BaseType
+                CurrentType = CurrentType.BaseType
             End While
 
             ' "inp" must equal the port name given in the core's constructor. The port's value
@@ -121,15 +121,15 @@ End Class
             ' The name must stay "SubS_P_SR_Non_4W_IF_2.Stop_PM1n" for lookups by name to
             ' reach this core.
             SimCore = New Stop_PM1n_BoolIndicator_In_SubS_P_SR_Non_4W_IF_2("SubS_P_SR_Non_4W_IF_2.Stop_PM1n", Me)
-            Dim t As Type = Me.GetType()
+            Dim ThisType As Type = Me.GetType()
 
-            Dim tb As Type = t.BaseType
-            While (tb IsNot Nothing)
-                Dim p As PropertyInfo = tb.GetProperty("SimCore", System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.IgnoreCase)
-                If p IsNot Nothing Then
-                    p.SetValue(Me, SimCore, Nothing)
+            Dim CurrentType As Type = ThisType.BaseType
+            While (CurrentType IsNot Nothing)
+                Dim SimCoreProperty As PropertyInfo = CurrentType.GetProperty("SimCore", System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.IgnoreCase)
+                If SimCoreProperty IsNot Nothing Then
+                    SimCoreProperty.SetValue(Me, SimCore, Nothing)
                 End If
-                tb = tb.BaseType
+                CurrentType = CurrentType.BaseType
             End While
 
             inp = CType(SimCore.GetInPorts("inp"), OInputPort(Of Boolean))
@@ -187,15 +187,15 @@ End Class
         If SimCore Is Nothing Then
             ' Package-qualified core name used for lookups by name.
             SimCore = New Stop_PM2_BoolIndicator_In_SubS_P_SR_Non_4W_IF_2("SubS_P_SR_Non_4W_IF_2.Stop_PM2", Me)
-            Dim t As Type = Me.GetType()
+            Dim ThisType As Type = Me.GetType()
 
-            Dim tb As Type = t.BaseType
-            While (tb IsNot Nothing)
-                Dim p As PropertyInfo = tb.GetProperty("SimCore", System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.IgnoreCase)
-                If p IsNot Nothing Then
-                    p.SetValue(Me, SimCore, Nothing)
+            Dim CurrentType As Type = ThisType.BaseType
+            While (CurrentType IsNot Nothing)
+                Dim SimCoreProperty As PropertyInfo = CurrentType.GetProperty("SimCore", System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.IgnoreCase)
+                If SimCoreProperty IsNot Nothing Then
+                    SimCoreProperty.SetValue(Me, SimCore, Nothing)
                 End If
-                tb = tb.BaseType
+                CurrentType = CurrentType.BaseType
             End While
 
             inp = CType(SimCore.GetInPorts("inp"), OInputPort(Of Boolean))
@@ -253,15 +253,15 @@ End Class
         If SimCore Is Nothing Then
             ' Package-qualified core name used for lookups by name.
             SimCore = New Stop_PM2n_BoolIndicator_In_SubS_P_SR_Non_4W_IF_2("SubS_P_SR_Non_4W_IF_2.Stop_PM2n", Me)
-            Dim t As Type = Me.GetType()
+            Dim ThisType As Type = Me.GetType()
 
-            Dim tb As Type = t.BaseType
-            While (tb IsNot Nothing)
-                Dim p As PropertyInfo = tb.GetProperty("SimCore", System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.IgnoreCase)
-                If p IsNot Nothing Then
-                    p.SetValue(Me, SimCore, Nothing)
+            Dim CurrentType As Type = ThisType.BaseType
+            While (CurrentType IsNot Nothing)
+                Dim SimCoreProperty As PropertyInfo = CurrentType.GetProperty("SimCore", System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.IgnoreCase)
+                If SimCoreProperty IsNot Nothing Then
+                    SimCoreProperty.SetValue(Me, SimCore, Nothing)
                 End If
-                tb = tb.BaseType
+                CurrentType = CurrentType.BaseType
             End While
 
             inp = CType(SimCore.GetInPorts("inp"), OInputPort(Of Boolean))
@@ -334,15 +334,15 @@ End Class
         If SimCore Is Nothing Then
             ' Package-qualified core name used for lookups by name.
             SimCore = New t30in_Movement_Failed_PulseButton_In_SubS_P_SR_Non_4W_IF_2("SubS_P_SR_Non_4W_IF_2.t30in_Movement_Failed", Me)
-            Dim t As Type = Me.GetType()
+            Dim ThisType As Type = Me.GetType()
 
-            Dim tb As Type = t.BaseType
-            While (tb IsNot Nothing)
-                Dim p As PropertyInfo = tb.GetProperty("SimCore", System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.IgnoreCase)
-                If p IsNot Nothing Then
-                    p.SetValue(Me, SimCore, Nothing)
+            Dim CurrentType As Type = ThisType.BaseType
+            While (CurrentType IsNot Nothing)
+                Dim SimCoreProperty As PropertyInfo = CurrentType.GetProperty("SimCore", System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.IgnoreCase)
+                If SimCoreProperty IsNot Nothing Then
+                    SimCoreProperty.SetValue(Me, SimCore, Nothing)
                 End If
-                tb = tb.BaseType
+                CurrentType = CurrentType.BaseType
             End While
 
             ' This uses GetOutPorts, not GetInPorts. The name "outp" and the value type
@@ -401,15 +401,15 @@ End Class
     Public Overridable Function GetSimCore() As OSimDeviceCore Implements OISimDevice.GetSimCore
         If SimCore Is Nothing Then
             SimCore = New Test1_OutputTextBox_In_SubS_P_SR_Non_4W_IF_2("SubS_P_SR_Non_4W_IF_2.Test1", Me)
-            Dim t As Type = Me.GetType()
+            Dim ThisType As Type = Me.GetType()
 
-            Dim tb As Type = t.BaseType
-            While (tb IsNot Nothing)
-                Dim p As PropertyInfo = tb.GetProperty("SimCore", System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.IgnoreCase)
-                If p IsNot Nothing Then
-                    p.SetValue(Me, SimCore, Nothing)
+            Dim CurrentType As Type = ThisType.BaseType
+            While (CurrentType IsNot Nothing)
+                Dim SimCoreProperty As PropertyInfo = CurrentType.GetProperty("SimCore", System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.IgnoreCase)
+                If SimCoreProperty IsNot Nothing Then
+                    SimCoreProperty.SetValue(Me, SimCore, Nothing)
                 End If
-                tb = tb.BaseType
+                CurrentType = CurrentType.BaseType
             End While
 
             ' The String type here must match InputPort_inp in the core, or CType throws
@@ -468,15 +468,15 @@ End Class
     Public Overridable Function GetSimCore() As OSimDeviceCore Implements OISimDevice.GetSimCore
         If SimCore Is Nothing Then
             SimCore = New Test2_OutputTextBox_In_SubS_P_SR_Non_4W_IF_2("SubS_P_SR_Non_4W_IF_2.Test2", Me)
-            Dim t As Type = Me.GetType()
+            Dim ThisType As Type = Me.GetType()
 
-            Dim tb As Type = t.BaseType
-            While (tb IsNot Nothing)
-                Dim p As PropertyInfo = tb.GetProperty("SimCore", System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.IgnoreCase)
-                If p IsNot Nothing Then
-                    p.SetValue(Me, SimCore, Nothing)
+            Dim CurrentType As Type = ThisType.BaseType
+            While (CurrentType IsNot Nothing)
+                Dim SimCoreProperty As PropertyInfo = CurrentType.GetProperty("SimCore", System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.IgnoreCase)
+                If SimCoreProperty IsNot Nothing Then
+                    SimCoreProperty.SetValue(Me, SimCore, Nothing)
                 End If
-                tb = tb.BaseType
+                CurrentType = CurrentType.BaseType
             End While
 
             ' The String type here must match the core's input port.
@@ -534,15 +534,15 @@ End Class
     Public Overridable Function GetSimCore() As OSimDeviceCore Implements OISimDevice.GetSimCore
         If SimCore Is Nothing Then
             SimCore = New Test3_OutputTextBox_In_SubS_P_SR_Non_4W_IF_2("SubS_P_SR_Non_4W_IF_2.Test3", Me)
-            Dim t As Type = Me.GetType()
+            Dim ThisType As Type = Me.GetType()
 
-            Dim tb As Type = t.BaseType
-            While (tb IsNot Nothing)
-                Dim p As PropertyInfo = tb.GetProperty("SimCore", System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.IgnoreCase)
-                If p IsNot Nothing Then
-                    p.SetValue(Me, SimCore, Nothing)
+            Dim CurrentType As Type = ThisType.BaseType
+            While (CurrentType IsNot Nothing)
+                Dim SimCoreProperty As PropertyInfo = CurrentType.GetProperty("SimCore", System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.IgnoreCase)
+                If SimCoreProperty IsNot Nothing Then
+                    SimCoreProperty.SetValue(Me, SimCore, Nothing)
                 End If
-                tb = tb.BaseType
+                CurrentType = CurrentType.BaseType
             End While
 
             ' The String type here must match the core's input port.

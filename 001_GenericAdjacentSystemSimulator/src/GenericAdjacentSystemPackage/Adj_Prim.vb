@@ -232,15 +232,15 @@ Public Partial Class Adj_Prim
             ' The core is created only on the first call and reused after that. Its name uses the
             ' same "GenericAdjacentSystem." prefix that Bind uses to find peer cores.
             SimCore = New Adj_Prim_S_SCI_Adj_Prim_In_GenericAdjacentSystem("GenericAdjacentSystem.Adj_Prim", Me) 
-            Dim T As Type = Me.GetType
-            Dim BT As Type = T.BaseType
-            Do Until BT Is Nothing
+            Dim ThisType As Type = Me.GetType
+            Dim CurrentType As Type = ThisType.BaseType
+            Do Until CurrentType Is Nothing
                 ' Every base type that declares a property named SimCore, in any letter case, is
                 ' set to this same core, so base-class code works on the one instance created
                 ' here. The walk starts at the base type, not at this class.
-                Dim Pi As PropertyInfo = BT.GetProperty("SimCore", BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.IgnoreCase)
-                If Pi IsNot Nothing Then Pi.SetValue(Me, SimCore, Nothing)
-                BT = BT.BaseType
+                Dim SimCoreProperty As PropertyInfo = CurrentType.GetProperty("SimCore", BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.IgnoreCase)
+                If SimCoreProperty IsNot Nothing Then SimCoreProperty.SetValue(Me, SimCore, Nothing)
+                CurrentType = CurrentType.BaseType
             Loop
             ' Each port is fetched by the exact name given to its constructor in the core.
             ' Renaming a port in one place but not the other leaves this lookup with no match.

@@ -249,13 +249,13 @@ Namespace GenericAdjacentSystemPackage
                 ' instance property named SimCore, in any case and of any visibility, to this same
                 ' core, so base-class members reading SimCore get it. A SimCore property whose
                 ' type cannot hold an OSimDeviceCore makes SetValue throw.
-                Dim TT As Type = Me.GetType.BaseType
-                While (TT IsNot Nothing)
-                    Dim PP As System.Reflection.PropertyInfo = TT.GetProperty("SimCore", System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.IgnoreCase)
-                    If (PP IsNot Nothing) Then
-                        PP.SetValue(Me, SimCore, Nothing)
+                Dim CurrentType As Type = Me.GetType.BaseType
+                While (CurrentType IsNot Nothing)
+                    Dim SimCoreProperty As System.Reflection.PropertyInfo = CurrentType.GetProperty("SimCore", System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.IgnoreCase)
+                    If (SimCoreProperty IsNot Nothing) Then
+                        SimCoreProperty.SetValue(Me, SimCore, Nothing)
                     End If
-                    TT = TT.BaseType
+                    CurrentType = CurrentType.BaseType
                 End While
                 ' The port fields are filled only after the reflection walk. Each lookup name must
                 ' match the name given to the port in the core's constructor.

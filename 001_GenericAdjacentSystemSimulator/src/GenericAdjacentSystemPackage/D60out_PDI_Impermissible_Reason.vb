@@ -88,13 +88,13 @@ Namespace GenericAdjacentSystemPackage
 
                 ' Gives every SimCore property on the base types this same core, so base members
                 ' do not see Nothing.
-                Dim TT As Type = Me.GetType.BaseType
-                While (TT IsNot Nothing)
-                    Dim PP As System.Reflection.PropertyInfo = TT.GetProperty("SimCore", System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.IgnoreCase)
-                    If (PP IsNot Nothing) Then
-                        PP.SetValue(Me, SimCore, Nothing)
+                Dim CurrentType As Type = Me.GetType.BaseType
+                While (CurrentType IsNot Nothing)
+                    Dim SimCoreProperty As System.Reflection.PropertyInfo = CurrentType.GetProperty("SimCore", System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.IgnoreCase)
+                    If (SimCoreProperty IsNot Nothing) Then
+                        SimCoreProperty.SetValue(Me, SimCore, Nothing)
                     End If
-                    TT = TT.BaseType
+                    CurrentType = CurrentType.BaseType
                 End While
                 ' "inp" must match the name the port was given in the core's constructor.
                 Me.inp = SimCore.GetInPorts("inp")

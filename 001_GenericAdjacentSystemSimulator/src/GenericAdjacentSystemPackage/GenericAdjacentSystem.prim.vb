@@ -40,11 +40,11 @@ Namespace GenericAdjacentSystemPackage
                 ' Walks up from the base type so that every ancestor declaring a property named
                 ' SimCore, in any letter case or visibility, is given this same core. The class's
                 ' own field was already set on the line above.
-                Dim ty = Me.GetType.BaseType
-                Do Until ty Is Nothing
-                    Dim pr = ty.GetProperty("SimCore", BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.IgnoreCase)
-                    If pr IsNot Nothing Then pr.SetValue(Me, SimCore, Nothing)
-                    ty = ty.BaseType
+                Dim CurrentType = Me.GetType.BaseType
+                Do Until CurrentType Is Nothing
+                    Dim SimCoreProperty = CurrentType.GetProperty("SimCore", BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.IgnoreCase)
+                    If SimCoreProperty IsNot Nothing Then SimCoreProperty.SetValue(Me, SimCore, Nothing)
+                    CurrentType = CurrentType.BaseType
                 Loop
                 p1inout = SimCore.GetInOutPorts("p1inout")
                 ' Each port accepts only the listed signal identifiers. p1inout and p2inout share
@@ -153,11 +153,11 @@ Namespace GenericAdjacentSystemPackage
         Public Overridable Function GetSimCore() As OSimDeviceCore Implements OISimDevice.GetSimCore
             If SimCore Is Nothing Then
                 SimCore = New SCI_Prim_D2X_InputIntegerBox_In_GenericAdjacentSystem("GenericAdjacentSystem.SCI_Prim_D2X", Me)
-                Dim ty = Me.GetType.BaseType
-                Do Until ty Is Nothing
-                    Dim pr = ty.GetProperty("SimCore", BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.IgnoreCase)
-                    If pr IsNot Nothing Then pr.SetValue(Me, SimCore, Nothing)
-                    ty = ty.BaseType
+                Dim CurrentType = Me.GetType.BaseType
+                Do Until CurrentType Is Nothing
+                    Dim SimCoreProperty = CurrentType.GetProperty("SimCore", BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.IgnoreCase)
+                    If SimCoreProperty IsNot Nothing Then SimCoreProperty.SetValue(Me, SimCore, Nothing)
+                    CurrentType = CurrentType.BaseType
                 Loop
                 ' Caches the output port so the control can publish its value; "outp" is the name
                 ' given in the core constructor.
@@ -214,11 +214,11 @@ Namespace GenericAdjacentSystemPackage
         Public Overridable Function GetSimCore() As OSimDeviceCore Implements OISimDevice.GetSimCore
             If SimCore Is Nothing Then
                 SimCore = New SCI_Prim_D3X_InputTextBox_In_GenericAdjacentSystem("GenericAdjacentSystem.SCI_Prim_D3X", Me)
-                Dim ty = Me.GetType.BaseType
-                Do Until ty Is Nothing
-                    Dim pr = ty.GetProperty("SimCore", BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.IgnoreCase)
-                    If pr IsNot Nothing Then pr.SetValue(Me, SimCore, Nothing)
-                    ty = ty.BaseType
+                Dim CurrentType = Me.GetType.BaseType
+                Do Until CurrentType Is Nothing
+                    Dim SimCoreProperty = CurrentType.GetProperty("SimCore", BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.IgnoreCase)
+                    If SimCoreProperty IsNot Nothing Then SimCoreProperty.SetValue(Me, SimCore, Nothing)
+                    CurrentType = CurrentType.BaseType
                 Loop
                 outp = SimCore.GetOutPorts("outp")
             End If
@@ -273,11 +273,11 @@ Namespace GenericAdjacentSystemPackage
         Public Overridable Function GetSimCore() As OSimDeviceCore Implements OISimDevice.GetSimCore
             If SimCore Is Nothing Then
                 SimCore = New SCI_Prim_D4X_InputTextBox_In_GenericAdjacentSystem("GenericAdjacentSystem.SCI_Prim_D4X", Me)
-                Dim ty = Me.GetType.BaseType
-                Do Until ty Is Nothing
-                    Dim pr = ty.GetProperty("SimCore", BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.IgnoreCase)
-                    If pr IsNot Nothing Then pr.SetValue(Me, SimCore, Nothing)
-                    ty = ty.BaseType
+                Dim CurrentType = Me.GetType.BaseType
+                Do Until CurrentType Is Nothing
+                    Dim SimCoreProperty = CurrentType.GetProperty("SimCore", BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.IgnoreCase)
+                    If SimCoreProperty IsNot Nothing Then SimCoreProperty.SetValue(Me, SimCore, Nothing)
+                    CurrentType = CurrentType.BaseType
                 Loop
                 outp = SimCore.GetOutPorts("outp")
             End If
@@ -333,11 +333,11 @@ Namespace GenericAdjacentSystemPackage
         Public Overridable Function GetSimCore() As OSimDeviceCore Implements OISimDevice.GetSimCore
             If SimCore Is Nothing Then
                 SimCore = New SCI_Prim_D50X_OutputTextBox_In_GenericAdjacentSystem("GenericAdjacentSystem.SCI_Prim_D50X", Me)
-                Dim ty = Me.GetType.BaseType
-                Do Until ty Is Nothing
-                    Dim pr = ty.GetProperty("SimCore", BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.IgnoreCase)
-                    If pr IsNot Nothing Then pr.SetValue(Me, SimCore, Nothing)
-                    ty = ty.BaseType
+                Dim CurrentType = Me.GetType.BaseType
+                Do Until CurrentType Is Nothing
+                    Dim SimCoreProperty = CurrentType.GetProperty("SimCore", BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.IgnoreCase)
+                    If SimCoreProperty IsNot Nothing Then SimCoreProperty.SetValue(Me, SimCore, Nothing)
+                    CurrentType = CurrentType.BaseType
                 Loop
                 inp = SimCore.GetInPorts("inp")
             End If
@@ -395,11 +395,11 @@ Namespace GenericAdjacentSystemPackage
         Public Overridable Function GetSimCore() As OSimDeviceCore Implements OISimDevice.GetSimCore
             If SimCore Is Nothing Then
                 SimCore = New SCI_Prim_T20X_PulseButton_In_GenericAdjacentSystem("GenericAdjacentSystem.SCI_Prim_T20X", Me)
-                Dim ty = Me.GetType.BaseType
-                Do Until ty Is Nothing
-                    Dim pr = ty.GetProperty("SimCore", BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.IgnoreCase)
-                    If pr IsNot Nothing Then pr.SetValue(Me, SimCore, Nothing)
-                    ty = ty.BaseType
+                Dim CurrentType = Me.GetType.BaseType
+                Do Until CurrentType Is Nothing
+                    Dim SimCoreProperty = CurrentType.GetProperty("SimCore", BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.IgnoreCase)
+                    If SimCoreProperty IsNot Nothing Then SimCoreProperty.SetValue(Me, SimCore, Nothing)
+                    CurrentType = CurrentType.BaseType
                 Loop
                 outp = SimCore.GetOutPorts("outp")
             End If
@@ -455,11 +455,11 @@ Namespace GenericAdjacentSystemPackage
         Public Overridable Function GetSimCore() As OSimDeviceCore Implements OISimDevice.GetSimCore
             If SimCore Is Nothing Then
                 SimCore = New SCI_Prim_T21X_PulseButton_In_GenericAdjacentSystem("GenericAdjacentSystem.SCI_Prim_T21X", Me)
-                Dim ty = Me.GetType.BaseType
-                Do Until ty Is Nothing
-                    Dim pr = ty.GetProperty("SimCore", BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.IgnoreCase)
-                    If pr IsNot Nothing Then pr.SetValue(Me, SimCore, Nothing)
-                    ty = ty.BaseType
+                Dim CurrentType = Me.GetType.BaseType
+                Do Until CurrentType Is Nothing
+                    Dim SimCoreProperty = CurrentType.GetProperty("SimCore", BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.IgnoreCase)
+                    If SimCoreProperty IsNot Nothing Then SimCoreProperty.SetValue(Me, SimCore, Nothing)
+                    CurrentType = CurrentType.BaseType
                 Loop
                 outp = SimCore.GetOutPorts("outp")
             End If

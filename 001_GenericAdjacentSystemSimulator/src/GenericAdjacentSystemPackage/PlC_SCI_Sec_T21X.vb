@@ -53,16 +53,16 @@ Namespace GenericAdjacentSystemPackage
     Public Overridable Function GetSimCore() As OSimDeviceCore Implements OISimDevice.GetSimCore
       If SimCore Is Nothing Then
         SimCore = New SCI_Sec_T21X_PulseButton_In_GenericAdjacentSystem("GenericAdjacentSystem.SCI_Sec_T21X", Me)
-        Dim [CType] As Type = Me.GetType
-        Dim BType As Type = [CType].BaseType
-        Do Until (BType Is Nothing)
+        Dim ThisType As Type = Me.GetType
+        Dim CurrentType As Type = ThisType.BaseType
+        Do Until (CurrentType Is Nothing)
           ' Each base type with a SimCore property, of any visibility and matched without regard
           ' to case, is given this same core.
-          Dim CPropInfo = BType.GetProperty("SimCore", Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.IgnoreCase)
+          Dim CPropInfo = CurrentType.GetProperty("SimCore", Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.IgnoreCase)
           If Not (CPropInfo Is Nothing) Then
             CPropInfo.SetValue(Me, SimCore, Nothing)
           End If
-          BType = BType.BaseType
+          CurrentType = CurrentType.BaseType
         Loop
         Me.outp = SimCore.GetOutPorts("outp")
       End If

@@ -51,14 +51,14 @@ Namespace GenericAdjacentSystemPackage
       ' lookup.
       If SimCore Is Nothing Then
         SimCore = New SCI_Sec_T22X_PulseButton_In_GenericAdjacentSystem("GenericAdjacentSystem.SCI_Sec_T22X", Me)
-        Dim [CType] As Type = Me.GetType
-        Dim BType As Type = [CType].BaseType
-        Do Until (BType Is Nothing)
-          Dim CPropInfo = BType.GetProperty("SimCore", Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.IgnoreCase)
+        Dim ThisType As Type = Me.GetType
+        Dim CurrentType As Type = ThisType.BaseType
+        Do Until (CurrentType Is Nothing)
+          Dim CPropInfo = CurrentType.GetProperty("SimCore", Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.IgnoreCase)
           If Not (CPropInfo Is Nothing) Then
             CPropInfo.SetValue(Me, SimCore, Nothing)
           End If
-          BType = BType.BaseType
+          CurrentType = CurrentType.BaseType
         Loop
         Me.outp = SimCore.GetOutPorts("outp")
       End If

@@ -45,14 +45,14 @@ Namespace GenericAdjacentSystemPackage
     Public Overridable Function GetSimCore() As OSimDeviceCore Implements OISimDevice.GetSimCore
       If SimCore Is Nothing Then
         SimCore = New SCI_Sec_T27X_PulseIndicator_In_GenericAdjacentSystem("GenericAdjacentSystem.SCI_Sec_T27X", Me)
-        Dim [CType] As Type = Me.GetType
-        Dim BType As Type = [CType].BaseType
-        Do Until (BType Is Nothing)
-          Dim CPropInfo = BType.GetProperty("SimCore", Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.IgnoreCase)
+        Dim ThisType As Type = Me.GetType
+        Dim CurrentType As Type = ThisType.BaseType
+        Do Until (CurrentType Is Nothing)
+          Dim CPropInfo = CurrentType.GetProperty("SimCore", Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.IgnoreCase)
           If Not (CPropInfo Is Nothing) Then
             CPropInfo.SetValue(Me, SimCore, Nothing)
           End If
-          BType = BType.BaseType
+          CurrentType = CurrentType.BaseType
         Loop
         ' Unlike the buttons, this control gets an input port, looked up under inp.
         Me.inp = SimCore.GetInPorts("inp")

@@ -46,16 +46,16 @@ Namespace GenericAdjacentSystemPackage
     Public Overridable Function GetSimCore() As OSimDeviceCore Implements OISimDevice.GetSimCore
       If SimCore Is Nothing Then
         SimCore = New SCI_X_D23X_BoolSlider_In_GenericAdjacentSystem("GenericAdjacentSystem.SCI_X_D23X", Me)
-        Dim [CType] As Type = Me.GetType
-        Dim BType As Type = [CType].BaseType
+        Dim ThisType As Type = Me.GetType
+        Dim CurrentType As Type = ThisType.BaseType
         ' The loop walks the base types up to the root and gives the core to each one that
         ' declares a SimCore property.
-        Do Until (BType Is Nothing)
-          Dim CPropInfo = BType.GetProperty("SimCore", Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.IgnoreCase)
+        Do Until (CurrentType Is Nothing)
+          Dim CPropInfo = CurrentType.GetProperty("SimCore", Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.IgnoreCase)
           If Not (CPropInfo Is Nothing) Then
             CPropInfo.SetValue(Me, SimCore, Nothing)
           End If
-          BType = BType.BaseType
+          CurrentType = CurrentType.BaseType
         Loop
         ' This runs only when the core is first created.
         Me.outp = SimCore.GetOutPorts("outp")

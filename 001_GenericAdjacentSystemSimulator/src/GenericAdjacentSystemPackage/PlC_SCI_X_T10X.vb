@@ -54,16 +54,16 @@ Namespace GenericAdjacentSystemPackage
     Public Overridable Function GetSimCore() As OSimDeviceCore Implements OISimDevice.GetSimCore
       If SimCore Is Nothing Then
         SimCore = New SCI_X_T10X_PulseButton_In_GenericAdjacentSystem("GenericAdjacentSystem.SCI_X_T10X", Me)
-        Dim [CType] As Type = Me.GetType
-        Dim BType As Type = [CType].BaseType
-        Do Until (BType Is Nothing)
+        Dim ThisType As Type = Me.GetType
+        Dim CurrentType As Type = ThisType.BaseType
+        Do Until (CurrentType Is Nothing)
           ' Matching ignores visibility and case, so a private SimCore declared in a base class is
           ' also set.
-          Dim CPropInfo = BType.GetProperty("SimCore", Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.IgnoreCase)
+          Dim CPropInfo = CurrentType.GetProperty("SimCore", Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.IgnoreCase)
           If Not (CPropInfo Is Nothing) Then
             CPropInfo.SetValue(Me, SimCore, Nothing)
           End If
-          BType = BType.BaseType
+          CurrentType = CurrentType.BaseType
         Loop
         Me.outp = SimCore.GetOutPorts("outp")
       End If

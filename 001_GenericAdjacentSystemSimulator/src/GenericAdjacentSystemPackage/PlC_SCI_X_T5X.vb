@@ -56,16 +56,16 @@ Namespace GenericAdjacentSystemPackage
       ' The core is created on first request only, and every later call returns it unchanged.
       If SimCore Is Nothing Then
         SimCore = New SCI_X_T5X_PulseButton_In_GenericAdjacentSystem("GenericAdjacentSystem.SCI_X_T5X", Me)
-        Dim [CType] As Type = Me.GetType
-        Dim BType As Type = [CType].BaseType
-        Do Until (BType Is Nothing)
+        Dim ThisType As Type = Me.GetType
+        Dim CurrentType As Type = ThisType.BaseType
+        Do Until (CurrentType Is Nothing)
           ' Each base type declaring a SimCore property is given this core, whatever its
           ' visibility.
-          Dim CPropInfo = BType.GetProperty("SimCore", Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.IgnoreCase)
+          Dim CPropInfo = CurrentType.GetProperty("SimCore", Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.IgnoreCase)
           If Not (CPropInfo Is Nothing) Then
             CPropInfo.SetValue(Me, SimCore, Nothing)
           End If
-          BType = BType.BaseType
+          CurrentType = CurrentType.BaseType
         Loop
         Me.outp = SimCore.GetOutPorts("outp")
       End If

@@ -19,16 +19,16 @@ Public Class SCI_Prim_T6X
         ' Built once, on the first call; later calls return the same core.
         If SimCore Is Nothing Then
             SimCore = New SCI_Prim_T6X_PulseIndicator_In_GenericAdjacentSystem("GenericAdjacentSystem.SCI_Prim_T6X", Me)
-            Dim t As Type = Me.GetType
-            Dim tb = t.BaseType
-            While (tb IsNot Nothing)
+            Dim ThisType As Type = Me.GetType
+            Dim CurrentType = ThisType.BaseType
+            While (CurrentType IsNot Nothing)
                 ' Each base class with a SimCore property, of any visibility or letter case, gets
                 ' this same core.
-                Dim PI As Reflection.PropertyInfo = tb.GetProperty("SimCore", Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.IgnoreCase)
-                If (PI IsNot Nothing) Then
-                    PI.SetValue(Me, SimCore, Nothing)
+                Dim SimCoreProperty As Reflection.PropertyInfo = CurrentType.GetProperty("SimCore", Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.IgnoreCase)
+                If (SimCoreProperty IsNot Nothing) Then
+                    SimCoreProperty.SetValue(Me, SimCore, Nothing)
                 End If
-                tb = tb.BaseType
+                CurrentType = CurrentType.BaseType
             End While
             inp = SimCore.GetInPorts("inp")
         End If

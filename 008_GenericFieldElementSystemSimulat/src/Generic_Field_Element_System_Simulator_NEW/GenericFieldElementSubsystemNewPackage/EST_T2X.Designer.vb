@@ -53,17 +53,17 @@ End Class
 Partial Class EST_T2X
 #Region "Sim Create"
     Public Overridable Function GetSimCore() As OSimDeviceCore Implements OISimDevice.GetSimCore
-        Dim T As System.Type
-        Dim B As System.Type
-        Dim P As Reflection.PropertyInfo
+        Dim ThisType As System.Type
+        Dim CurrentType As System.Type
+        Dim SimCoreProperty As Reflection.PropertyInfo
         If Me.SimCore Is Nothing Then
             Me.SimCore = New EST_T2X_PulseButton_In_GenericFieldElementSubsystemNew("GenericFieldElementSubsystemNew.EST_T2X", Me)
-            T = Me.GetType
-            B = T.BaseType
-            While B IsNot Nothing
-                P = B.GetProperty("SimCore", Reflection.BindingFlags.IgnoreCase Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance)
-                If P IsNot Nothing Then Call P.SetValue(Me, Me.SimCore, Nothing)
-                B = B.BaseType
+            ThisType = Me.GetType
+            CurrentType = ThisType.BaseType
+            While CurrentType IsNot Nothing
+                SimCoreProperty = CurrentType.GetProperty("SimCore", Reflection.BindingFlags.IgnoreCase Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance)
+                If SimCoreProperty IsNot Nothing Then Call SimCoreProperty.SetValue(Me, Me.SimCore, Nothing)
+                CurrentType = CurrentType.BaseType
             End While
             Me.outp = Me.SimCore.GetOutPorts("outp")
         End If

@@ -241,16 +241,16 @@ Public Class ESTNEU1
     Public Overridable Function GetSimCore() As OSimDeviceCore Implements OISimDevice.GetSimCore
         If SimCore Is Nothing Then
             SimCore = New ESTNEU1_F_EST_EfeS_In_GenericFieldElementSubsystemNew("GenericFieldElementSubsystemNew.ESTNEU1", Me)
-            Dim b As Type = Me.GetType()
-            Dim tb As Type = b.BaseType
+            Dim ThisType As Type = Me.GetType()
+            Dim CurrentType As Type = ThisType.BaseType
             ' Walks every base type, starting above this one, and sets any SimCore property found
             ' there, public or not and of any case. This way base code sees the same core.
-            Do While Not tb Is Nothing
-                Dim ee As System.Reflection.PropertyInfo = tb.GetProperty("SimCore", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.IgnoreCase)
-                If Not ee Is Nothing Then
-                    ee.SetValue(Me, SimCore, Nothing)
+            Do While Not CurrentType Is Nothing
+                Dim SimCoreProperty As System.Reflection.PropertyInfo = CurrentType.GetProperty("SimCore", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.IgnoreCase)
+                If Not SimCoreProperty Is Nothing Then
+                    SimCoreProperty.SetValue(Me, SimCore, Nothing)
                 End If
-                tb = tb.BaseType
+                CurrentType = CurrentType.BaseType
             Loop
             ' The ports are fetched only after the core exists, since they were created in its
             ' constructor.

@@ -77,14 +77,14 @@ Public Class EST_T5X
         ' fetched only after that.
         If SimCore Is Nothing Then
             SimCore = New EST_T5X_PulseButton_In_GenericFieldElementSubsystemNew("GenericFieldElementSubsystemNew.EST_T5X", Me)
-            Dim b As Type = Me.GetType()
-            Dim tb As Type = b.BaseType
-            Do While Not tb Is Nothing
-                Dim ee As System.Reflection.PropertyInfo = tb.GetProperty("SimCore", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.IgnoreCase)
-                If Not ee Is Nothing Then
-                    ee.SetValue(Me, SimCore, Nothing)
+            Dim ThisType As Type = Me.GetType()
+            Dim CurrentType As Type = ThisType.BaseType
+            Do While Not CurrentType Is Nothing
+                Dim SimCoreProperty As System.Reflection.PropertyInfo = CurrentType.GetProperty("SimCore", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.IgnoreCase)
+                If Not SimCoreProperty Is Nothing Then
+                    SimCoreProperty.SetValue(Me, SimCore, Nothing)
                 End If
-                tb = tb.BaseType
+                CurrentType = CurrentType.BaseType
             Loop
             outp = SimCore.GetOutPorts("outp")
         End If

@@ -21,17 +21,17 @@ Partial Public Class PrimD60out_PDI_Impermissible_Reason
     Public Overridable Function GetSimCore() As SySimFWK.OSimDeviceCore Implements SySimFWK.OISimDevice.GetSimCore
         If SimCore Is Nothing Then
             Me.SimCore = New PrimD60out_PDI_Impermissible_Reason_OutputTextBox_In_GenericFieldElementSubsystemNew("GenericFieldElementSubsystemNew.PrimD60out_PDI_Impermissible_Reason", Me)
-            Dim T As Type = Me.GetType()
-            Dim BT As Type = T.BaseType
+            Dim ThisType As Type = Me.GetType()
+            Dim CurrentType As Type = ThisType.BaseType
 
-            Do While BT IsNot Nothing
-                Dim CoreField As Reflection.PropertyInfo = BT.GetProperty("SimCore", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.IgnoreCase)
+            Do While CurrentType IsNot Nothing
+                Dim CoreField As Reflection.PropertyInfo = CurrentType.GetProperty("SimCore", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.IgnoreCase)
 
                 If CoreField IsNot Nothing Then
                     CoreField.SetValue(Me, SimCore, Nothing)
                 End If
 
-                BT = BT.BaseType
+                CurrentType = CurrentType.BaseType
             Loop
             Me.inp = Me.SimCore.GetInPorts("inp")
 

@@ -19,17 +19,17 @@ Partial Public Class PrimS_SCI_D3_X
     Public Overridable Function GetSimCore() As SySimFWK.OSimDeviceCore Implements SySimFWK.OISimDevice.GetSimCore
         If SimCore Is Nothing Then
             Me.SimCore = New PrimS_SCI_D3_X_InputTextBox_In_GenericFieldElementSubsystemNew("GenericFieldElementSubsystemNew.PrimS_SCI_D3_X", Me)
-            Dim T As Type = Me.GetType()
-            Dim BT As Type = T.BaseType
+            Dim ThisType As Type = Me.GetType()
+            Dim CurrentType As Type = ThisType.BaseType
 
-            Do While BT IsNot Nothing
-                Dim CoreField As Reflection.PropertyInfo = BT.GetProperty("SimCore", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.IgnoreCase)
+            Do While CurrentType IsNot Nothing
+                Dim CoreField As Reflection.PropertyInfo = CurrentType.GetProperty("SimCore", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.IgnoreCase)
 
                 If CoreField IsNot Nothing Then
                     CoreField.SetValue(Me, SimCore, Nothing)
                 End If
 
-                BT = BT.BaseType
+                CurrentType = CurrentType.BaseType
             Loop
             Me.outp = Me.SimCore.GetOutPorts("outp")
 

@@ -31,14 +31,14 @@ Public Class SCI_Prim_Neu
             ' Walks the base types from the direct base upward. Any "SimCore" property found (any
             ' visibility, any letter case) is set to this same core, so base class code and this
             ' class share one core.
-            Dim tp = Me.GetType
-            While (tp.BaseType IsNot Nothing)
-                Dim FI = tp.BaseType.GetProperty("SimCore", Reflection.BindingFlags.Instance +
+            Dim CurrentType = Me.GetType
+            While (CurrentType.BaseType IsNot Nothing)
+                Dim SimCoreProperty = CurrentType.BaseType.GetProperty("SimCore", Reflection.BindingFlags.Instance +
                                      Reflection.BindingFlags.Public + Reflection.BindingFlags.NonPublic + Reflection.BindingFlags.IgnoreCase)
-                If FI IsNot Nothing Then
-                    FI.SetValue(Me, SimCore)
+                If SimCoreProperty IsNot Nothing Then
+                    SimCoreProperty.SetValue(Me, SimCore)
                 End If
-                tp = tp.BaseType
+                CurrentType = CurrentType.BaseType
             End While
             ' Ports are looked up by the names the core gave them when it was created. A name that
             ' differs here from the core's name leaves the field without its port.

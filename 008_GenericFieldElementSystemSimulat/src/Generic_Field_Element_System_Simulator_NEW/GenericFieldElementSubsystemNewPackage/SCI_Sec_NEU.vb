@@ -29,14 +29,14 @@ Public Class SCI_Sec_NEU
 
             ' Starting from the direct base, every "SimCore" property up the chain gets this same
             ' core.
-            Dim tp = Me.GetType
-            While (tp.BaseType IsNot Nothing)
-                Dim FI = tp.BaseType.GetProperty("SimCore", Reflection.BindingFlags.Instance +
+            Dim CurrentType = Me.GetType
+            While (CurrentType.BaseType IsNot Nothing)
+                Dim SimCoreProperty = CurrentType.BaseType.GetProperty("SimCore", Reflection.BindingFlags.Instance +
                                      Reflection.BindingFlags.Public + Reflection.BindingFlags.NonPublic + Reflection.BindingFlags.IgnoreCase)
-                If FI IsNot Nothing Then
-                    FI.SetValue(Me, SimCore)
+                If SimCoreProperty IsNot Nothing Then
+                    SimCoreProperty.SetValue(Me, SimCore)
                 End If
-                tp = tp.BaseType
+                CurrentType = CurrentType.BaseType
             End While
             D3in_Con_PDI_Version = SimCore.GetInPorts("D3in_Con_PDI_Version")
             D4in_Con_Checksum_Data = SimCore.GetInPorts("D4in_Con_Checksum_Data")

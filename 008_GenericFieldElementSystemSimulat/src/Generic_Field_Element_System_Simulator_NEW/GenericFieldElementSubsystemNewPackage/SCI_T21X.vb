@@ -29,15 +29,15 @@ Public Class SCI_T21X
             ' GetAllSimCoreNamed lookups match this name.
             SimCore = New SCI_T21X_PulseButton_In_GenericFieldElementSubsystemNew("GenericFieldElementSubsystemNew.SCI_T21X", Me)
 
-            Dim Sc = Me.GetType
-            Dim BaseTp As Type = Sc.BaseType
-            While BaseTp IsNot Nothing
+            Dim ThisType = Me.GetType
+            Dim CurrentType As Type = ThisType.BaseType
+            While CurrentType IsNot Nothing
                 ' Points any base type's SimCore property at this same core, matching the name
                 ' case-insensitively. A read-only match would make SetValue throw.
-                Dim Prop = BaseTp.GetProperty("SimCore", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance Or
+                Dim Prop = CurrentType.GetProperty("SimCore", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance Or
                                               Reflection.BindingFlags.Public Or Reflection.BindingFlags.IgnoreCase)
                 If Prop IsNot Nothing Then Prop.SetValue(Me, SimCore, Nothing)
-                BaseTp = BaseTp.BaseType
+                CurrentType = CurrentType.BaseType
             End While
 
             ' The core's constructor creates this port, so the lookup finds it here.

@@ -27,16 +27,16 @@ Public Class SCP_disconnected
         If SimCore Is Nothing Then
                 SimCore = New SCP_disconnected_PulseButton_In_GenericFieldElementSubsystemNew("GenericFieldElementSubsystemNew.SCP_disconnected", Me)
                 'Override generated partial SimCore property at runtime
-                Dim FT As System.Type = Me.GetType
+                Dim ThisType As System.Type = Me.GetType
                 ' Walks up from the base type and points every SimCore property found, of any
                 ' visibility and letter case, at this same core.
-                Dim FBT As System.Type = FT.BaseType
-                While Not FBT Is Nothing
-                    Dim FP As System.Reflection.PropertyInfo = FBT.GetProperty("SimCore", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.IgnoreCase)
-                    If FP IsNot Nothing Then
-                        FP.SetValue(Me, SimCore, Nothing)
+                Dim CurrentType As System.Type = ThisType.BaseType
+                While Not CurrentType Is Nothing
+                    Dim SimCoreProperty As System.Reflection.PropertyInfo = CurrentType.GetProperty("SimCore", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.IgnoreCase)
+                    If SimCoreProperty IsNot Nothing Then
+                        SimCoreProperty.SetValue(Me, SimCore, Nothing)
                     End If
-                    FBT = FBT.BaseType
+                    CurrentType = CurrentType.BaseType
                 End While
 
                 ' "outp" must match the port name given in the core's constructor.
