@@ -3,8 +3,8 @@ Imports SySimFWK
 Namespace Generic_Functions.Internal_subsystem_events
 #Region "Indications of Pdi Status"
 ''' <summary>
-''' Event with no payload, sent as a command. The number passed to the base constructor must equal
-''' Id, and both constructors repeat it.
+''' Event with no payload, sent as a command. Both constructors pass Id to the base
+''' constructor.
 ''' </summary>
 <Serializable> Friend Class NotReady_For_PDI_Connection
     Inherits SMEventMessage
@@ -18,7 +18,7 @@ Namespace Generic_Functions.Internal_subsystem_events
 
     Public Sub New()
         ' Passes Nothing as the sender. Use the overload below when a sender should be recorded.
-        MyBase.New(46, Nothing)
+        MyBase.New(Id, Nothing)
     End Sub
 
 
@@ -42,9 +42,8 @@ Namespace Generic_Functions.Internal_subsystem_events
     End Function
 
     Public Sub New(ByVal Sndr As Object)
-        ' Same number as the parameterless constructor. Changing one without the other and Id
-        ' splits the message into two numbers.
-        MyBase.New(46, Sndr)
+        ' Passes Id, as the parameterless constructor does.
+        MyBase.New(Id, Sndr)
 
     End Sub 'New - PSGeneric@NotReady_For_PDI_Connection
     'Copy
@@ -72,7 +71,7 @@ Namespace Generic_Functions.Internal_subsystem_events
 End Class 'NotReady_For_PDI_Connection
 
 ''' <summary>
-''' Payload-free command event for a closed connection. Keep 47 in step with both constructors.
+''' Payload-free command event for a closed connection. Both constructors pass its Id, 47.
 ''' </summary>
 <Serializable> Friend Class PDI_Connection_Closed
     Inherits SMEventMessage
@@ -84,7 +83,7 @@ End Class 'NotReady_For_PDI_Connection
     Public Const Id As Integer = 47
 
     Public Sub New()
-        MyBase.New(47, Nothing)
+        MyBase.New(Id, Nothing)
     End Sub
 
 
@@ -104,7 +103,7 @@ End Class 'NotReady_For_PDI_Connection
     End Function
 
     Public Sub New(ByVal Sndr As Object)
-        MyBase.New(47, Sndr)
+        MyBase.New(Id, Sndr)
 
     End Sub 'New - PSGeneric@PDI_Connection_Closed
     'Copy
@@ -127,7 +126,7 @@ End Class 'NotReady_For_PDI_Connection
 End Class 'PDI_Connection_Closed
 
 ''' <summary>
-''' Payload-free command event for an established connection. Id and both constructor numbers are
+''' Payload-free command event for an established connection. Both constructors pass its Id,
 ''' 48.
 ''' </summary>
 <Serializable> Friend Class PDI_Connection_Established
@@ -137,7 +136,7 @@ End Class 'PDI_Connection_Closed
     Public Const Id As Integer = 48
 
     Public Sub New()
-        MyBase.New(48, Nothing)
+        MyBase.New(Id, Nothing)
     End Sub
 
 
@@ -157,7 +156,7 @@ End Class 'PDI_Connection_Closed
     End Function
 
     Public Sub New(ByVal Sndr As Object)
-        MyBase.New(48, Sndr)
+        MyBase.New(Id, Sndr)
 
     End Sub 'New - PSGeneric@PDI_Connection_Established
     'Copy
@@ -180,7 +179,7 @@ End Class 'PDI_Connection_Closed
 End Class 'PDI_Connection_Established
 
 ''' <summary>
-''' Payload-free command event for a started connection. Id and both constructor numbers are 49.
+''' Payload-free command event for a started connection. Both constructors pass its Id, 49.
 ''' </summary>
 <Serializable> Friend Class PDI_Connection_Started
     Inherits SMEventMessage
@@ -189,7 +188,7 @@ End Class 'PDI_Connection_Established
     Public Const Id As Integer = 49
 
     Public Sub New()
-        MyBase.New(49, Nothing)
+        MyBase.New(Id, Nothing)
     End Sub
 
 
@@ -209,7 +208,7 @@ End Class 'PDI_Connection_Established
     End Function
 
     Public Sub New(ByVal Sndr As Object)
-        MyBase.New(49, Sndr)
+        MyBase.New(Id, Sndr)
 
     End Sub 'New - PSGeneric@PDI_Connection_Started
     'Copy
@@ -245,7 +244,7 @@ End Class 'PDI_Connection_Started
     Public Const Id As Integer = 50
 
     Public Sub New()
-        MyBase.New(50, Nothing)
+        MyBase.New(Id, Nothing)
     End Sub
 
 
@@ -265,7 +264,7 @@ End Class 'PDI_Connection_Started
     End Function
 
     Public Sub New(ByVal Sndr As Object)
-        MyBase.New(50, Sndr)
+        MyBase.New(Id, Sndr)
 
     End Sub 'New - PSGeneric@PDI_Released_For_Maintenance
     'Copy
@@ -297,7 +296,7 @@ End Class 'PDI_Released_For_Maintenance
     Public Const Id As Integer = 51
 
     Public Sub New()
-        MyBase.New(51, Nothing)
+        MyBase.New(Id, Nothing)
     End Sub
 
 
@@ -317,7 +316,7 @@ End Class 'PDI_Released_For_Maintenance
     End Function
 
     Public Sub New(ByVal Sndr As Object)
-        MyBase.New(51, Sndr)
+        MyBase.New(Id, Sndr)
 
     End Sub 'New - PSGeneric@Prim_Status_Report_Completed
     'Copy
@@ -346,12 +345,12 @@ End Class 'Prim_Status_Report_Completed
     Implements ICopyable, ITextable
 
     ''' <summary>
-    ''' Keep 52 in step with both constructors.
+    ''' Both constructors pass this Id.
     ''' </summary>
     Public Const Id As Integer = 52
 
     Public Sub New()
-        MyBase.New(52, Nothing)
+        MyBase.New(Id, Nothing)
     End Sub
 
 
@@ -374,7 +373,7 @@ End Class 'Prim_Status_Report_Completed
     End Function
 
     Public Sub New(ByVal Sndr As Object)
-        MyBase.New(52, Sndr)
+        MyBase.New(Id, Sndr)
 
     End Sub 'New - PSGeneric@Protocol_Error
     'Copy
@@ -396,7 +395,7 @@ End Class 'Prim_Status_Report_Completed
 End Class 'Protocol_Error
 
 ''' <summary>
-''' Counterpart of NotReady_For_PDI_Connection (46). Id and both constructor numbers are 53.
+''' Counterpart of NotReady_For_PDI_Connection (46). Both constructors pass its Id, 53.
 ''' </summary>
 <Serializable> Friend Class Ready_For_PDI_Connection
     Inherits SMEventMessage
@@ -405,7 +404,7 @@ End Class 'Protocol_Error
     Public Const Id As Integer = 53
 
     Public Sub New()
-        MyBase.New(53, Nothing)
+        MyBase.New(Id, Nothing)
     End Sub
 
 
@@ -425,7 +424,7 @@ End Class 'Protocol_Error
     End Function
 
     Public Sub New(ByVal Sndr As Object)
-        MyBase.New(53, Sndr)
+        MyBase.New(Id, Sndr)
 
     End Sub 'New - PSGeneric@Ready_For_PDI_Connection
     'Copy
@@ -449,7 +448,7 @@ End Class 'Ready_For_PDI_Connection
 
 #Region "Requests of Pdi Status Changes"
 ''' <summary>
-''' Payload-free command event requesting a reboot. Id and both constructor numbers are 54.
+''' Payload-free command event requesting a reboot. Both constructors pass its Id, 54.
 ''' </summary>
 <Serializable> Friend Class Reboot_Required
     Inherits SMEventMessage
@@ -458,7 +457,7 @@ End Class 'Ready_For_PDI_Connection
     Public Const Id As Integer = 54
 
     Public Sub New()
-        MyBase.New(54, Nothing)
+        MyBase.New(Id, Nothing)
     End Sub
 
 
@@ -478,7 +477,7 @@ End Class 'Ready_For_PDI_Connection
     End Function
 
     Public Sub New(ByVal Sndr As Object)
-        MyBase.New(54, Sndr)
+        MyBase.New(Id, Sndr)
 
     End Sub 'New - PSGeneric@Reboot_Required
     'Copy
@@ -510,7 +509,7 @@ End Class 'Reboot_Required
     Public Const Id As Integer = 55
 
     Public Sub New()
-        MyBase.New(55, Nothing)
+        MyBase.New(Id, Nothing)
     End Sub
 
 
@@ -533,7 +532,7 @@ End Class 'Reboot_Required
     End Function
 
     Public Sub New(ByVal Sndr As Object)
-        MyBase.New(55, Sndr)
+        MyBase.New(Id, Sndr)
 
     End Sub 'New - PSGeneric@Release_for_maintenance
     'Copy
@@ -555,7 +554,7 @@ End Class 'Reboot_Required
 End Class 'Release_for_maintenance
 
 ''' <summary>
-''' Payload-free indication for an SCP connection. Id and both constructor numbers are 56.
+''' Payload-free indication for an SCP connection. Both constructors pass its Id, 56.
 ''' </summary>
 <Serializable> Friend Class SCP_connection_established
     Inherits SMEventMessage
@@ -564,7 +563,7 @@ End Class 'Release_for_maintenance
     Public Const Id As Integer = 56
 
     Public Sub New()
-        MyBase.New(56, Nothing)
+        MyBase.New(Id, Nothing)
     End Sub
 
 
@@ -586,7 +585,7 @@ End Class 'Release_for_maintenance
     End Function
 
     Public Sub New(ByVal Sndr As Object)
-        MyBase.New(56, Sndr)
+        MyBase.New(Id, Sndr)
 
     End Sub 'New - PSGeneric@SCP_connection_established
     'Copy
@@ -608,8 +607,8 @@ End Class 'Release_for_maintenance
 End Class 'SCP_connection_established
 
 ''' <summary>
-''' Payload-free command event for a completed secondary status report. Id and both constructor
-''' numbers are 57.
+''' Payload-free command event for a completed secondary status report. Both constructors pass its
+''' Id, 57.
 ''' </summary>
 <Serializable> Friend Class Sec_Status_Report_Completed
     Inherits SMEventMessage
@@ -618,7 +617,7 @@ End Class 'SCP_connection_established
     Public Const Id As Integer = 57
 
     Public Sub New()
-        MyBase.New(57, Nothing)
+        MyBase.New(Id, Nothing)
     End Sub
 
 
@@ -638,7 +637,7 @@ End Class 'SCP_connection_established
     End Function
 
     Public Sub New(ByVal Sndr As Object)
-        MyBase.New(57, Sndr)
+        MyBase.New(Id, Sndr)
 
     End Sub 'New - PSGeneric@Sec_Status_Report_Completed
     'Copy
@@ -670,7 +669,7 @@ End Class 'Sec_Status_Report_Completed
     Public Const Id As Integer = 58
 
     Public Sub New()
-        MyBase.New(58, Nothing)
+        MyBase.New(Id, Nothing)
     End Sub
 
 
@@ -690,7 +689,7 @@ End Class 'Sec_Status_Report_Completed
     End Function
 
     Public Sub New(ByVal Sndr As Object)
-        MyBase.New(58, Sndr)
+        MyBase.New(Id, Sndr)
 
     End Sub 'New - PSGeneric@Start_Prim_Status_Report
     'Copy
@@ -722,7 +721,7 @@ End Class 'Start_Prim_Status_Report
     Public Const Id As Integer = 59
 
     Public Sub New()
-        MyBase.New(59, Nothing)
+        MyBase.New(Id, Nothing)
     End Sub
 
 
@@ -742,7 +741,7 @@ End Class 'Start_Prim_Status_Report
     End Function
 
     Public Sub New(ByVal Sndr As Object)
-        MyBase.New(59, Sndr)
+        MyBase.New(Id, Sndr)
 
     End Sub 'New - PSGeneric@Start_Status_Report
     'Copy
@@ -776,7 +775,7 @@ End Class 'Start_Status_Report
     Public Const Id As Integer = 60
 
     Public Sub New()
-        MyBase.New(60, Nothing)
+        MyBase.New(Id, Nothing)
     End Sub
 
 
@@ -796,7 +795,7 @@ End Class 'Start_Status_Report
     End Function
 
     Public Sub New(ByVal Sndr As Object)
-        MyBase.New(60, Sndr)
+        MyBase.New(Id, Sndr)
 
     End Sub 'New - PSGeneric@Status_Report_Completed
     'Copy
