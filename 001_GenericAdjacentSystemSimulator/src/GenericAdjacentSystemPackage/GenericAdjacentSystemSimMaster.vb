@@ -137,16 +137,16 @@ Inherits OSimMaster
       Dim CoreList As New List(Of Control)
       GetControlsOf(TheForm, CoreList)
       For Each c As Control In CoreList
-         Dim osc As OISimDevice = Nothing
+         Dim SimDev As OISimDevice = Nothing
          Try
             ' Implicit narrowing conversion: a control that does not implement OISimDevice throws
-            ' here, the catch leaves osc as Nothing, and the control is skipped rather than
+            ' here, the catch leaves SimDev as Nothing, and the control is skipped rather than
             ' aborting the build.
-            osc = c
+            SimDev = c
          Catch
          End Try
-         If osc IsNot Nothing Then
-            AddSimCores(osc)
+         If SimDev IsNot Nothing Then
+            AddSimCores(SimDev)
          End If
       Next
    End Sub
