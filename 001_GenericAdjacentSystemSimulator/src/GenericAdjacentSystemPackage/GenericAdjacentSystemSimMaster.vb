@@ -185,7 +185,6 @@ Inherits OSimMaster
          Dim CoreList As New List(Of Control)
          GetControlsOf(TheForm, CoreList)
          For Each c As Control In CoreList
-            Dim osc As OISimDevice = Nothing
             Try
                ' Late-bound member access, so Option Strict must stay off here. A control without
                ' a SySimTooltip member throws, the exception is swallowed, and that control is

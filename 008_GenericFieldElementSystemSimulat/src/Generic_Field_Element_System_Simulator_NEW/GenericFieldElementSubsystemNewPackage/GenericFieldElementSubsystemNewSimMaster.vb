@@ -229,7 +229,6 @@ Public Class GenericFieldElementSubsystemNewSimMaster
             Dim AllControls As New List(Of Control)
             GetControlsOf(TheForm, AllControls)
             For Each C As Control In AllControls
-                Dim SimDev As OISimDevice = Nothing
                 Try
                     ' X is declared As Object so that SySimTooltip is looked up at run time. A
                     ' control without that property raises an exception, the empty Catch swallows
