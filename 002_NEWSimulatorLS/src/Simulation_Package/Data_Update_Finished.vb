@@ -1,7 +1,7 @@
 Namespace Simulation_Package
 ''' <summary>
-''' Event message with no payload. Id must stay equal to the number passed to MyBase.New, because
-''' receivers select a handler by GetId.
+''' Event message with no payload. Id is passed to MyBase.New, and receivers select a handler by
+''' GetId.
 ''' </summary>
 <[Serializable]> _
 Class Data_Update_Finished
@@ -12,7 +12,7 @@ Implements Global.SySimFWK.ITextable
 		Public Const Id As Integer = 1
 	
 		Sub New()
-		MyBase.New(1, Nothing)
+		MyBase.New(Id, Nothing)
 		End Sub
 	
 		Public Overloads Overrides Function GetStudioId() As String
@@ -31,7 +31,7 @@ Implements Global.SySimFWK.ITextable
 		End Function
 	
 		Sub New(Sndr As Object)
-			MyBase.New(1, Sndr)
+			MyBase.New(Id, Sndr)
 		
 		End Sub
 	

@@ -11,9 +11,9 @@ Namespace Simulation_Package
 	Implements ICopyable, ITextable
 	Public Const Id As Integer = 4
 	Sub New()
-		' The literal passed to MyBase.New repeats Id and must be changed together with it. The
-		' values 4 to 25 are each used by exactly one class in this file.
-		MyBase.New(4, Nothing)
+		' MyBase.New takes the class's Id. The values 4 to 25 are each used by exactly one class in
+		' this file.
+		MyBase.New(Id, Nothing)
 	End Sub
 	Public Overrides Function GetStudioId() As String
 		' A fixed text for this class. Every class in this file returns a different one.
@@ -33,7 +33,7 @@ Namespace Simulation_Package
 	''' class.
 	''' </summary>
 	Sub New(Sndr As Object)
-		MyBase.New(4, Sndr)
+		MyBase.New(Id, Sndr)
 	End Sub
 	Public Overridable Overloads Function Copy(POrigin As ICopyable) As Boolean Implements ICopyable.Copy
 		Copy = False
@@ -59,7 +59,7 @@ End Class
 	Implements ICopyable, ITextable
 	Public Const Id As Integer = 5
 	Sub New()
-		MyBase.New(5, Nothing)
+		MyBase.New(Id, Nothing)
 	End Sub
 	Public Overrides Function GetStudioId() As String
 		Return "3f7ce166-2108-410d-8016-aa06ec1f935e"
@@ -72,7 +72,7 @@ End Class
 	End Function
 
 	Sub New(Sndr As Object)
-		MyBase.New(5, Sndr)
+		MyBase.New(Id, Sndr)
 	End Sub
 	Public Overridable Overloads Function Copy(POrigin As ICopyable) As Boolean Implements ICopyable.Copy
 		Copy = False
@@ -94,7 +94,7 @@ End Class
 	Implements ICopyable, ITextable
 	Public Const Id As Integer = 6
 	Sub New()
-		MyBase.New(6, Nothing)
+		MyBase.New(Id, Nothing)
 	End Sub
 	Public Overrides Function GetStudioId() As String
 		Return "43d2568f-f9e5-4e3f-b652-23542d4d1205"
@@ -107,7 +107,7 @@ End Class
 	End Function
 
 	Sub New(Sndr As Object)
-		MyBase.New(6, Sndr)
+		MyBase.New(Id, Sndr)
 	End Sub
 	Public Overridable Overloads Function Copy(POrigin As ICopyable) As Boolean Implements ICopyable.Copy
 		Copy = False
@@ -131,7 +131,7 @@ End Class
 	''' afterwards.
 	''' </summary>
 	Sub New(CommandedLuminosityState As LuminosityState)
-		MyBase.New(7, Nothing)
+		MyBase.New(Id, Nothing)
 		Me.CommandedLuminosityState = CommandedLuminosityState
 	End Sub
 	Public Overrides Function GetStudioId() As String
@@ -148,7 +148,7 @@ End Class
 	''' CommandedLuminosityState is not set here and keeps its default value.
 	''' </summary>
 	Sub New(Sndr As Object)
-		MyBase.New(7, Sndr)
+		MyBase.New(Id, Sndr)
 	End Sub
 	Public CommandedLuminosityState As LuminosityState
 	Public Overridable Overloads Function Copy(POrigin As ICopyable) As Boolean Implements ICopyable.Copy
@@ -183,7 +183,7 @@ End Class
 	Implements ICopyable, ITextable
 	Public Const Id As Integer = 8
 	Sub New()
-		MyBase.New(8, Nothing)
+		MyBase.New(Id, Nothing)
 	End Sub
 	Public Overrides Function GetStudioId() As String
 		Return "4cbf9fcc-c130-4977-9da7-78ce482af7e0"
@@ -196,7 +196,7 @@ End Class
 	End Function
 
 	Sub New(Sndr As Object)
-		MyBase.New(8, Sndr)
+		MyBase.New(Id, Sndr)
 	End Sub
 	Public Overridable Overloads Function Copy(POrigin As ICopyable) As Boolean Implements ICopyable.Copy
 		Copy = False
@@ -221,7 +221,7 @@ End Class
 	''' As with the other value constructors, the sender is Nothing.
 	''' </summary>
 	Sub New(ReportedResetReason As ResetReason)
-		MyBase.New(9, Nothing)
+		MyBase.New(Id, Nothing)
 		Me.ReportedResetReason = ReportedResetReason
 	End Sub
 	Public Overrides Function GetStudioId() As String
@@ -238,7 +238,7 @@ End Class
 	''' ReportedResetReason keeps its default value with this constructor.
 	''' </summary>
 	Sub New(Sndr As Object)
-		MyBase.New(9, Sndr)
+		MyBase.New(Id, Sndr)
 	End Sub
 	Public ReportedResetReason As ResetReason
 	Public Overridable Overloads Function Copy(POrigin As ICopyable) As Boolean Implements ICopyable.Copy
@@ -265,7 +265,7 @@ End Class
 	Implements ICopyable, ITextable
 	Public Const Id As Integer = 10
 	Sub New()
-		MyBase.New(10, Nothing)
+		MyBase.New(Id, Nothing)
 	End Sub
 	Public Overrides Function GetStudioId() As String
 		Return "6bd30c55-f317-47f1-8b1e-1b6becf9e5a8"
@@ -278,7 +278,7 @@ End Class
 	End Function
 
 	Sub New(Sndr As Object)
-		MyBase.New(10, Sndr)
+		MyBase.New(Id, Sndr)
 	End Sub
 	Public Overridable Overloads Function Copy(POrigin As ICopyable) As Boolean Implements ICopyable.Copy
 		Copy = False
@@ -300,7 +300,7 @@ End Class
 	Implements ICopyable, ITextable
 	Public Const Id As Integer = 11
 	Sub New()
-		MyBase.New(11, Nothing)
+		MyBase.New(Id, Nothing)
 	End Sub
 	Public Overrides Function GetStudioId() As String
 		Return "75d93039-5486-4c1e-9d35-9a6158c91822"
@@ -313,7 +313,7 @@ End Class
 	End Function
 
 	Sub New(Sndr As Object)
-		MyBase.New(11, Sndr)
+		MyBase.New(Id, Sndr)
 	End Sub
 	Public Overridable Overloads Function Copy(POrigin As ICopyable) As Boolean Implements ICopyable.Copy
 		Copy = False
@@ -339,7 +339,7 @@ End Class
 	''' default.
 	''' </summary>
 	Sub New(RequestedCloseReason As CloseReason)
-		MyBase.New(12, Nothing)
+		MyBase.New(Id, Nothing)
 		Me.RequestedCloseReason = RequestedCloseReason
 	End Sub
 	Public Overrides Function GetStudioId() As String
@@ -353,7 +353,7 @@ End Class
 	End Function
 
 	Sub New(Sndr As Object)
-		MyBase.New(12, Sndr)
+		MyBase.New(Id, Sndr)
 	End Sub
 	Public RequestedCloseReason As CloseReason
 	Public Overridable Overloads Function Copy(POrigin As ICopyable) As Boolean Implements ICopyable.Copy
@@ -380,7 +380,7 @@ End Class
 	Implements ICopyable, ITextable
 	Public Const Id As Integer = 13
 	Sub New()
-		MyBase.New(13, Nothing)
+		MyBase.New(Id, Nothing)
 	End Sub
 	Public Overrides Function GetStudioId() As String
 		Return "8d96e6cf-5511-4450-aeb0-86dbede3f6e2"
@@ -393,7 +393,7 @@ End Class
 	End Function
 
 	Sub New(Sndr As Object)
-		MyBase.New(13, Sndr)
+		MyBase.New(Id, Sndr)
 	End Sub
 	Public Overridable Overloads Function Copy(POrigin As ICopyable) As Boolean Implements ICopyable.Copy
 		Copy = False
@@ -419,7 +419,7 @@ End Class
 	''' equal to "" in Copy.
 	''' </summary>
 	Sub New(Result As String,ChecksumData As String,PDIVersion As String)
-		MyBase.New(14, Nothing)
+		MyBase.New(Id, Nothing)
 		Me.Result = Result
 		Me.ChecksumData = ChecksumData
 		Me.PDIVersion = PDIVersion
@@ -439,7 +439,7 @@ End Class
 	''' copied in.
 	''' </summary>
 	Sub New(Sndr As Object)
-		MyBase.New(14, Sndr)
+		MyBase.New(Id, Sndr)
 	End Sub
 	Public Result As String
 	Public ChecksumData As String
@@ -481,7 +481,7 @@ End Class
 	Implements ICopyable, ITextable
 	Public Const Id As Integer = 15
 	Sub New()
-		MyBase.New(15, Nothing)
+		MyBase.New(Id, Nothing)
 	End Sub
 	Public Overrides Function GetStudioId() As String
 		Return "a9926753-601e-4061-81e7-39f4d179e28f"
@@ -494,7 +494,7 @@ End Class
 	End Function
 
 	Sub New(Sndr As Object)
-		MyBase.New(15, Sndr)
+		MyBase.New(Id, Sndr)
 	End Sub
 	Public Overridable Overloads Function Copy(POrigin As ICopyable) As Boolean Implements ICopyable.Copy
 		Copy = False
@@ -516,7 +516,7 @@ End Class
 	Implements ICopyable, ITextable
 	Public Const Id As Integer = 16
 	Sub New()
-		MyBase.New(16, Nothing)
+		MyBase.New(Id, Nothing)
 	End Sub
 	Public Overrides Function GetStudioId() As String
 		Return "af0ad5d1-8890-45db-8b0d-e0d28adf54ba"
@@ -529,7 +529,7 @@ End Class
 	End Function
 
 	Sub New(Sndr As Object)
-		MyBase.New(16, Sndr)
+		MyBase.New(Id, Sndr)
 	End Sub
 	Public Overridable Overloads Function Copy(POrigin As ICopyable) As Boolean Implements ICopyable.Copy
 		Copy = False
@@ -551,7 +551,7 @@ End Class
 	Implements ICopyable, ITextable
 	Public Const Id As Integer = 17
 	Sub New()
-		MyBase.New(17, Nothing)
+		MyBase.New(Id, Nothing)
 	End Sub
 	Public Overrides Function GetStudioId() As String
 		Return "b457fc19-ab60-4795-b1d9-72d745b4e721"
@@ -564,7 +564,7 @@ End Class
 	End Function
 
 	Sub New(Sndr As Object)
-		MyBase.New(17, Sndr)
+		MyBase.New(Id, Sndr)
 	End Sub
 	Public Overridable Overloads Function Copy(POrigin As ICopyable) As Boolean Implements ICopyable.Copy
 		Copy = False
@@ -586,7 +586,7 @@ End Class
 	Implements ICopyable, ITextable
 	Public Const Id As Integer = 18
 	Sub New()
-		MyBase.New(18, Nothing)
+		MyBase.New(Id, Nothing)
 	End Sub
 	Public Overrides Function GetStudioId() As String
 		Return "b83e8378-4f8a-4dbd-acd7-1ea862a10b1e"
@@ -599,7 +599,7 @@ End Class
 	End Function
 
 	Sub New(Sndr As Object)
-		MyBase.New(18, Sndr)
+		MyBase.New(Id, Sndr)
 	End Sub
 	Public Overridable Overloads Function Copy(POrigin As ICopyable) As Boolean Implements ICopyable.Copy
 		Copy = False
@@ -621,7 +621,7 @@ End Class
 	Implements ICopyable, ITextable
 	Public Const Id As Integer = 19
 	Sub New()
-		MyBase.New(19, Nothing)
+		MyBase.New(Id, Nothing)
 	End Sub
 	Public Overrides Function GetStudioId() As String
 		Return "bc8e2ca2-2c25-4585-ba3b-ec695bccfc35"
@@ -634,7 +634,7 @@ End Class
 	End Function
 
 	Sub New(Sndr As Object)
-		MyBase.New(19, Sndr)
+		MyBase.New(Id, Sndr)
 	End Sub
 	Public Overridable Overloads Function Copy(POrigin As ICopyable) As Boolean Implements ICopyable.Copy
 		Copy = False
@@ -659,7 +659,7 @@ End Class
 	''' The sender is Nothing; New(Sndr) leaves ReportedLuminosityState at its default.
 	''' </summary>
 	Sub New(ReportedLuminosityState As LuminosityState)
-		MyBase.New(20, Nothing)
+		MyBase.New(Id, Nothing)
 		Me.ReportedLuminosityState = ReportedLuminosityState
 	End Sub
 	Public Overrides Function GetStudioId() As String
@@ -673,7 +673,7 @@ End Class
 	End Function
 
 	Sub New(Sndr As Object)
-		MyBase.New(20, Sndr)
+		MyBase.New(Id, Sndr)
 	End Sub
 	Public ReportedLuminosityState As LuminosityState
 	Public Overridable Overloads Function Copy(POrigin As ICopyable) As Boolean Implements ICopyable.Copy
@@ -701,7 +701,7 @@ End Class
 	Implements ICopyable, ITextable
 	Public Const Id As Integer = 21
 	Sub New()
-		MyBase.New(21, Nothing)
+		MyBase.New(Id, Nothing)
 	End Sub
 	Public Overrides Function GetStudioId() As String
 		Return "c465a7a2-8d11-4059-956f-5c6cde24c0e6"
@@ -714,7 +714,7 @@ End Class
 	End Function
 
 	Sub New(Sndr As Object)
-		MyBase.New(21, Sndr)
+		MyBase.New(Id, Sndr)
 	End Sub
 	Public Overridable Overloads Function Copy(POrigin As ICopyable) As Boolean Implements ICopyable.Copy
 		Copy = False
@@ -736,7 +736,7 @@ End Class
 	Implements ICopyable, ITextable
 	Public Const Id As Integer = 22
 	Sub New()
-		MyBase.New(22, Nothing)
+		MyBase.New(Id, Nothing)
 	End Sub
 	Public Overrides Function GetStudioId() As String
 		Return "cf0d7c83-4544-472f-ab79-b5b3ac3f1c19"
@@ -749,7 +749,7 @@ End Class
 	End Function
 
 	Sub New(Sndr As Object)
-		MyBase.New(22, Sndr)
+		MyBase.New(Id, Sndr)
 	End Sub
 	Public Overridable Overloads Function Copy(POrigin As ICopyable) As Boolean Implements ICopyable.Copy
 		Copy = False
@@ -771,7 +771,7 @@ End Class
 	Implements ICopyable, ITextable
 	Public Const Id As Integer = 23
 	Sub New()
-		MyBase.New(23, Nothing)
+		MyBase.New(Id, Nothing)
 	End Sub
 	Public Overrides Function GetStudioId() As String
 		Return "d803971d-349b-416b-954b-4a23407817d3"
@@ -784,7 +784,7 @@ End Class
 	End Function
 
 	Sub New(Sndr As Object)
-		MyBase.New(23, Sndr)
+		MyBase.New(Id, Sndr)
 	End Sub
 	Public Overridable Overloads Function Copy(POrigin As ICopyable) As Boolean Implements ICopyable.Copy
 		Copy = False
@@ -806,7 +806,7 @@ End Class
 	Implements ICopyable, ITextable
 	Public Const Id As Integer = 24
 	Sub New()
-		MyBase.New(24, Nothing)
+		MyBase.New(Id, Nothing)
 	End Sub
 	Public Overrides Function GetStudioId() As String
 		Return "dd9a0c5d-58f3-4355-8a11-22d041169de2"
@@ -819,7 +819,7 @@ End Class
 	End Function
 
 	Sub New(Sndr As Object)
-		MyBase.New(24, Sndr)
+		MyBase.New(Id, Sndr)
 	End Sub
 	Public Overridable Overloads Function Copy(POrigin As ICopyable) As Boolean Implements ICopyable.Copy
 		Copy = False
@@ -845,7 +845,7 @@ End Class
 	''' ToText.
 	''' </summary>
 	Sub New(ReportedSignalAspectState As SignalAspectState,ReportedDarkState As Boolean)
-		MyBase.New(25, Nothing)
+		MyBase.New(Id, Nothing)
 		Me.ReportedSignalAspectState = ReportedSignalAspectState
 		Me.ReportedDarkState = ReportedDarkState
 	End Sub
@@ -864,7 +864,7 @@ End Class
 	''' default value.
 	''' </summary>
 	Sub New(Sndr As Object)
-		MyBase.New(25, Sndr)
+		MyBase.New(Id, Sndr)
 	End Sub
 	Public ReportedSignalAspectState As SignalAspectState
 	Public ReportedDarkState As Boolean

@@ -12,9 +12,7 @@ Namespace Collection_of_signal_events.Internal_subsystem_events
         Public Const Id As Integer = 78
 
         Public Sub New(RequestedCloseReason As Simulation_Package.CloseReason)
-            ' The literal passed to the base must stay equal to Id, since it is repeated here
-            ' rather than taken from the constant.
-            MyBase.New(78)
+            MyBase.New(Id)
             Me.RequestedCloseReason = RequestedCloseReason
 
         End Sub
@@ -34,7 +32,7 @@ Namespace Collection_of_signal_events.Internal_subsystem_events
         ''' RequestedCloseReason keeps its default value until it is set or copied.
         ''' </summary>
         Public Sub New(ByVal Sndr As Object)
-            MyBase.New(78, Sndr)
+            MyBase.New(Id, Sndr)
 
         End Sub
 
@@ -76,7 +74,7 @@ Namespace Collection_of_signal_events.Internal_subsystem_events
         Public Const Id As Integer = 79
 
         Public Sub New()
-            MyBase.New(79)
+            MyBase.New(Id)
 
 
         End Sub
@@ -93,7 +91,7 @@ Namespace Collection_of_signal_events.Internal_subsystem_events
         End Function
 
         Public Sub New(ByVal Sndr As Object)
-            MyBase.New(79, Sndr)
+            MyBase.New(Id, Sndr)
 
         End Sub
 
@@ -126,7 +124,7 @@ Namespace Collection_of_signal_events.Internal_subsystem_events
         Public Const Id As Integer = 80
 
         Public Sub New(PDI_Version As String)
-            MyBase.New(80)
+            MyBase.New(Id)
             Me.PDI_Version = PDI_Version
 
         End Sub
@@ -146,7 +144,7 @@ Namespace Collection_of_signal_events.Internal_subsystem_events
         ''' PDI_Version stays Nothing until it is set or copied.
         ''' </summary>
         Public Sub New(ByVal Sndr As Object)
-            MyBase.New(80, Sndr)
+            MyBase.New(Id, Sndr)
 
         End Sub
 
