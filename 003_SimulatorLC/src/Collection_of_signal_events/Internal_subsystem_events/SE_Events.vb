@@ -41,17 +41,17 @@ Namespace Collection_of_signal_events.Internal_subsystem_events
         ''' message reports no change.
         ''' </summary>
         Public Overridable Function Copy(ByVal POrigin As SySimFWK.ICopyable) As Boolean Implements SySimFWK.ICopyable.Copy
-            Dim Tmp As Boolean = False
+            Dim Changed As Boolean = False
             If Not POrigin Is Nothing Then
                 ' CType throws InvalidCastException when POrigin is any other message type; only
                 ' Nothing is skipped.
                 Dim Origin As Cd_Close_PDI = CType(POrigin, Cd_Close_PDI)
                 If Me.RequestedCloseReason <> Origin.RequestedCloseReason Then
                     Me.RequestedCloseReason = Origin.RequestedCloseReason
-                    Tmp = True
+                    Changed = True
                 End If
             End If
-            Return Tmp
+            Return Changed
         End Function
 
         Public Overridable Sub ToText(ByRef Txt As String, ByVal ShowContainment As Boolean) Implements SySimFWK.ITextable.ToText
@@ -96,12 +96,12 @@ Namespace Collection_of_signal_events.Internal_subsystem_events
         End Sub
 
         Public Overridable Function Copy(ByVal POrigin As SySimFWK.ICopyable) As Boolean Implements SySimFWK.ICopyable.Copy
-            Dim Tmp As Boolean = False
+            Dim Changed As Boolean = False
             If Not POrigin Is Nothing Then
                 Dim Origin As Cd_Initialisation_Request = CType(POrigin, Cd_Initialisation_Request)
             End If
             ' There are no fields to copy, so this always returns False.
-            Return Tmp
+            Return Changed
         End Function
 
         Public Overridable Sub ToText(ByRef Txt As String, ByVal ShowContainment As Boolean) Implements SySimFWK.ITextable.ToText
@@ -149,17 +149,17 @@ Namespace Collection_of_signal_events.Internal_subsystem_events
         End Sub
 
         Public Overridable Function Copy(ByVal POrigin As SySimFWK.ICopyable) As Boolean Implements SySimFWK.ICopyable.Copy
-            Dim Tmp As Boolean = False
+            Dim Changed As Boolean = False
             If Not POrigin Is Nothing Then
                 Dim Origin As Cd_PDI_Version_Check = CType(POrigin, Cd_PDI_Version_Check)
                 ' VB string comparison treats Nothing and "" as equal, so copying one over the
                 ' other is not done and not reported.
                 If Me.PDI_Version <> Origin.PDI_Version Then
                     Me.PDI_Version = Origin.PDI_Version
-                    Tmp = True
+                    Changed = True
                 End If
             End If
-            Return Tmp
+            Return Changed
         End Function
 
         Public Overridable Sub ToText(ByRef Txt As String, ByVal ShowContainment As Boolean) Implements SySimFWK.ITextable.ToText
