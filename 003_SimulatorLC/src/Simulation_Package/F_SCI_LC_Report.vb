@@ -200,7 +200,7 @@ Namespace Simulation_Package
             Dim tar As F_SCI_LC_Report = Target
             tar.Sender = Msg.GetSender
             Select Case Msg.GetId
-                Case 5
+                Case Start_Status_Report.Id
                     tar.RtsStart_Status_Report()
             End Select
         End Sub
