@@ -1227,18 +1227,18 @@ Public Class F_SCI_LS_Receive
 			' Stored before dispatch so that handlers run for this message see its sender.
 			pInstance.Sender = Msg.GetSender()
 
-			' Ids 26 and 7 are the only handled messages, and any other id is dropped. CType
+			' Cd_Indicate_Signal_Aspect and Cd_Set_Luminosity are the only handled messages, and any other id is dropped. CType
 			' throws InvalidCastException if a message with one of these ids is not of the
 			' expected type.
 			Select Case Msg.GetId()
 
-				Case 26
+				Case Cd_Indicate_Signal_Aspect.Id
 					With CType(Msg, Cd_Indicate_Signal_Aspect)
 						pInstance.RtsCd_Indicate_Signal_Aspect(.CommandedSignalAspectState, .CommandedDarkState)
 
 					End With
 
-				Case 7
+				Case Cd_Set_Luminosity.Id
 					With CType(Msg, Cd_Set_Luminosity)
 						pInstance.RtsCd_Set_Luminosity(.CommandedLuminosityState)
 

@@ -1261,9 +1261,9 @@ Namespace Simulation_Package
             Dim MsgId As Integer = Msg.GetId
 
             Select Case MsgId
-                ' Only message id 3 is handled. It is cast to Start_Status_Report and starts
+                ' Only Start_Status_Report is handled. It is cast to Start_Status_Report and starts
                 ' reporting, and every other id is ignored.
-                Case 3
+                Case Start_Status_Report.Id
                     Dim StartMessage As Start_Status_Report = CType(Msg, Start_Status_Report)
                     TargetInstance.RtsStart_Status_Report()
             End Select

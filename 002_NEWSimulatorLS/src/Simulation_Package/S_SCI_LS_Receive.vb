@@ -29,7 +29,7 @@ Public Class S_SCI_LS_Receive
 	
 			''' <summary>
 			''' Sender is stored before the handler runs so the handler can see who sent the
-			''' message. Message ids other than 25 and 20 are dropped without effect.
+			''' message. Messages other than Msg_Indicated_Signal_Aspect and Msg_Set_Luminosity are dropped without effect.
 			''' </summary>
 			Public Overrides Sub DispatchOne(Target As SMQueued, Msg As SMMessage)
 				Dim TMsg As Msg_Indicated_Signal_Aspect
@@ -41,10 +41,10 @@ Public Class S_SCI_LS_Receive
 				ThisT.Sender = Msg.GetSender()
 			
 				Select Case Msg.GetId()
-					Case 25
+					Case Msg_Indicated_Signal_Aspect.Id
 						TMsg = CType(Msg, Msg_Indicated_Signal_Aspect)
 						ThisT.RtsMsg_Indicated_Signal_Aspect(TMsg.ReportedSignalAspectState,TMsg.ReportedDarkState)
-					Case 20
+					Case Msg_Set_Luminosity.Id
 						PMsg = CType(Msg, Msg_Set_Luminosity)
 						ThisT.RtsMsg_Set_Luminosity(PMsg.ReportedLuminosityState)
 				End Select

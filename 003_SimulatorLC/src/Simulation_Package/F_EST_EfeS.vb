@@ -138,28 +138,28 @@ Namespace Simulation_Package
          ThisF_EST_EfeS.Sender = Msg.GetSender()
 
          Select Case Msg.GetId()
-            Case 34
+            Case PDI_Connection_Closed.Id
                Dim PDI_Connection_ClosedMsg As PDI_Connection_Closed = CType(Msg, PDI_Connection_Closed)
                ThisF_EST_EfeS.RtsPDI_Connection_Closed()
-            Case 10
+            Case PDI_Released_For_Maintenance.Id
                Dim PDI_Released_For_MaintenanceMsg As PDI_Released_For_Maintenance = CType(Msg, PDI_Released_For_Maintenance)
                ThisF_EST_EfeS.RtsPDI_Released_For_Maintenance()
-            Case 0
+            Case MDM_Triggered_Reset.Id
                Dim MDM_Triggered_ResetMsg As MDM_Triggered_Reset = CType(Msg, MDM_Triggered_Reset)
                ThisF_EST_EfeS.RtsMDM_Triggered_Reset()
-            Case 30
+            Case Reboot_Required.Id
                Dim Reboot_RequiredMsg As Reboot_Required = CType(Msg, Reboot_Required)
                ThisF_EST_EfeS.RtsReboot_Required()
-            Case 2
+            Case Data_Update_Finished.Id
                Dim Data_Update_FinishedMsg As Data_Update_Finished = CType(Msg, Data_Update_Finished)
                ThisF_EST_EfeS.RtsData_Update_Finished()
-            Case 13
+            Case PDI_Connection_Established.Id
                Dim PDI_Connection_EstablishedMsg As PDI_Connection_Established = CType(Msg, PDI_Connection_Established)
                ThisF_EST_EfeS.RtsPDI_Connection_Established()
-            Case 23
+            Case MDM_Commanded_Maintenance.Id
                Dim MDM_Commanded_MaintenanceMsg As MDM_Commanded_Maintenance = CType(Msg, MDM_Commanded_Maintenance)
                ThisF_EST_EfeS.RtsMDM_Commanded_Maintenance()
-            Case 37
+            Case PDI_Connection_Started.Id
                Dim PDI_Connection_StartedMsg As PDI_Connection_Started = CType(Msg, PDI_Connection_Started)
                ThisF_EST_EfeS.RtsPDI_Connection_Started()
          End Select

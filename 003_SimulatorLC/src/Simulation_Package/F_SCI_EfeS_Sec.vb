@@ -2266,37 +2266,37 @@ Public Class F_SCI_EfeS_Sec
             Instance.Sender = Msg.GetSender
 
             Select Case Msg.GetId
-                Case 20
+                Case Cd_Close_PDI.Id
                     Dim SpecificMsg As Cd_Close_PDI = CType(Msg, Cd_Close_PDI)
 
                     Instance.RtsCd_Close_PDI(SpecificMsg.RequestedCloseReason)
 
-                Case 9
+                Case Cd_Release_PDI_for_Maintenance.Id
                     Dim SpecificMsg As Cd_Release_PDI_for_Maintenance = CType(Msg, Cd_Release_PDI_for_Maintenance)
 
                     Instance.RtsCd_Release_PDI_for_Maintenance()
 
-                Case 3
+                Case NotReady_For_PDI_Connection.Id
                     Dim SpecificMsg As NotReady_For_PDI_Connection = CType(Msg, NotReady_For_PDI_Connection)
 
                     Instance.RtsNotReady_For_PDI_Connection()
 
-                Case 21
+                Case Cd_Initialisation_Request.Id
                     Dim SpecificMsg As Cd_Initialisation_Request = CType(Msg, Cd_Initialisation_Request)
 
                     Instance.RtsCd_Initialisation_Request()
 
-                Case 28
+                Case Status_Report_Completed.Id
                     Dim SpecificMsg As Status_Report_Completed = CType(Msg, Status_Report_Completed)
 
                     Instance.RtsStatus_Report_Completed()
 
-                Case 38
+                Case Cd_PDI_Version_Check.Id
                     Dim SpecificMsg As Cd_PDI_Version_Check = CType(Msg, Cd_PDI_Version_Check)
 
                     Instance.RtsCd_PDI_Version_Check(SpecificMsg.PDI_Version)
 
-                Case 16
+                Case Ready_For_PDI_Connection.Id
                     Dim SpecificMsg As Ready_For_PDI_Connection = CType(Msg, Ready_For_PDI_Connection)
 
                     Instance.RtsReady_For_PDI_Connection()

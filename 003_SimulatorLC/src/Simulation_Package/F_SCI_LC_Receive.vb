@@ -1415,16 +1415,16 @@ Namespace Simulation_Package
       Dim TheTarget As F_SCI_LC_Receive = CType(Target, F_SCI_LC_Receive)
       TheTarget.Sender = Msg.GetSender
       Select Case Msg.GetId
-        Case 12 ' Cd_Deactivation
+        Case Cd_Deactivation.Id
           Dim CastMsg As Cd_Deactivation = CType(Msg, Cd_Deactivation)
           TheTarget.RtsCd_Deactivation(CastMsg.CommandedDeactivationState)
-        Case 7 ' Cd_Activation
+        Case Cd_Activation.Id
           Dim CastMsg As Cd_Activation = CType(Msg, Cd_Activation)
           TheTarget.RtsCd_Activation(CastMsg.CommandedActivationState)
-        Case 26 ' Cd_Isolate_LC
+        Case Cd_Isolate_LC.Id
           Dim CastMsg As Cd_Isolate_LC = CType(Msg, Cd_Isolate_LC)
           TheTarget.RtsCd_Isolate_LC(CastMsg.CommandedIsolateState)
-        Case 6 ' Cd_Local_Operation_Handover
+        Case Cd_Local_Operation_Handover.Id
           Dim CastMsg As Cd_Local_Operation_Handover = CType(Msg, Cd_Local_Operation_Handover)
           TheTarget.RtsCd_Local_Operation_Handover(CastMsg.CommandedHandoverState)
       End Select

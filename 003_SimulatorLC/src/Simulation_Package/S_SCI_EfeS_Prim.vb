@@ -28,22 +28,22 @@ Namespace Simulation_Package
 			Dim tar As S_SCI_EfeS_Prim = Target
 			tar.Sender = Msg.GetSender
 			Select Case Msg.GetId
-				Case 22
+				Case Msg_PDI_Version_Check.Id
 					Dim LocalMsg As Msg_PDI_Version_Check = Msg
 					tar.RtsMsg_PDI_Version_Check(LocalMsg.Result, LocalMsg.ChecksumData, LocalMsg.PDIVersion)
-				Case 27
+				Case Msg_PDI_Available.Id
 					Dim LocalMsg As Msg_PDI_Available = Msg
 					tar.RtsMsg_PDI_Available()
-				Case 11
+				Case Msg_Start_Initialisation.Id
 					Dim LocalMsg As Msg_Start_Initialisation = Msg
 					tar.RtsMsg_Start_Initialisation()
-				Case 15
+				Case Msg_Reset_PDI.Id
 					Dim LocalMsg As Msg_Reset_PDI = Msg
 					tar.RtsMsg_Reset_PDI(LocalMsg.ReportedResetReason)
-				Case 18
+				Case Msg_Initialisation_Completed.Id
 					Dim LocalMsg As Msg_Initialisation_Completed = Msg
 					tar.RtsMsg_Initialisation_Completed()
-				Case 29
+				Case Msg_PDI_Not_Available.Id
 					Dim LocalMsg As Msg_PDI_Not_Available = Msg
 					tar.RtsMsg_PDI_Not_Available()
 			End Select

@@ -789,37 +789,37 @@ Public Class S_SCI_LC_Receive
             ' Ids not listed here match no case and the message is ignored without any output.
             Select Case Msg.GetId
 
-                Case 24  'Detection_Element_Status
+                Case Msg_Detection_Element_Status.Id
                     Dim TheMsg As Msg_Detection_Element_Status = Msg
 
                     TheTarget.RtsMsg_Detection_Element_Status(TheMsg.ReportedDetectionElementStatusState)
 
-                Case 14  'LC_Failure_Status
+                Case Msg_LC_Failure_Status.Id
                     Dim TheMsg As Msg_LC_Failure_Status = Msg
 
                     TheTarget.RtsMsg_LC_Failure_Status(TheMsg.ReportedNonCriticalFailureState, TheMsg.ReportedCriticalFailureState)
 
-                Case 25  'LC_Functional_Status
+                Case Msg_LC_Functional_Status.Id
                     Dim TheMsg As Msg_LC_Functional_Status = Msg
 
                     TheTarget.RtsMsg_LC_Functional_Status(TheMsg.ReportedActivationlStatusState)
 
-                Case 4  'LC_Monitoring_Status
+                Case Msg_LC_Monitoring_Status.Id
                     Dim TheMsg As Msg_LC_Monitoring_Status = Msg
 
                     TheTarget.RtsMsg_LC_Monitoring_Status(TheMsg.ReportedTimeOverrunState, TheMsg.ReportedChangedMonitoringParameter)
 
-                Case 1  'Local_Operation_Handover
+                Case Msg_Local_Operation_Handover.Id
                     Dim TheMsg As Msg_Local_Operation_Handover = Msg
 
                     TheTarget.RtsMsg_Local_Operation_Handover(TheMsg.ReportedLocalOperationHandoverState)
 
-                Case 35  'Local_Request
+                Case Msg_Local_Request.Id
                     Dim TheMsg As Msg_Local_Request = Msg
 
                     TheTarget.RtsMsg_Local_Request(TheMsg.ReportedLocalRequestState)
 
-                Case 17  'Obstacle_Detection_Status
+                Case Msg_Obstacle_Detection_Status.Id
                     Dim TheMsg As Msg_Obstacle_Detection_Status = Msg
 
                     TheTarget.RtsMsg_Obstacle_Detection(TheMsg.ReportedObstacleDetectionStatusState)
