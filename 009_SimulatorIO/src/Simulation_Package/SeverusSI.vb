@@ -22,11 +22,11 @@ Namespace Simulation_Package
             ''' input. A non-Nothing POrigin of another type makes CType throw InvalidCastException.
             ''' </summary>
             Public Overridable Function [Copy](ByVal POrigin As SySimFWK.ICopyable) As Boolean Implements SySimFWK.ICopyable.Copy
-                Dim Lsg As Boolean = False
+                Dim Modified As Boolean = False
                 If Not (POrigin Is Nothing) Then
-                    Dim Dtt As SCI_GEN = CType(POrigin,SCI_GEN)
+                    Dim Origin As SCI_GEN = CType(POrigin,SCI_GEN)
                 End If
-                Return Lsg
+                Return Modified
             End Function
             
             ''' <summary>
@@ -56,14 +56,14 @@ Namespace Simulation_Package
             ''' type still makes CType throw InvalidCastException.
             ''' </summary>
             Public Function AssignFlow(ByVal POrigin As SySimFWK.IFlowSpecification, ByVal Conjugated As Boolean) As Boolean Implements SySimFWK.IFlowSpecification.AssignFlow
-                Dim Lsg As Boolean = False
+                Dim Modified As Boolean = False
                 If Not (POrigin Is Nothing) Then
-                    Dim Dtt As SCI_GEN = CType(POrigin,SCI_GEN)
+                    Dim Origin As SCI_GEN = CType(POrigin,SCI_GEN)
                     If Not Conjugated Then
                     Else
                     End If
                 End If
-                Return Lsg
+                Return Modified
             End Function
         End Class
         
@@ -89,11 +89,11 @@ Namespace Simulation_Package
             ''' Nothing and not a SCI_IO_1.
             ''' </summary>
             Public Overridable Function [Copy](ByVal POrigin As SySimFWK.ICopyable) As Boolean Implements SySimFWK.ICopyable.Copy
-                Dim Lsg As Boolean = False
+                Dim Modified As Boolean = False
                 If Not (POrigin Is Nothing) Then
-                    Dim Dtt As SCI_IO_1 = CType(POrigin,SCI_IO_1)
+                    Dim Origin As SCI_IO_1 = CType(POrigin,SCI_IO_1)
                 End If
-                Return Lsg
+                Return Modified
             End Function
             
             ''' <summary>
@@ -121,14 +121,14 @@ Namespace Simulation_Package
             ''' at the cast.
             ''' </summary>
             Public Function AssignFlow(ByVal POrigin As SySimFWK.IFlowSpecification, ByVal Conjugated As Boolean) As Boolean Implements SySimFWK.IFlowSpecification.AssignFlow
-                Dim Lsg As Boolean = False
+                Dim Modified As Boolean = False
                 If Not (POrigin Is Nothing) Then
-                    Dim Dtt As SCI_IO_1 = CType(POrigin,SCI_IO_1)
+                    Dim Origin As SCI_IO_1 = CType(POrigin,SCI_IO_1)
                     If Not Conjugated Then
                     Else
                     End If
                 End If
-                Return Lsg
+                Return Modified
             End Function
         End Class
         
@@ -153,11 +153,11 @@ Namespace Simulation_Package
             ''' POrigin that is not a SCI_IO_2.
             ''' </summary>
             Public Overridable Function [Copy](ByVal POrigin As SySimFWK.ICopyable) As Boolean Implements SySimFWK.ICopyable.Copy
-                Dim Lsg As Boolean = False
+                Dim Modified As Boolean = False
                 If Not (POrigin Is Nothing) Then
-                    Dim Dtt As SCI_IO_2 = CType(POrigin,SCI_IO_2)
+                    Dim Origin As SCI_IO_2 = CType(POrigin,SCI_IO_2)
                 End If
-                Return Lsg
+                Return Modified
             End Function
             
             ''' <summary>
@@ -185,14 +185,14 @@ Namespace Simulation_Package
             ''' at the cast.
             ''' </summary>
             Public Function AssignFlow(ByVal POrigin As SySimFWK.IFlowSpecification, ByVal Conjugated As Boolean) As Boolean Implements SySimFWK.IFlowSpecification.AssignFlow
-                Dim Lsg As Boolean = False
+                Dim Modified As Boolean = False
                 If Not (POrigin Is Nothing) Then
-                    Dim Dtt As SCI_IO_2 = CType(POrigin,SCI_IO_2)
+                    Dim Origin As SCI_IO_2 = CType(POrigin,SCI_IO_2)
                     If Not Conjugated Then
                     Else
                     End If
                 End If
-                Return Lsg
+                Return Modified
             End Function
         End Class
         
@@ -248,11 +248,11 @@ Namespace Simulation_Package
             ''' of another type throws InvalidCastException.
             ''' </summary>
             Public Overridable Function [Copy](ByVal POrigin As SySimFWK.ICopyable) As Boolean Implements SySimFWK.ICopyable.Copy
-                Dim Lsg As Boolean = False
+                Dim Modified As Boolean = False
                 If Not (POrigin Is Nothing) Then
-                    Dim Dtt As MDM_Triggered_Reset = CType(POrigin,MDM_Triggered_Reset)
+                    Dim Origin As MDM_Triggered_Reset = CType(POrigin,MDM_Triggered_Reset)
                 End If
-                Return Lsg
+                Return Modified
             End Function
             
             ''' <summary>
@@ -303,11 +303,11 @@ Namespace Simulation_Package
             ''' No fields, so always False. The cast throws for a POrigin of another type.
             ''' </summary>
             Public Overridable Function [Copy](ByVal POrigin As SySimFWK.ICopyable) As Boolean Implements SySimFWK.ICopyable.Copy
-                Dim Lsg As Boolean = False
+                Dim Modified As Boolean = False
                 If Not (POrigin Is Nothing) Then
-                    Dim Dtt As Data_Update_Finished = CType(POrigin,Data_Update_Finished)
+                    Dim Origin As Data_Update_Finished = CType(POrigin,Data_Update_Finished)
                 End If
-                Return Lsg
+                Return Modified
             End Function
             
             ''' <summary>
@@ -358,11 +358,11 @@ Namespace Simulation_Package
             ''' No fields, so always False. The cast throws for a POrigin of another type.
             ''' </summary>
             Public Overridable Function [Copy](ByVal POrigin As SySimFWK.ICopyable) As Boolean Implements SySimFWK.ICopyable.Copy
-                Dim Lsg As Boolean = False
+                Dim Modified As Boolean = False
                 If Not (POrigin Is Nothing) Then
-                    Dim Dtt As NotReady_For_PDI_Connection = CType(POrigin,NotReady_For_PDI_Connection)
+                    Dim Origin As NotReady_For_PDI_Connection = CType(POrigin,NotReady_For_PDI_Connection)
                 End If
-                Return Lsg
+                Return Modified
             End Function
             
             Public Overridable Sub ToText(ByRef Txt As String, ByVal ShowContainment As Boolean) Implements SySimFWK.ITextable.ToText
@@ -410,11 +410,11 @@ Namespace Simulation_Package
             ''' No fields, so always False. The cast throws for a POrigin of another type.
             ''' </summary>
             Public Overridable Function [Copy](ByVal POrigin As SySimFWK.ICopyable) As Boolean Implements SySimFWK.ICopyable.Copy
-                Dim Lsg As Boolean = False
+                Dim Modified As Boolean = False
                 If Not (POrigin Is Nothing) Then
-                    Dim Dtt As Start_Status_Report = CType(POrigin,Start_Status_Report)
+                    Dim Origin As Start_Status_Report = CType(POrigin,Start_Status_Report)
                 End If
-                Return Lsg
+                Return Modified
             End Function
             
             Public Overridable Sub ToText(ByRef Txt As String, ByVal ShowContainment As Boolean) Implements SySimFWK.ITextable.ToText
@@ -478,21 +478,21 @@ Namespace Simulation_Package
             ''' POrigin of another type throws InvalidCastException.
             ''' </summary>
             Public Overridable Function [Copy](ByVal POrigin As SySimFWK.ICopyable) As Boolean Implements SySimFWK.ICopyable.Copy
-                Dim Lsg As Boolean = False
+                Dim Modified As Boolean = False
                 If Not (POrigin Is Nothing) Then
-                    Dim Dtt As Cd_Set_Output_Channels = CType(POrigin,Cd_Set_Output_Channels)
+                    Dim Origin As Cd_Set_Output_Channels = CType(POrigin,Cd_Set_Output_Channels)
                     ' Comparison uses the "=" of OutputChannelControllableState, so what counts as
                     ' a change is decided by that type.
-                    If Not (CommandedOutputState1 = Dtt.CommandedOutputState1) Then
-                        CommandedOutputState1 = Dtt.CommandedOutputState1
-                        Lsg = True
+                    If Not (CommandedOutputState1 = Origin.CommandedOutputState1) Then
+                        CommandedOutputState1 = Origin.CommandedOutputState1
+                        Modified = True
                     End If
-                    If Not (CommandedOutputStateN = Dtt.CommandedOutputStateN) Then
-                        CommandedOutputStateN = Dtt.CommandedOutputStateN
-                        Lsg = True
+                    If Not (CommandedOutputStateN = Origin.CommandedOutputStateN) Then
+                        CommandedOutputStateN = Origin.CommandedOutputStateN
+                        Modified = True
                     End If
                 End If
-                Return Lsg
+                Return Modified
             End Function
             
             ''' <summary>
@@ -558,11 +558,11 @@ Namespace Simulation_Package
             ''' No fields, so always False. The cast throws for a POrigin of another type.
             ''' </summary>
             Public Overridable Function [Copy](ByVal POrigin As SySimFWK.ICopyable) As Boolean Implements SySimFWK.ICopyable.Copy
-                Dim Lsg As Boolean = False
+                Dim Modified As Boolean = False
                 If Not (POrigin Is Nothing) Then
-                    Dim Dtt As Cd_Release_PDI_for_Maintenance = CType(POrigin,Cd_Release_PDI_for_Maintenance)
+                    Dim Origin As Cd_Release_PDI_for_Maintenance = CType(POrigin,Cd_Release_PDI_for_Maintenance)
                 End If
-                Return Lsg
+                Return Modified
             End Function
             
             Public Overridable Sub ToText(ByRef Txt As String, ByVal ShowContainment As Boolean) Implements SySimFWK.ITextable.ToText
@@ -610,11 +610,11 @@ Namespace Simulation_Package
             ''' No fields, so always False. The cast throws for a POrigin of another type.
             ''' </summary>
             Public Overridable Function [Copy](ByVal POrigin As SySimFWK.ICopyable) As Boolean Implements SySimFWK.ICopyable.Copy
-                Dim Lsg As Boolean = False
+                Dim Modified As Boolean = False
                 If Not (POrigin Is Nothing) Then
-                    Dim Dtt As PDI_Released_For_Maintenance = CType(POrigin,PDI_Released_For_Maintenance)
+                    Dim Origin As PDI_Released_For_Maintenance = CType(POrigin,PDI_Released_For_Maintenance)
                 End If
-                Return Lsg
+                Return Modified
             End Function
             
             Public Overridable Sub ToText(ByRef Txt As String, ByVal ShowContainment As Boolean) Implements SySimFWK.ITextable.ToText
@@ -662,11 +662,11 @@ Namespace Simulation_Package
             ''' No fields, so always False. The cast throws for a POrigin of another type.
             ''' </summary>
             Public Overridable Function [Copy](ByVal POrigin As SySimFWK.ICopyable) As Boolean Implements SySimFWK.ICopyable.Copy
-                Dim Lsg As Boolean = False
+                Dim Modified As Boolean = False
                 If Not (POrigin Is Nothing) Then
-                    Dim Dtt As Msg_Start_Initialisation = CType(POrigin,Msg_Start_Initialisation)
+                    Dim Origin As Msg_Start_Initialisation = CType(POrigin,Msg_Start_Initialisation)
                 End If
-                Return Lsg
+                Return Modified
             End Function
             
             Public Overridable Sub ToText(ByRef Txt As String, ByVal ShowContainment As Boolean) Implements SySimFWK.ITextable.ToText
@@ -714,11 +714,11 @@ Namespace Simulation_Package
             ''' No fields, so always False. The cast throws for a POrigin of another type.
             ''' </summary>
             Public Overridable Function [Copy](ByVal POrigin As SySimFWK.ICopyable) As Boolean Implements SySimFWK.ICopyable.Copy
-                Dim Lsg As Boolean = False
+                Dim Modified As Boolean = False
                 If Not (POrigin Is Nothing) Then
-                    Dim Dtt As PDI_Connection_Established = CType(POrigin,PDI_Connection_Established)
+                    Dim Origin As PDI_Connection_Established = CType(POrigin,PDI_Connection_Established)
                 End If
-                Return Lsg
+                Return Modified
             End Function
             
             Public Overridable Sub ToText(ByRef Txt As String, ByVal ShowContainment As Boolean) Implements SySimFWK.ITextable.ToText
@@ -773,15 +773,15 @@ Namespace Simulation_Package
             ''' gives False with no change. Another type throws InvalidCastException.
             ''' </summary>
             Public Overridable Function [Copy](ByVal POrigin As SySimFWK.ICopyable) As Boolean Implements SySimFWK.ICopyable.Copy
-                Dim Lsg As Boolean = False
+                Dim Modified As Boolean = False
                 If Not (POrigin Is Nothing) Then
-                    Dim Dtt As Msg_Reset_PDI = CType(POrigin,Msg_Reset_PDI)
-                    If Not (ReportedResetReason = Dtt.ReportedResetReason) Then
-                        ReportedResetReason = Dtt.ReportedResetReason
-                        Lsg = True
+                    Dim Origin As Msg_Reset_PDI = CType(POrigin,Msg_Reset_PDI)
+                    If Not (ReportedResetReason = Origin.ReportedResetReason) Then
+                        ReportedResetReason = Origin.ReportedResetReason
+                        Modified = True
                     End If
                 End If
-                Return Lsg
+                Return Modified
             End Function
             
             ''' <summary>
@@ -837,11 +837,11 @@ Namespace Simulation_Package
             ''' No fields, so always False. The cast throws for a POrigin of another type.
             ''' </summary>
             Public Overridable Function [Copy](ByVal POrigin As SySimFWK.ICopyable) As Boolean Implements SySimFWK.ICopyable.Copy
-                Dim Lsg As Boolean = False
+                Dim Modified As Boolean = False
                 If Not (POrigin Is Nothing) Then
-                    Dim Dtt As Ready_For_PDI_Connection = CType(POrigin,Ready_For_PDI_Connection)
+                    Dim Origin As Ready_For_PDI_Connection = CType(POrigin,Ready_For_PDI_Connection)
                 End If
-                Return Lsg
+                Return Modified
             End Function
             
             Public Overridable Sub ToText(ByRef Txt As String, ByVal ShowContainment As Boolean) Implements SySimFWK.ITextable.ToText
@@ -889,11 +889,11 @@ Namespace Simulation_Package
             ''' No fields, so always False. The cast throws for a POrigin of another type.
             ''' </summary>
             Public Overridable Function [Copy](ByVal POrigin As SySimFWK.ICopyable) As Boolean Implements SySimFWK.ICopyable.Copy
-                Dim Lsg As Boolean = False
+                Dim Modified As Boolean = False
                 If Not (POrigin Is Nothing) Then
-                    Dim Dtt As Msg_Initialisation_Completed = CType(POrigin,Msg_Initialisation_Completed)
+                    Dim Origin As Msg_Initialisation_Completed = CType(POrigin,Msg_Initialisation_Completed)
                 End If
-                Return Lsg
+                Return Modified
             End Function
             
             Public Overridable Sub ToText(ByRef Txt As String, ByVal ShowContainment As Boolean) Implements SySimFWK.ITextable.ToText
@@ -955,19 +955,19 @@ Namespace Simulation_Package
             ''' False. A POrigin of another type throws InvalidCastException.
             ''' </summary>
             Public Overridable Function [Copy](ByVal POrigin As SySimFWK.ICopyable) As Boolean Implements SySimFWK.ICopyable.Copy
-                Dim Lsg As Boolean = False
+                Dim Modified As Boolean = False
                 If Not (POrigin Is Nothing) Then
-                    Dim Dtt As Msg_State_Of_Input_Channels = CType(POrigin,Msg_State_Of_Input_Channels)
-                    If Not (ResportedInputState1 = Dtt.ResportedInputState1) Then
-                        ResportedInputState1 = Dtt.ResportedInputState1
-                        Lsg = True
+                    Dim Origin As Msg_State_Of_Input_Channels = CType(POrigin,Msg_State_Of_Input_Channels)
+                    If Not (ResportedInputState1 = Origin.ResportedInputState1) Then
+                        ResportedInputState1 = Origin.ResportedInputState1
+                        Modified = True
                     End If
-                    If Not (ResportedInputStateN = Dtt.ResportedInputStateN) Then
-                        ResportedInputStateN = Dtt.ResportedInputStateN
-                        Lsg = True
+                    If Not (ResportedInputStateN = Origin.ResportedInputStateN) Then
+                        ResportedInputStateN = Origin.ResportedInputStateN
+                        Modified = True
                     End If
                 End If
-                Return Lsg
+                Return Modified
             End Function
             
             ''' <summary>
@@ -1036,15 +1036,15 @@ Namespace Simulation_Package
             ''' gives False. A POrigin of another type throws InvalidCastException.
             ''' </summary>
             Public Overridable Function [Copy](ByVal POrigin As SySimFWK.ICopyable) As Boolean Implements SySimFWK.ICopyable.Copy
-                Dim Lsg As Boolean = False
+                Dim Modified As Boolean = False
                 If Not (POrigin Is Nothing) Then
-                    Dim Dtt As Cd_Close_PDI = CType(POrigin,Cd_Close_PDI)
-                    If Not (RequestedCloseReason = Dtt.RequestedCloseReason) Then
-                        RequestedCloseReason = Dtt.RequestedCloseReason
-                        Lsg = True
+                    Dim Origin As Cd_Close_PDI = CType(POrigin,Cd_Close_PDI)
+                    If Not (RequestedCloseReason = Origin.RequestedCloseReason) Then
+                        RequestedCloseReason = Origin.RequestedCloseReason
+                        Modified = True
                     End If
                 End If
-                Return Lsg
+                Return Modified
             End Function
             
             ''' <summary>
@@ -1100,11 +1100,11 @@ Namespace Simulation_Package
             ''' No fields, so always False. The cast throws for a POrigin of another type.
             ''' </summary>
             Public Overridable Function [Copy](ByVal POrigin As SySimFWK.ICopyable) As Boolean Implements SySimFWK.ICopyable.Copy
-                Dim Lsg As Boolean = False
+                Dim Modified As Boolean = False
                 If Not (POrigin Is Nothing) Then
-                    Dim Dtt As Cd_Initialisation_Request = CType(POrigin,Cd_Initialisation_Request)
+                    Dim Origin As Cd_Initialisation_Request = CType(POrigin,Cd_Initialisation_Request)
                 End If
-                Return Lsg
+                Return Modified
             End Function
             
             Public Overridable Sub ToText(ByRef Txt As String, ByVal ShowContainment As Boolean) Implements SySimFWK.ITextable.ToText
@@ -1170,25 +1170,25 @@ Namespace Simulation_Package
             ''' False. A POrigin of another type throws InvalidCastException.
             ''' </summary>
             Public Overridable Function [Copy](ByVal POrigin As SySimFWK.ICopyable) As Boolean Implements SySimFWK.ICopyable.Copy
-                Dim Lsg As Boolean = False
+                Dim Modified As Boolean = False
                 If Not (POrigin Is Nothing) Then
-                    Dim Dtt As Msg_PDI_Version_Check = CType(POrigin,Msg_PDI_Version_Check)
+                    Dim Origin As Msg_PDI_Version_Check = CType(POrigin,Msg_PDI_Version_Check)
                     ' Visual Basic string "=" treats Nothing and "" as equal, so copying "" onto
                     ' Nothing, or the reverse, reports no change and keeps the old value.
-                    If Not (Result = Dtt.Result) Then
-                        Result = Dtt.Result
-                        Lsg = True
+                    If Not (Result = Origin.Result) Then
+                        Result = Origin.Result
+                        Modified = True
                     End If
-                    If Not (ChecksumData = Dtt.ChecksumData) Then
-                        ChecksumData = Dtt.ChecksumData
-                        Lsg = True
+                    If Not (ChecksumData = Origin.ChecksumData) Then
+                        ChecksumData = Origin.ChecksumData
+                        Modified = True
                     End If
-                    If Not (PDIVersion = Dtt.PDIVersion) Then
-                        PDIVersion = Dtt.PDIVersion
-                        Lsg = True
+                    If Not (PDIVersion = Origin.PDIVersion) Then
+                        PDIVersion = Origin.PDIVersion
+                        Modified = True
                     End If
                 End If
-                Return Lsg
+                Return Modified
             End Function
             
             ''' <summary>
@@ -1255,11 +1255,11 @@ Namespace Simulation_Package
             ''' No fields, so always False. The cast throws for a POrigin of another type.
             ''' </summary>
             Public Overridable Function [Copy](ByVal POrigin As SySimFWK.ICopyable) As Boolean Implements SySimFWK.ICopyable.Copy
-                Dim Lsg As Boolean = False
+                Dim Modified As Boolean = False
                 If Not (POrigin Is Nothing) Then
-                    Dim Dtt As MDM_Commanded_Maintenance = CType(POrigin,MDM_Commanded_Maintenance)
+                    Dim Origin As MDM_Commanded_Maintenance = CType(POrigin,MDM_Commanded_Maintenance)
                 End If
-                Return Lsg
+                Return Modified
             End Function
             
             Public Overridable Sub ToText(ByRef Txt As String, ByVal ShowContainment As Boolean) Implements SySimFWK.ITextable.ToText
@@ -1307,11 +1307,11 @@ Namespace Simulation_Package
             ''' No fields, so always False. The cast throws for a POrigin of another type.
             ''' </summary>
             Public Overridable Function [Copy](ByVal POrigin As SySimFWK.ICopyable) As Boolean Implements SySimFWK.ICopyable.Copy
-                Dim Lsg As Boolean = False
+                Dim Modified As Boolean = False
                 If Not (POrigin Is Nothing) Then
-                    Dim Dtt As Msg_PDI_Available = CType(POrigin,Msg_PDI_Available)
+                    Dim Origin As Msg_PDI_Available = CType(POrigin,Msg_PDI_Available)
                 End If
-                Return Lsg
+                Return Modified
             End Function
             
             Public Overridable Sub ToText(ByRef Txt As String, ByVal ShowContainment As Boolean) Implements SySimFWK.ITextable.ToText
@@ -1359,11 +1359,11 @@ Namespace Simulation_Package
             ''' No fields, so always False. The cast throws for a POrigin of another type.
             ''' </summary>
             Public Overridable Function [Copy](ByVal POrigin As SySimFWK.ICopyable) As Boolean Implements SySimFWK.ICopyable.Copy
-                Dim Lsg As Boolean = False
+                Dim Modified As Boolean = False
                 If Not (POrigin Is Nothing) Then
-                    Dim Dtt As Status_Report_Completed = CType(POrigin,Status_Report_Completed)
+                    Dim Origin As Status_Report_Completed = CType(POrigin,Status_Report_Completed)
                 End If
-                Return Lsg
+                Return Modified
             End Function
             
             ''' <summary>
