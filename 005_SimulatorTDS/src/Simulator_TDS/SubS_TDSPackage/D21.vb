@@ -9,12 +9,12 @@ Public Class D21_BoolSlider_In_SubS_TDS
     Inherits OSimDeviceCore
 
     Public Overrides Sub Bind(ErrList As OErrorList)
-        Dim RIO As OSimDeviceCore = Nothing
+        Dim DestCore As OSimDeviceCore = Nothing
         ' Bindings are cleared first, so calling Bind again starts with no connections. If no F3
         ' core exists, nothing is bound.
         Me.UnBind()
-        For Each rio In Me.GetSimMaster.GetAllSimCoreNamed("SubS_TDS.F3")
-            Me.BindPort(rio, "outp", "D21in_Con_Use_FC_U", ErrList)
+        For Each DestCore In Me.GetSimMaster.GetAllSimCoreNamed("SubS_TDS.F3")
+            Me.BindPort(DestCore, "outp", "D21in_Con_Use_FC_U", ErrList)
         Next
     End Sub
 

@@ -9,12 +9,12 @@ Public Class D24_BoolSlider_In_SubS_TDS
     Inherits OSimDeviceCore
 
     Public Overrides Sub Bind(ErrList As OErrorList)
-        Dim RIO As OSimDeviceCore = Nothing
+        Dim DestCore As OSimDeviceCore = Nothing
         ' Bindings are cleared first, so calling Bind again starts with no connections.
         Me.UnBind()
         ' If no core is named SubS_TDS.F3, the loop binds nothing.
-        For Each rio In Me.GetSimMaster.GetAllSimCoreNamed("SubS_TDS.F3")
-            Me.BindPort(rio, "outp", "D24in_Con_Use_DRFC", ErrList)
+        For Each DestCore In Me.GetSimMaster.GetAllSimCoreNamed("SubS_TDS.F3")
+            Me.BindPort(DestCore, "outp", "D24in_Con_Use_DRFC", ErrList)
         Next
     End Sub
 

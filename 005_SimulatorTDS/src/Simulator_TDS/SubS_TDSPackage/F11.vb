@@ -45,21 +45,21 @@ Namespace Simulator_TDS.SubS_TDSPackage
 			P.SetStudioId("2754942a-d00c-4205-a21e-7e7512a117d0") 'Original Guid="2754942a-d00c-4205-a21e-7e7512a117d0"
 		End Sub
 		Public Overrides Sub Bind(ByVal ErrList As OErrorList)
-			Dim FP As OSimDeviceCore = Nothing
+			Dim DestCore As OSimDeviceCore = Nothing
 			UnBind()
 			' Every core with this name gets the binding. If there is none, the loop body never
 			' runs, so nothing is bound and nothing is added to ErrList here.
-			For Each FP In GetSimMaster.GetAllSimCoreNamed("SubS_TDS.F10")
+			For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_TDS.F10")
 				' The second argument is this core's port and the third is the peer's. Peer names
 				' do not simply swap out for in, for example d47in_Report_POM_Status.
-				BindPort(FP, "d45out_Report_TVPS_Occupancy_Status", "d45in_Reported_TVPS_Occupancy_Status", ErrList)
+				BindPort(DestCore, "d45out_Report_TVPS_Occupancy_Status", "d45in_Reported_TVPS_Occupancy_Status", ErrList)
 			Next
-			For Each FP In GetSimMaster.GetAllSimCoreNamed("SubS_TDS.F10")
-				BindPort(FP, _
+			For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_TDS.F10")
+				BindPort(DestCore, _
 				"d46out_Report_Ability_To_Be_Forced_To_Clear", "d46in_Reported_Ability_To_Be_Forced_To_Clear", ErrList)
 			Next
-			For Each FP In GetSimMaster.GetAllSimCoreNamed("SubS_TDS.F10")
-				BindPort(FP, "d47out_Report_POM_Status", "d47in_Report_POM_Status", ErrList)
+			For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_TDS.F10")
+				BindPort(DestCore, "d47out_Report_POM_Status", "d47in_Report_POM_Status", ErrList)
 			Next
 		End Sub
 		Public Class InputPort_D32in_Critical_Failure_TVPS

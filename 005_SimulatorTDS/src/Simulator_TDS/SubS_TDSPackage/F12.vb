@@ -34,22 +34,22 @@ Namespace Simulator_TDS.SubS_TDSPackage
 			P.SetStudioId("bb4e705f-35a5-436c-ad4d-3b23d02dfbca") 'Original Guid="bb4e705f-35a5-436c-ad4d-3b23d02dfbca"
 		End Sub
 		Public Overrides Sub Bind(ByVal ErrList As OErrorList)
-			Dim FP As OSimDeviceCore = Nothing
+			Dim DestCore As OSimDeviceCore = Nothing
 			UnBind()
-			For Each FP In GetSimMaster.GetAllSimCoreNamed("SubS_TDS.F1gen")
+			For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_TDS.F1gen")
 				' The in-out port is bound with BindIOPort and uses the same port name on both
 				' sides.
-				BindIOPort(FP, "p3inout", "p3inout", ErrList)
+				BindIOPort(DestCore, "p3inout", "p3inout", ErrList)
 			Next
 			' P52out fans out to both peer kinds. Where no core has the name, the loop adds no
 			' binding and reports nothing here.
-			For Each FP In GetSimMaster.GetAllSimCoreNamed("SubS_TDS.F14")
-				BindPort(FP, "P52out", "p52in", ErrList)
+			For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_TDS.F14")
+				BindPort(DestCore, "P52out", "p52in", ErrList)
 			Next
-			For Each FP In GetSimMaster.GetAllSimCoreNamed("SubS_TDS.S4")
+			For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_TDS.S4")
 				' This peer port name differs only in case from the F14 one. Keep each as written
 				' unless the peer's own port name changes too.
-				BindPort(FP, "P52out", "P52in", ErrList)
+				BindPort(DestCore, "P52out", "P52in", ErrList)
 			Next
 		End Sub
 		Public Class InputPort_d50in_PDI_Connection_State

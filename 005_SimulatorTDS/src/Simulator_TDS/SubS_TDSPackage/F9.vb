@@ -97,23 +97,22 @@ Public Class F9_F_TDS6_Maintainer_Commands_And_Messages_In_SubS_TDS
     ''' and nothing is added to ErrList for it.
     ''' </summary>
     Public Overrides Sub Bind(ByVal ErrList As SySimFWK.OErrorList)
-        ' VB names are case-insensitive, so the loop variable ce below is this same CE.
-        Dim CE As SySimFWK.OSimDeviceCore = Nothing
+        Dim DestCore As SySimFWK.OSimDeviceCore = Nothing
 
         'Remove Old Bindings
         UnBind()
 
         'Bind Ports (Connections)
-        For Each ce In GetSimMaster.GetAllSimCoreNamed("SubS_TDS.D36")
+        For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_TDS.D36")
             ' The first name is this core's port and the second is the port on the core that was
             ' found.
-            BindPort(ce, "D36out_Command_Rejected", "inp", ErrList)
+            BindPort(DestCore, "D36out_Command_Rejected", "inp", ErrList)
         Next
-        For Each ce In GetSimMaster.GetAllSimCoreNamed("SubS_TDS.F3")
-            BindPort(ce, "p90out", "p90in", ErrList)
+        For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_TDS.F3")
+            BindPort(DestCore, "p90out", "p90in", ErrList)
         Next
-        For Each ce In GetSimMaster.GetAllSimCoreNamed("SubS_TDS.T36")
-            BindPort(ce, "T36out_Command_Rejected", "inp", ErrList)
+        For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_TDS.T36")
+            BindPort(DestCore, "T36out_Command_Rejected", "inp", ErrList)
         Next
     End Sub
     ''' <summary>

@@ -26,16 +26,16 @@ Public Class Gen_D2_InputIntegerBox_In_SubS_TDS
     ''' is bound and nothing is added to ErrList.
     ''' </summary>
     Public Overrides Sub Bind(ByVal ErrList As SySimFWK.OErrorList)
-        Dim CE As SySimFWK.OSimDeviceCore = Nothing
+        Dim DestCore As SySimFWK.OSimDeviceCore = Nothing
 
         'Remove Old Bindings
         UnBind()
 
         'Bind Ports (Connections)
-        For Each ce In GetSimMaster.GetAllSimCoreNamed("SubS_TDS.S1Gen")
+        For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_TDS.S1Gen")
             ' outp is this core's port, and D2in_Con_tmax_PDI_Connection is the port on the S1Gen
             ' core.
-            BindPort(ce, "outp", "D2in_Con_tmax_PDI_Connection", ErrList)
+            BindPort(DestCore, "outp", "D2in_Con_tmax_PDI_Connection", ErrList)
         Next
     End Sub
     ''' <summary>

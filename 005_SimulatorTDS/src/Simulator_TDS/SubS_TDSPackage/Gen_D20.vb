@@ -26,15 +26,15 @@ Public Class Gen_D20_BoolSlider_In_SubS_TDS
     ''' is bound and nothing is added to ErrList.
     ''' </summary>
     Public Overrides Sub Bind(ByVal ErrList As SySimFWK.OErrorList)
-        Dim CE As SySimFWK.OSimDeviceCore = Nothing
+        Dim DestCore As SySimFWK.OSimDeviceCore = Nothing
 
         'Remove Old Bindings
         UnBind()
 
         'Bind Ports (Connections)
-        For Each ce In GetSimMaster.GetAllSimCoreNamed("SubS_TDS.F2gen")
+        For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_TDS.F2gen")
             ' outp is this core's port, and D20in_Con_MDM_Used is the port on the F2gen core.
-            BindPort(ce, "outp", "D20in_Con_MDM_Used", ErrList)
+            BindPort(DestCore, "outp", "D20in_Con_MDM_Used", ErrList)
         Next
     End Sub
     ''' <summary>

@@ -26,16 +26,16 @@ Public Class Gen_D21_InputIntegerBox_In_SubS_TDS
     ''' is bound and nothing is added to ErrList.
     ''' </summary>
     Public Overrides Sub Bind(ByVal ErrList As SySimFWK.OErrorList)
-        Dim CE As SySimFWK.OSimDeviceCore = Nothing
+        Dim DestCore As SySimFWK.OSimDeviceCore = Nothing
 
         'Remove Old Bindings
         UnBind()
 
         'Bind Ports (Connections)
-        For Each ce In GetSimMaster.GetAllSimCoreNamed("SubS_TDS.F2gen")
+        For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_TDS.F2gen")
             ' outp is this core's port, and D21in_Con_tmax_No_Maintenance is the port on the F2gen
             ' core.
-            BindPort(ce, "outp", "D21in_Con_tmax_No_Maintenance", ErrList)
+            BindPort(DestCore, "outp", "D21in_Con_tmax_No_Maintenance", ErrList)
         Next
     End Sub
     ''' <summary>

@@ -53,12 +53,12 @@ Public Class Gen_D3_InputTextBox_In_SubS_TDS
     End Sub
 
 	Public Overrides Sub Bind(ErrList As OErrorList)
-		Dim  P2 As OSimDeviceCore = Nothing
+		Dim  DestCore As OSimDeviceCore = Nothing
         ' Old bindings are cleared first so calling Bind again does not add them twice.
         UnBind
         ' Binds to every core with this name; if none exist, the port stays unbound.
-        For Each P2 In GetSimMaster().GetAllSimCoreNamed("SubS_TDS.S1Gen")
-            BindPort(P2,"outp","D3in_Con_PDI_Version",ErrList)
+        For Each DestCore In GetSimMaster().GetAllSimCoreNamed("SubS_TDS.S1Gen")
+            BindPort(DestCore,"outp","D3in_Con_PDI_Version",ErrList)
         Next
 	End Sub
 

@@ -51,11 +51,11 @@ Public Class Gen_D39_BoolSlider_In_SubS_TDS
     End Sub
 
 	Public Overrides Sub Bind(ErrList As OErrorList)
-		Dim  P2 As OSimDeviceCore = Nothing
+		Dim  DestCore As OSimDeviceCore = Nothing
         ' Clearing first keeps a repeated Bind from doubling the bindings.
         UnBind
-        For Each P2 In GetSimMaster().GetAllSimCoreNamed("SubS_TDS.S1Gen")
-            BindPort(P2,"outp","D39in_Con_Last_PDI_Version",ErrList)
+        For Each DestCore In GetSimMaster().GetAllSimCoreNamed("SubS_TDS.S1Gen")
+            BindPort(DestCore,"outp","D39in_Con_Last_PDI_Version",ErrList)
         Next
 	End Sub
 

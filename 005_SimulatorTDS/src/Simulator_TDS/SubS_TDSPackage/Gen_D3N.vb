@@ -51,12 +51,12 @@ Public Class Gen_D3N_InputTextBox_In_SubS_TDS
     End Sub
 
 	Public Overrides Sub Bind(ErrList As OErrorList)
-		Dim  P2 As OSimDeviceCore = Nothing
+		Dim  DestCore As OSimDeviceCore = Nothing
         UnBind
         ' Feeds the same target port name as Gen_D3, but on the SubS_TDS.F1gen cores instead of
         ' SubS_TDS.S1Gen.
-        For Each P2 In GetSimMaster().GetAllSimCoreNamed("SubS_TDS.F1gen")
-            BindPort(P2,"outp","D3in_Con_PDI_Version",ErrList)
+        For Each DestCore In GetSimMaster().GetAllSimCoreNamed("SubS_TDS.F1gen")
+            BindPort(DestCore,"outp","D3in_Con_PDI_Version",ErrList)
         Next
 	End Sub
 

@@ -51,12 +51,12 @@ Public Class Gen_D4_InputTextBox_In_SubS_TDS
     End Sub
 
 	Public Overrides Sub Bind(ErrList As OErrorList)
-		Dim  P2 As OSimDeviceCore = Nothing
+		Dim  DestCore As OSimDeviceCore = Nothing
         ' Unbinding first prevents duplicate bindings when Bind runs again.
         UnBind
-        For Each P2 In GetSimMaster().GetAllSimCoreNamed("SubS_TDS.S1Gen")
+        For Each DestCore In GetSimMaster().GetAllSimCoreNamed("SubS_TDS.S1Gen")
             ' Every core named SubS_TDS.S1Gen gets this port bound; no match leaves it unbound.
-            BindPort(P2,"outp","D4in_Con_Checksum_Data",ErrList)
+            BindPort(DestCore,"outp","D4in_Con_Checksum_Data",ErrList)
         Next
 	End Sub
 

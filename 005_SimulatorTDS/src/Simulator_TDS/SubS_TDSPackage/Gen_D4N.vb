@@ -51,11 +51,11 @@ Public Class Gen_D4N_InputTextBox_In_SubS_TDS
     End Sub
 
 	Public Overrides Sub Bind(ErrList As OErrorList)
-		Dim  P2 As OSimDeviceCore = Nothing
+		Dim  DestCore As OSimDeviceCore = Nothing
         UnBind
         ' Same target port as Gen_D4, but bound on the SubS_TDS.F1gen cores.
-        For Each P2 In GetSimMaster().GetAllSimCoreNamed("SubS_TDS.F1gen")
-            BindPort(P2,"outp","D4in_Con_Checksum_Data",ErrList)
+        For Each DestCore In GetSimMaster().GetAllSimCoreNamed("SubS_TDS.F1gen")
+            BindPort(DestCore,"outp","D4in_Con_Checksum_Data",ErrList)
         Next
 	End Sub
 

@@ -23,12 +23,12 @@ Namespace Simulator_TDS.SubS_TDSPackage
 
 
         Public Overrides Sub Bind(ByVal ErrList As OErrorList)
-            Dim rxout As OSimDeviceCore = Nothing
+            Dim DestCore As OSimDeviceCore = Nothing
             UnBind()
             ' Every core named H1 is bound. If none exists, no link is made, and binding errors go
             ' to ErrList.
-            For Each rxout In GetSimMaster.GetAllSimCoreNamed("SubS_TDS.H1")
-                BindPort(rxout, "outp", "HilfMDM_Maintenance_Commanded", ErrList)
+            For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_TDS.H1")
+                BindPort(DestCore, "outp", "HilfMDM_Maintenance_Commanded", ErrList)
             Next
 
         End Sub

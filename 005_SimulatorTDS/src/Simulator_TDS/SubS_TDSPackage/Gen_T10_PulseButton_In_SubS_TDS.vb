@@ -24,16 +24,16 @@ Namespace Simulator_TDS.SubS_TDSPackage
 
 
         Public Overrides Sub Bind(ByVal ErrList As OErrorList)
-            Dim rxout As OSimDeviceCore = Nothing
+            Dim DestCore As OSimDeviceCore = Nothing
             UnBind()
-            For Each rxout In GetSimMaster.GetAllSimCoreNamed("SubS_TDS.F1gen")
-                BindPort(rxout, "outp", "T10in_SCP_Connection_Terminated", ErrList)
+            For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_TDS.F1gen")
+                BindPort(DestCore, "outp", "T10in_SCP_Connection_Terminated", ErrList)
             Next
 
             ' The same output is bound a second time, to S1Gen. Removing either loop cuts that
             ' receiver off from the pulse.
-            For Each rxout In GetSimMaster.GetAllSimCoreNamed("SubS_TDS.S1Gen")
-                BindPort(rxout, "outp", "T10in_SCP_Connection_Terminated", ErrList)
+            For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_TDS.S1Gen")
+                BindPort(DestCore, "outp", "T10in_SCP_Connection_Terminated", ErrList)
             Next
 
         End Sub

@@ -24,11 +24,11 @@ Namespace Simulator_TDS.SubS_TDSPackage
 
 
         Public Overrides Sub Bind(ByVal ErrList As OErrorList)
-            Dim rxout As OSimDeviceCore = Nothing
+            Dim DestCore As OSimDeviceCore = Nothing
             UnBind()
             ' Every core with this name is bound. If none exists, no link is made.
-            For Each rxout In GetSimMaster.GetAllSimCoreNamed("SubS_TDS.F2gen")
-                BindPort(rxout, "outp", "T1in_Power_On_Detected", ErrList)
+            For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_TDS.F2gen")
+                BindPort(DestCore, "outp", "T1in_Power_On_Detected", ErrList)
             Next
 
         End Sub

@@ -10,13 +10,13 @@ Namespace Simulator_TDS.SubS_TDSPackage
     Inherits OSimDeviceCore
 
     Public Overrides Sub Bind(ErrList As OErrorList)
-      Dim MyInPort As OSimDeviceCore = Nothing
+      Dim DestCore As OSimDeviceCore = Nothing
       Me.UnBind()
 
       ' Every core named "SubS_TDS.F1gen" gets this port bound to T22in_Content_Telegram_Error,
       ' the input Gen_T22 drives on S1Gen. With no match, nothing is bound.
-      For Each MyInPort In Me.GetSimMaster().GetAllSimCoreNamed("SubS_TDS.F1gen")
-        Me.BindPort(MyInPort, "outp", "T22in_Content_Telegram_Error", ErrList)
+      For Each DestCore In Me.GetSimMaster().GetAllSimCoreNamed("SubS_TDS.F1gen")
+        Me.BindPort(DestCore, "outp", "T22in_Content_Telegram_Error", ErrList)
       Next
     End Sub
 

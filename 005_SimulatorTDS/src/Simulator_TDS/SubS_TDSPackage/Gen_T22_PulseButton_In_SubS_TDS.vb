@@ -10,14 +10,14 @@ Namespace Simulator_TDS.SubS_TDSPackage
     Inherits OSimDeviceCore
 
     Public Overrides Sub Bind(ErrList As OErrorList)
-      Dim MyInPort As OSimDeviceCore = Nothing
+      Dim DestCore As OSimDeviceCore = Nothing
       Me.UnBind()
 
-      For Each MyInPort In Me.GetSimMaster().GetAllSimCoreNamed("SubS_TDS.S1Gen")
+      For Each DestCore In Me.GetSimMaster().GetAllSimCoreNamed("SubS_TDS.S1Gen")
         ' Every core named "SubS_TDS.S1Gen" gets this port bound to its
         ' T22in_Content_Telegram_Error input. If no core has that name, nothing is bound. BindPort
         ' is given ErrList for its errors.
-        Me.BindPort(MyInPort, "outp", "T22in_Content_Telegram_Error", ErrList)
+        Me.BindPort(DestCore, "outp", "T22in_Content_Telegram_Error", ErrList)
       Next
     End Sub
 

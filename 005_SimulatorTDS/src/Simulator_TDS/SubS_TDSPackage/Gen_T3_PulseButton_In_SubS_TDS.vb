@@ -10,13 +10,13 @@ Namespace Simulator_TDS.SubS_TDSPackage
     Inherits OSimDeviceCore
 
     Public Overrides Sub Bind(ErrList As OErrorList)
-      Dim MyInPort As OSimDeviceCore = Nothing
+      Dim DestCore As OSimDeviceCore = Nothing
       Me.UnBind()
 
       ' Gen_T4 also binds to F2gen. This button drives T3in_Reset on every core of that name, and
       ' binds nothing when none exists.
-      For Each MyInPort In Me.GetSimMaster().GetAllSimCoreNamed("SubS_TDS.F2gen")
-        Me.BindPort(MyInPort, "outp", "T3in_Reset", ErrList)
+      For Each DestCore In Me.GetSimMaster().GetAllSimCoreNamed("SubS_TDS.F2gen")
+        Me.BindPort(DestCore, "outp", "T3in_Reset", ErrList)
       Next
     End Sub
 

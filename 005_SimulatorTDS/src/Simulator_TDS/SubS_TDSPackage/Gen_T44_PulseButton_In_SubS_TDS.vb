@@ -10,13 +10,13 @@ Namespace Simulator_TDS.SubS_TDSPackage
     Inherits OSimDeviceCore
 
     Public Overrides Sub Bind(ErrList As OErrorList)
-      Dim MyInPort As OSimDeviceCore = Nothing
+      Dim DestCore As OSimDeviceCore = Nothing
       Me.UnBind()
 
-      For Each MyInPort In Me.GetSimMaster().GetAllSimCoreNamed("SubS_TDS.S1Gen")
+      For Each DestCore In Me.GetSimMaster().GetAllSimCoreNamed("SubS_TDS.S1Gen")
         ' Every core named "SubS_TDS.S1Gen" gets its T44in_Initiate_Maintenance input bound to
         ' this port. With none, the loop does nothing.
-        Me.BindPort(MyInPort, "outp", "T44in_Initiate_Maintenance", ErrList)
+        Me.BindPort(DestCore, "outp", "T44in_Initiate_Maintenance", ErrList)
       Next
     End Sub
 

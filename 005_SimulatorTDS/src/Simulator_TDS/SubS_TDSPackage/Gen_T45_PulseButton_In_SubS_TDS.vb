@@ -10,13 +10,13 @@ Namespace Simulator_TDS.SubS_TDSPackage
     Inherits OSimDeviceCore
 
     Public Overrides Sub Bind(ErrList As OErrorList)
-      Dim MyInPort As OSimDeviceCore = Nothing
+      Dim DestCore As OSimDeviceCore = Nothing
       Me.UnBind()
 
-      For Each MyInPort In Me.GetSimMaster().GetAllSimCoreNamed("SubS_TDS.S1Gen")
+      For Each DestCore In Me.GetSimMaster().GetAllSimCoreNamed("SubS_TDS.S1Gen")
         ' This binds T45in_Reset_Severe_Error on every core named "SubS_TDS.S1Gen". If none
         ' exists, nothing is bound. BindPort receives ErrList for its errors.
-        Me.BindPort(MyInPort, "outp", "T45in_Reset_Severe_Error", ErrList)
+        Me.BindPort(DestCore, "outp", "T45in_Reset_Severe_Error", ErrList)
       Next
     End Sub
 

@@ -10,13 +10,13 @@ Namespace Simulator_TDS.SubS_TDSPackage
     Inherits OSimDeviceCore
 
     Public Overrides Sub Bind(ErrList As OErrorList)
-      Dim MyInPort As OSimDeviceCore = Nothing
+      Dim DestCore As OSimDeviceCore = Nothing
       Me.UnBind()
 
-      For Each MyInPort In Me.GetSimMaster().GetAllSimCoreNamed("SubS_TDS.S1Gen")
+      For Each DestCore In Me.GetSimMaster().GetAllSimCoreNamed("SubS_TDS.S1Gen")
         ' Every core named "SubS_TDS.S1Gen" gets T47in_Con_Other_PDI_Version_Available bound to
         ' this port. With no match, nothing is bound.
-        Me.BindPort(MyInPort, "outp", "T47in_Con_Other_PDI_Version_Available", ErrList)
+        Me.BindPort(DestCore, "outp", "T47in_Con_Other_PDI_Version_Available", ErrList)
       Next
     End Sub
 

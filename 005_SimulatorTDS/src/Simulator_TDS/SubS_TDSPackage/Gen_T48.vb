@@ -23,17 +23,17 @@ Namespace Simulator_TDS.SubS_TDSPackage
         ''' UnBind runs before any BindPort call, so every call rebuilds the wiring from scratch.
         ''' </summary>
         Public Overrides Sub Bind(ByVal ErrList As OErrorList)
-            Dim SCO As OSimDeviceCore
-            SCO = Nothing
+            Dim DestCore As OSimDeviceCore
+            DestCore = Nothing
 
             UnBind()
 
             ' If no core has this name, the loop makes no connection and this method adds nothing
             ' to ErrList.
-            For Each SCO In GetSimMaster.GetAllSimCoreNamed("SubS_TDS.S1Gen")
+            For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_TDS.S1Gen")
                 ' "outp" must match the port name given in the constructor and looked up in
                 ' GetSimCore.
-                Me.BindPort(SCO, "outp", "T48in_Disable_Or_Disconnect_PDI_EfeS", ErrList)
+                Me.BindPort(DestCore, "outp", "T48in_Disable_Or_Disconnect_PDI_EfeS", ErrList)
             Next
 
         End Sub

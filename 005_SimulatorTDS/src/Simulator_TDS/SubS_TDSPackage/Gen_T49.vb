@@ -23,16 +23,16 @@ Namespace Simulator_TDS.SubS_TDSPackage
         ''' Any earlier wiring is dropped through UnBind before the ports are bound again.
         ''' </summary>
         Public Overrides Sub Bind(ByVal ErrList As OErrorList)
-            Dim SCO As OSimDeviceCore
-            SCO = Nothing
+            Dim DestCore As OSimDeviceCore
+            DestCore = Nothing
 
             UnBind()
 
             ' An empty result leaves the port unconnected, and this method records no error for
             ' it.
-            For Each SCO In GetSimMaster.GetAllSimCoreNamed("SubS_TDS.S1Gen")
+            For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_TDS.S1Gen")
                 ' "outp" has to stay equal to the name used in the constructor and in GetSimCore.
-                Me.BindPort(SCO, "outp", "T49in_Enable_Or_Connect_PDI_EfeS", ErrList)
+                Me.BindPort(DestCore, "outp", "T49in_Enable_Or_Connect_PDI_EfeS", ErrList)
             Next
 
         End Sub

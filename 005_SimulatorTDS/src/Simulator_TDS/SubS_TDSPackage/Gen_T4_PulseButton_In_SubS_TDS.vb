@@ -10,13 +10,13 @@ Namespace Simulator_TDS.SubS_TDSPackage
     Inherits OSimDeviceCore
 
     Public Overrides Sub Bind(ErrList As OErrorList)
-      Dim MyInPort As OSimDeviceCore = Nothing
+      Dim DestCore As OSimDeviceCore = Nothing
       Me.UnBind()
 
-      For Each MyInPort In Me.GetSimMaster().GetAllSimCoreNamed("SubS_TDS.F2gen")
+      For Each DestCore In Me.GetSimMaster().GetAllSimCoreNamed("SubS_TDS.F2gen")
         ' This shares F2gen with Gen_T3 but drives T4in_Booted. Each core of that name is bound,
         ' and no match means no binding.
-        Me.BindPort(MyInPort, "outp", "T4in_Booted", ErrList)
+        Me.BindPort(DestCore, "outp", "T4in_Booted", ErrList)
       Next
     End Sub
 

@@ -23,22 +23,22 @@ Namespace Simulator_TDS.SubS_TDSPackage
         ''' UnBind comes first, so repeated calls rebuild the wiring instead of adding to it.
         ''' </summary>
         Public Overrides Sub Bind(ByVal ErrList As OErrorList)
-            Dim SCO As OSimDeviceCore
-            SCO = Nothing
+            Dim DestCore As OSimDeviceCore
+            DestCore = Nothing
 
             UnBind()
 
             ' The F1gen cores are bound first, then the S1Gen cores. Errors from both loops go
             ' into the same ErrList.
-            For Each SCO In GetSimMaster.GetAllSimCoreNamed("SubS_TDS.F1gen")
-                Me.BindPort(SCO, "outp", "T5in_SCP_Connection_Established", ErrList)
+            For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_TDS.F1gen")
+                Me.BindPort(DestCore, "outp", "T5in_SCP_Connection_Established", ErrList)
             Next
 
             ' This runs even when the first lookup found nothing; an empty group just adds no
             ' connection.
-            For Each SCO In GetSimMaster.GetAllSimCoreNamed("SubS_TDS.S1Gen")
+            For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_TDS.S1Gen")
                 ' The port name must match the one used in the constructor and in GetSimCore.
-                Me.BindPort(SCO, "outp", "T5in_SCP_Connection_Established", ErrList)
+                Me.BindPort(DestCore, "outp", "T5in_SCP_Connection_Established", ErrList)
             Next
 
         End Sub

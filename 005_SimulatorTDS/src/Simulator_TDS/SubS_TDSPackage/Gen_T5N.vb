@@ -23,15 +23,15 @@ Namespace Simulator_TDS.SubS_TDSPackage
         ''' Calling UnBind before BindPort keeps repeated Bind calls from stacking connections.
         ''' </summary>
         Public Overrides Sub Bind(ByVal ErrList As OErrorList)
-            Dim SCO As OSimDeviceCore
-            SCO = Nothing
+            Dim DestCore As OSimDeviceCore
+            DestCore = Nothing
 
             UnBind()
 
             ' No matching core means no connection, and this method adds nothing to ErrList.
-            For Each SCO In GetSimMaster.GetAllSimCoreNamed("SubS_TDS.F2gen")
+            For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_TDS.F2gen")
                 ' "outp" must equal the port name used in the constructor and in GetSimCore.
-                Me.BindPort(SCO, "outp", "T5in_SIL_Not_Fulfilled", ErrList)
+                Me.BindPort(DestCore, "outp", "T5in_SIL_Not_Fulfilled", ErrList)
             Next
 
         End Sub

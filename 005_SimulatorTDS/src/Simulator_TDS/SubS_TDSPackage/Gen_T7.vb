@@ -23,15 +23,15 @@ Namespace Simulator_TDS.SubS_TDSPackage
         ''' UnBind runs first, so each call rebuilds the wiring rather than adding to it.
         ''' </summary>
         Public Overrides Sub Bind(ByVal ErrList As OErrorList)
-            Dim SCO As OSimDeviceCore
-            SCO = Nothing
+            Dim DestCore As OSimDeviceCore
+            DestCore = Nothing
 
             UnBind()
 
             ' If no core carries this name, nothing is connected and this method adds no error.
-            For Each SCO In GetSimMaster.GetAllSimCoreNamed("SubS_TDS.F2gen")
+            For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_TDS.F2gen")
                 ' "outp" must match the port name used in the constructor and in GetSimCore.
-                Me.BindPort(SCO, "outp", "T7in_Invalid_Or_Missing_Basic_Data", ErrList)
+                Me.BindPort(DestCore, "outp", "T7in_Invalid_Or_Missing_Basic_Data", ErrList)
             Next
 
         End Sub

@@ -23,16 +23,16 @@ Namespace Simulator_TDS.SubS_TDSPackage
         ''' Calling UnBind before binding lets Bind be repeated without stacking connections.
         ''' </summary>
         Public Overrides Sub Bind(ByVal ErrList As OErrorList)
-            Dim SCO As OSimDeviceCore
-            SCO = Nothing
+            Dim DestCore As OSimDeviceCore
+            DestCore = Nothing
 
             UnBind()
 
             ' An empty lookup leaves the port unconnected, and this method records nothing in
             ' ErrList.
-            For Each SCO In GetSimMaster.GetAllSimCoreNamed("SubS_TDS.H1")
+            For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_TDS.H1")
                 ' "outp" must stay equal to the name given in the constructor and in GetSimCore.
-                Me.BindPort(SCO, "outp", "HilfMDM_Triggered_Reset", ErrList)
+                Me.BindPort(DestCore, "outp", "HilfMDM_Triggered_Reset", ErrList)
             Next
 
         End Sub

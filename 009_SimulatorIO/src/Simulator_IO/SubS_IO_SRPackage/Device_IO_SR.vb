@@ -69,16 +69,16 @@ End Class
 Public Class In_BL8_D6_InputIntegerBox_In_SubS_IO_SR
     Inherits SySimFWK.OSimDeviceCore
     Public Overrides Sub Bind(ByVal ErrList As SySimFWK.OErrorList)
-        Dim BC As OSimDeviceCore = Nothing
+        Dim DestCore As OSimDeviceCore = Nothing
         ' Existing bindings are dropped first so that calling Bind again does not leave stale or
         ' doubled connections.
         UnBind()
         ' Every core registered under this name is bound, not just the first. If none exists, the
         ' loop does nothing and this method adds no error.
-        For Each BC In GetSimMaster.GetAllSimCoreNamed("SubS_IO_SR.Block8")
+        For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_IO_SR.Block8")
             ' Connects this control's "outp" to the block's switching period input. Both strings
             ' must match the port names exactly.
-            BindPort(BC, ("outp"), ("D6in_Con_tmax_Switching_Period"), ErrList)
+            BindPort(DestCore, ("outp"), ("D6in_Con_tmax_Switching_Period"), ErrList)
         Next
     End Sub
     Public Sub New(ByVal N As String, ByVal D As InputIntegerBox)
@@ -142,7 +142,7 @@ End Class
 Public Class In_BL9_D1_InputComboBox_In_SubS_IO_SR
     Inherits SySimFWK.OSimDeviceCore
     Public Overrides Sub Bind(ByVal ErrList As SySimFWK.OErrorList)
-        Dim BC As OSimDeviceCore = Nothing
+        Dim DestCore As OSimDeviceCore = Nothing
         ' This only unbinds. The core names no target block, so its output stays unconnected after
         ' Bind.
         UnBind()
@@ -197,7 +197,7 @@ End Class
 Public Class In_BL9_D2_InputComboBox_In_SubS_IO_SR
     Inherits SySimFWK.OSimDeviceCore
     Public Overrides Sub Bind(ByVal ErrList As SySimFWK.OErrorList)
-        Dim BC As OSimDeviceCore = Nothing
+        Dim DestCore As OSimDeviceCore = Nothing
         ' This only unbinds and has no target block, so the output stays unconnected.
         UnBind()
     End Sub
@@ -251,7 +251,7 @@ End Class
 Public Class In_BL9_D3_InputComboBox_In_SubS_IO_SR
     Inherits SySimFWK.OSimDeviceCore
     Public Overrides Sub Bind(ByVal ErrList As SySimFWK.OErrorList)
-        Dim BC As OSimDeviceCore = Nothing
+        Dim DestCore As OSimDeviceCore = Nothing
         ' This only unbinds and has no target block, so the output stays unconnected.
         UnBind()
     End Sub
@@ -309,13 +309,13 @@ End Class
 Public Class In_BL9_D6_InputIntegerBox_In_SubS_IO_SR
     Inherits SySimFWK.OSimDeviceCore
     Public Overrides Sub Bind(ByVal ErrList As SySimFWK.OErrorList)
-        Dim BC As OSimDeviceCore = Nothing
+        Dim DestCore As OSimDeviceCore = Nothing
         UnBind()
         ' As with Block8, every core with this name is bound, and none means no binding.
-        For Each BC In GetSimMaster.GetAllSimCoreNamed("SubS_IO_SR.Block5")
+        For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_IO_SR.Block5")
             ' Feeds the flash duty cycle input of Block5. The port name strings must match
             ' exactly.
-            BindPort(BC, ("outp"), ("D18in_Con_t_Flash_Duty_Cycle"), ErrList)
+            BindPort(DestCore, ("outp"), ("D18in_Con_t_Flash_Duty_Cycle"), ErrList)
         Next
     End Sub
     Public Sub New(ByVal N As String, ByVal D As InputIntegerBox)

@@ -13,26 +13,26 @@ Public Class IO_EST_F_EST_EfeS_In_SubS_IO_SR
 	''' the peer devices.
 	''' </summary>
 	Public Overrides Sub Bind(ErrList As OErrorList)
-        Dim OSD As OSimDeviceCore = Nothing
+        Dim DestCore As OSimDeviceCore = Nothing
 		' Clears existing bindings first so a repeated Bind does not add duplicate connections.
 		MyBase.UnBind
         ' Binds to every core with this name. No match binds nothing, and several matches bind
         ' each one.
-        For Each OSD In GetSimMaster.GetAllSimCoreNamed("SubS_IO_SR.Block0")
-            BindPort(OSD, "d51out_EST_EfeS_State", "d51in_EST_EfeS_State", ErrList)
+        For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_IO_SR.Block0")
+            BindPort(DestCore, "d51out_EST_EfeS_State", "d51in_EST_EfeS_State", ErrList)
         Next
         ' d51out_EST_EfeS_State feeds both Block0 and EST_EfeS_Gen.
-        For Each OSD In GetSimMaster.GetAllSimCoreNamed("SubS_IO_SR.EST_EfeS_Gen")
-            BindPort(OSD, "d51out_EST_EfeS_State", "inp", ErrList)
+        For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_IO_SR.EST_EfeS_Gen")
+            BindPort(DestCore, "d51out_EST_EfeS_State", "inp", ErrList)
         Next
-        For Each OSD In GetSimMaster.GetAllSimCoreNamed("SubS_IO_SR.EST_D52_SubSTD")
-            BindPort(OSD, "d52out_EST_EfeS_init_SubState", "inp", ErrList)
+        For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_IO_SR.EST_D52_SubSTD")
+            BindPort(DestCore, "d52out_EST_EfeS_init_SubState", "inp", ErrList)
         Next
-        For Each OSD In GetSimMaster.GetAllSimCoreNamed("SubS_IO_SR.IO_SCI_GEN_FS")
-            BindIOPort(OSD, "p2inout", "p2inout", ErrList)
+        For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_IO_SR.IO_SCI_GEN_FS")
+            BindIOPort(DestCore, "p2inout", "p2inout", ErrList)
         Next
-        For Each OSD In GetSimMaster.GetAllSimCoreNamed("SubS_IO_SR.SMI_IO")
-            BindIOPort(OSD, "p3inout", "SMI_Gen", ErrList)
+        For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_IO_SR.SMI_IO")
+            BindIOPort(DestCore, "p3inout", "SMI_Gen", ErrList)
         Next
 	End Sub 
 

@@ -15,14 +15,14 @@ Namespace Simulator_IO.SubS_IO_SRPackage
     ''' UnBind runs first, ahead of the new bindings below. Binding errors are collected in ErrList.
     ''' </summary>
     Public Overrides Sub Bind(ByVal ErrList As OErrorList)
-      Dim OSC As OSimDeviceCore = Nothing
+      Dim DestCore As OSimDeviceCore = Nothing
       UnBind()
       '-------------
 
-      For Each OSC In GetSimMaster.GetAllSimCoreNamed("SubS_IO_SR.SMI_IO")
+      For Each DestCore In GetSimMaster.GetAllSimCoreNamed("SubS_IO_SR.SMI_IO")
         ' Binds outp to the HilfFinished_Data_Update signal on every core named SubS_IO_SR.SMI_IO.
         ' If no core has that name, nothing is bound.
-        BindPort(OSC, "outp", "HilfFinished_Data_Update", ErrList)
+        BindPort(DestCore, "outp", "HilfFinished_Data_Update", ErrList)
       Next
     End Sub
 
