@@ -15,7 +15,6 @@ Inherits OSimDeviceCore
     ''' constructor are not named in this method.
     ''' </summary>
     Public Overrides Sub Bind(ByVal ErrList As OErrorList)
-        Dim TopDev As OSimDeviceCore = Nothing
         ' Clears earlier connections first, so calling Bind again rebuilds the links instead of
         ' adding a second set.
         UnBind()
@@ -23,41 +22,34 @@ Inherits OSimDeviceCore
         ' Each loop binds to every core with that name. If no core has the name, the loop body
         ' never runs and that port is left unconnected by this loop.
         For Each DestCore As OSimDeviceCore In GetSimMaster.GetAllSimCoreNamed("SubS_TDS.Gen_d50")
-            TopDev = DestCore
-            BindPort(TopDev, "d50out_PDI_Connection_State", "inp", ErrList)
+            BindPort(DestCore, "d50out_PDI_Connection_State", "inp", ErrList)
         Next
         
         ' d50out_PDI_Connection_State is bound twice: to the Gen_d50 generator above and here to
         ' the d50_PDI_Connection_State port of S1.
         For Each DestCore As OSimDeviceCore In GetSimMaster.GetAllSimCoreNamed("SubS_TDS.S1")
-            TopDev = DestCore
-            BindPort(TopDev, "d50out_PDI_Connection_State", "d50_PDI_Connection_State", ErrList)
+            BindPort(DestCore, "d50out_PDI_Connection_State", "d50_PDI_Connection_State", ErrList)
         Next
         
         For Each DestCore As OSimDeviceCore In GetSimMaster.GetAllSimCoreNamed("SubS_TDS.Gen_D60")
-            TopDev = DestCore
-            BindPort(TopDev, "d60out_PDI_Close_Reason", "inp", ErrList)
+            BindPort(DestCore, "d60out_PDI_Close_Reason", "inp", ErrList)
         Next
         
         ' The in-out port uses BindIOPort, and the name is the same on both sides.
         For Each DestCore As OSimDeviceCore In GetSimMaster.GetAllSimCoreNamed("SubS_TDS.F1gen")
-            TopDev = DestCore
-            BindIOPort(TopDev, "P1inout", "P1inout", ErrList)
+            BindIOPort(DestCore, "P1inout", "P1inout", ErrList)
         Next
         
         For Each DestCore As OSimDeviceCore In GetSimMaster.GetAllSimCoreNamed("SubS_TDS.Gen_T12")
-            TopDev = DestCore
-            BindPort(TopDev, "T12out_Terminate_SCP_Connection", "inp", ErrList)
+            BindPort(DestCore, "T12out_Terminate_SCP_Connection", "inp", ErrList)
         Next
         
         For Each DestCore As OSimDeviceCore In GetSimMaster.GetAllSimCoreNamed("SubS_TDS.Gen_T46")
-            TopDev = DestCore
-            BindPort(TopDev, "T46out_Con_Other_PDI_Version_Request", "inp", ErrList)
+            BindPort(DestCore, "T46out_Con_Other_PDI_Version_Request", "inp", ErrList)
         Next
         
         For Each DestCore As OSimDeviceCore In GetSimMaster.GetAllSimCoreNamed("SubS_TDS.Gen_T6")
-            TopDev = DestCore
-            BindPort(TopDev, "T6out_Establish_SCP_Connection", "inp", ErrList)
+            BindPort(DestCore, "T6out_Establish_SCP_Connection", "inp", ErrList)
         Next
         
     End Sub
