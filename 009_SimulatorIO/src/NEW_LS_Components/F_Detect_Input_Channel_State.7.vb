@@ -48,16 +48,16 @@ Partial Public Class F_Detect_Input_Channel_State
     ''' </summary>
     Public Function DecrementInPorts() As Boolean
         ' instruct all input ports to decrement their respective time stamp protocol
-        Dim something As Boolean = False
+        Dim AtLeastOne As Boolean = False
         ' Or rather than OrElse, so every port is decremented even after an earlier one has
         ' already returned True.
-        something = something Or D11in_State_RIC.Decrement
-        something = something Or D22in_State_VIC.Decrement
-        something = something Or D44in_Con_t_Message_Delay_Time_ON.Decrement
-        something = something Or D4in_Con_Channel_Type.Decrement
-        something = something Or D55in_Con_t_Message_Delay_Time_OFF.Decrement
-        something = something Or D6in_Con_tmax_Switching_Period.Decrement
-        Return something
+        AtLeastOne = AtLeastOne Or D11in_State_RIC.Decrement
+        AtLeastOne = AtLeastOne Or D22in_State_VIC.Decrement
+        AtLeastOne = AtLeastOne Or D44in_Con_t_Message_Delay_Time_ON.Decrement
+        AtLeastOne = AtLeastOne Or D4in_Con_Channel_Type.Decrement
+        AtLeastOne = AtLeastOne Or D55in_Con_t_Message_Delay_Time_OFF.Decrement
+        AtLeastOne = AtLeastOne Or D6in_Con_tmax_Switching_Period.Decrement
+        Return AtLeastOne
     End Function
     ''' <summary>
     ''' The same mask flag is applied to all six input ports.
