@@ -39,17 +39,6 @@ public class Duration
 
         // V is in microseconds, e.g. 1.5 s gives 1500000 before scaling back to 1.5.
         long VV = (long)Math.Round(V);
-        if (Math.Abs(V - VV) < 0.1)
-        {
-            if (V > VV)
-            {
-                VV = (long)Math.Round(V);
-            }
-            else if (V < VV)
-            {
-                VV = (long)Math.Round(V);
-            }
-        }
         return VV / 1000000.0;
     }
 

@@ -51,19 +51,8 @@ public struct Time
     public static double RoundIt(double D)
     {
         double V = D * 1000000;
+        // Values a hair off a whole microsecond land on it.
         long VV = (long)Math.Round(V);
-        // Values within 0.1 µs of an integer are snapped onto that integer.
-        if (Math.Abs(V - VV) < 0.1)
-        {
-            if (V > VV)
-            {
-                VV = (long)Math.Round(V);
-            }
-            else if (V < VV)
-            {
-                VV = (long)Math.Round(V);
-            }
-        }
         return VV / 1000000.0;
     }
 }
