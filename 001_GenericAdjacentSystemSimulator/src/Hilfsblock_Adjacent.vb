@@ -171,6 +171,9 @@ Public Class Hilfsblock_Adjacent
         ChgFlg2 = EvalTrigger(CurrValue2, ChgFlgLast2)
         Dim CurrValue1 As Boolean = CBool(T1in_Sec_Status_Report_Completed.GetLatchedValue)
         ChgFlg1 = EvalTrigger(CurrValue1, ChgFlgLast1)
+        ' chgFlg eval'd in this step, kept for the loop below: the passes clear the flags
+        Dim ChgFlgVal2 As Boolean = ChgFlg2
+        Dim ChgFlgVal1 As Boolean = ChgFlg1
         ' Cleared so the state can react again in this pass.
         OperatedStates = ""
         ' Two passes are needed because each pass consumes at most one flag. The first sends the
@@ -191,9 +194,6 @@ Public Class Hilfsblock_Adjacent
             MaskInPorts(False)
             Dim ChgValue2 As Boolean = CBool(T2in_Prim_Status_Report_Completed.GetLatchedValue)
             Dim ChgValue1 As Boolean = CBool(T1in_Sec_Status_Report_Completed.GetLatchedValue)
-            ' chgFlg eval'd in the step before
-            Dim ChgFlgVal2 As Boolean = ChgFlg2
-            Dim ChgFlgVal1 As Boolean = ChgFlg1
 
             ' Only a low-to-high change between buffered values counts. The other flag is cleared
             ' so this pass sends only this input's event.
