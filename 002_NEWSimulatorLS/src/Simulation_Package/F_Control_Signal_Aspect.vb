@@ -1198,43 +1198,43 @@ Namespace Simulation_Package
             Dim NewExprChgFlg6 As Boolean = Not Me.d3in_Required_Intentionally_Dark.GetLatchedValue()
             Dim NewExprChgFlg8 As Boolean = Me.d2in_Required_Signal_Aspect.GetLatchedValue() = "Most Restrict Aspect" Or Me.D5in_Fault_Lamps_Aspect_2.GetLatchedValue()
 
-            ' Snapshot taken before anything fires in this iteration. A firing below clears or
-            ' sets the live flags, but the remaining checks still use these copies.
-            Dim ActiveChgFlg28 As Boolean = ChgFlg28
-            Dim ActiveChgFlg26 As Boolean = ChgFlg26
-            Dim ActiveChgFlg27 As Boolean = ChgFlg27
-            Dim ActiveChgFlg21 As Boolean = ChgFlg21
-            Dim ActiveChgFlg13 As Boolean = ChgFlg13
-            Dim ActiveChgFlg23 As Boolean = ChgFlg23
-            Dim ActiveChgFlg14 As Boolean = ChgFlg14
-            Dim ActiveChgFlg7 As Boolean = ChgFlg7
-            Dim ActiveChgFlg3 As Boolean = ChgFlg3
-            Dim ActiveChgFlg20 As Boolean = ChgFlg20
-            Dim ActiveChgFlg19 As Boolean = ChgFlg19
-            Dim ActiveChgFlg25 As Boolean = ChgFlg25
-            Dim ActiveChgFlg11 As Boolean = ChgFlg11
-            Dim ActiveChgFlg2 As Boolean = ChgFlg2
-            Dim ActiveChgFlg10 As Boolean = ChgFlg10
-            Dim ActiveChgFlg30 As Boolean = ChgFlg30
-            Dim ActiveChgFlg24 As Boolean = ChgFlg24
-            Dim ActiveChgFlg22 As Boolean = ChgFlg22
-            Dim ActiveChgFlg5 As Boolean = ChgFlg5
-            Dim ActiveChgFlg18 As Boolean = ChgFlg18
-            Dim ActiveChgFlg16 As Boolean = ChgFlg16
-            Dim ActiveChgFlg9 As Boolean = ChgFlg9
-            Dim ActiveChgFlg17 As Boolean = ChgFlg17
-            Dim ActiveChgFlg32 As Boolean = ChgFlg32
-            Dim ActiveChgFlg4 As Boolean = ChgFlg4
-            Dim ActiveChgFlg15 As Boolean = ChgFlg15
-            Dim ActiveChgFlg12 As Boolean = ChgFlg12
-            Dim ActiveChgFlg31 As Boolean = ChgFlg31
-            Dim ActiveChgFlg29 As Boolean = ChgFlg29
-            Dim ActiveChgFlg1 As Boolean = ChgFlg1
-            Dim ActiveChgFlg6 As Boolean = ChgFlg6
-            Dim ActiveChgFlg8 As Boolean = ChgFlg8
-            ' A trigger fires only if its flag is still set at the start of the iteration and its
-            ' expression has just risen. It then runs alone: all other flags are cleared, and
-            ' OperatedStates is reset so the single run is not blocked by states touched earlier.
+            ' Whether each expression rose in this decrement step (False masked, True unmasked),
+            ' taken before anything fires in this iteration.
+            Dim ActiveChgFlg28 As Boolean = NewExprChgFlg28 And Not ExprChgFlg28
+            Dim ActiveChgFlg26 As Boolean = NewExprChgFlg26 And Not ExprChgFlg26
+            Dim ActiveChgFlg27 As Boolean = NewExprChgFlg27 And Not ExprChgFlg27
+            Dim ActiveChgFlg21 As Boolean = NewExprChgFlg21 And Not ExprChgFlg21
+            Dim ActiveChgFlg13 As Boolean = NewExprChgFlg13 And Not ExprChgFlg13
+            Dim ActiveChgFlg23 As Boolean = NewExprChgFlg23 And Not ExprChgFlg23
+            Dim ActiveChgFlg14 As Boolean = NewExprChgFlg14 And Not ExprChgFlg14
+            Dim ActiveChgFlg7 As Boolean = NewExprChgFlg7 And Not ExprChgFlg7
+            Dim ActiveChgFlg3 As Boolean = NewExprChgFlg3 And Not ExprChgFlg3
+            Dim ActiveChgFlg20 As Boolean = NewExprChgFlg20 And Not ExprChgFlg20
+            Dim ActiveChgFlg19 As Boolean = NewExprChgFlg19 And Not ExprChgFlg19
+            Dim ActiveChgFlg25 As Boolean = NewExprChgFlg25 And Not ExprChgFlg25
+            Dim ActiveChgFlg11 As Boolean = NewExprChgFlg11 And Not ExprChgFlg11
+            Dim ActiveChgFlg2 As Boolean = NewExprChgFlg2 And Not ExprChgFlg2
+            Dim ActiveChgFlg10 As Boolean = NewExprChgFlg10 And Not ExprChgFlg10
+            Dim ActiveChgFlg30 As Boolean = NewExprChgFlg30 And Not ExprChgFlg30
+            Dim ActiveChgFlg24 As Boolean = NewExprChgFlg24 And Not ExprChgFlg24
+            Dim ActiveChgFlg22 As Boolean = NewExprChgFlg22 And Not ExprChgFlg22
+            Dim ActiveChgFlg5 As Boolean = NewExprChgFlg5 And Not ExprChgFlg5
+            Dim ActiveChgFlg18 As Boolean = NewExprChgFlg18 And Not ExprChgFlg18
+            Dim ActiveChgFlg16 As Boolean = NewExprChgFlg16 And Not ExprChgFlg16
+            Dim ActiveChgFlg9 As Boolean = NewExprChgFlg9 And Not ExprChgFlg9
+            Dim ActiveChgFlg17 As Boolean = NewExprChgFlg17 And Not ExprChgFlg17
+            Dim ActiveChgFlg32 As Boolean = NewExprChgFlg32 And Not ExprChgFlg32
+            Dim ActiveChgFlg4 As Boolean = NewExprChgFlg4 And Not ExprChgFlg4
+            Dim ActiveChgFlg15 As Boolean = NewExprChgFlg15 And Not ExprChgFlg15
+            Dim ActiveChgFlg12 As Boolean = NewExprChgFlg12 And Not ExprChgFlg12
+            Dim ActiveChgFlg31 As Boolean = NewExprChgFlg31 And Not ExprChgFlg31
+            Dim ActiveChgFlg29 As Boolean = NewExprChgFlg29 And Not ExprChgFlg29
+            Dim ActiveChgFlg1 As Boolean = NewExprChgFlg1 And Not ExprChgFlg1
+            Dim ActiveChgFlg6 As Boolean = NewExprChgFlg6 And Not ExprChgFlg6
+            Dim ActiveChgFlg8 As Boolean = NewExprChgFlg8 And Not ExprChgFlg8
+            ' A trigger fires only if its expression has just risen in this decrement step. It
+            ' then runs alone: all other flags are cleared, and OperatedStates is reset so the
+            ' single run is not blocked by states touched earlier.
             ' Checks follow this fixed order.
             If ActiveChgFlg28 And NewExprChgFlg28 And Not ExprChgFlg28 Then
                 ChgFlg28 = True : ChgFlg26 = False : ChgFlg27 = False : ChgFlg21 = False : ChgFlg13 = False : ChgFlg23 = False : ChgFlg14 = False : ChgFlg7 = False : ChgFlg3 = False : ChgFlg20 = False : ChgFlg19 = False : ChgFlg25 = False : ChgFlg11 = False : ChgFlg2 = False : ChgFlg10 = False : ChgFlg30 = False : ChgFlg24 = False : ChgFlg22 = False : ChgFlg5 = False : ChgFlg18 = False : ChgFlg16 = False : ChgFlg9 = False : ChgFlg17 = False : ChgFlg32 = False : ChgFlg4 = False : ChgFlg15 = False : ChgFlg12 = False : ChgFlg31 = False : ChgFlg29 = False : ChgFlg1 = False : ChgFlg6 = False : ChgFlg8 = False
