@@ -1869,30 +1869,10 @@ Public Class F_SCI_EfeS_Sec
 
             Dim Variable9_next As Boolean = CBool(T10in_SCP_Connection_Terminated.GetLatchedValue)
 
-            ' The blocks below overwrite the ChgFlg fields, so each test must use a snapshot of
-            ' the flags as they were at the start of this iteration.
-            Dim LocalFlg2 As Boolean = ChgFlg2
-
-            Dim LocalFlg4 As Boolean = ChgFlg4
-
-            Dim LocalFlg7 As Boolean = ChgFlg7
-
-            Dim LocalFlg1 As Boolean = ChgFlg1
-
-            Dim LocalFlg3 As Boolean = ChgFlg3
-
-            Dim LocalFlg8 As Boolean = ChgFlg8
-
-            Dim LocalFlg5 As Boolean = ChgFlg5
-
-            Dim LocalFlg6 As Boolean = ChgFlg6
-
-            Dim LocalFlg9 As Boolean = ChgFlg9
-
             ' Replays a single edge. Only its own flag stays set, so this run can fire only the
-            ' transition tied to that input. It also needs the flag from the first evaluation, so
-            ' an input with no rising edge this step is not replayed.
-            If (LocalFlg2 And Not Variable2_prev And Variable2_next) Then
+            ' transition tied to that input. Each further pulse queued in this step is replayed,
+            ' also when the first evaluation saw no rise because the input was high last step.
+            If (Not Variable2_prev And Variable2_next) Then
 
                 ChgFlg2 = True
 
@@ -1918,7 +1898,7 @@ Public Class F_SCI_EfeS_Sec
 
             End If
 
-            If (LocalFlg4 And Not Variable4_prev And Variable4_next) Then
+            If (Not Variable4_prev And Variable4_next) Then
 
                 ChgFlg2 = False
 
@@ -1944,7 +1924,7 @@ Public Class F_SCI_EfeS_Sec
 
             End If
 
-            If (LocalFlg7 And Not Variable7_prev And Variable7_next) Then
+            If (Not Variable7_prev And Variable7_next) Then
 
                 ChgFlg2 = False
 
@@ -1970,7 +1950,7 @@ Public Class F_SCI_EfeS_Sec
 
             End If
 
-            If (LocalFlg1 And Not Variable1_prev And Variable1_next) Then
+            If (Not Variable1_prev And Variable1_next) Then
 
                 ChgFlg2 = False
 
@@ -1996,7 +1976,7 @@ Public Class F_SCI_EfeS_Sec
 
             End If
 
-            If (LocalFlg3 And Not Variable3_prev And Variable3_next) Then
+            If (Not Variable3_prev And Variable3_next) Then
 
                 ChgFlg2 = False
 
@@ -2022,7 +2002,7 @@ Public Class F_SCI_EfeS_Sec
 
             End If
 
-            If (LocalFlg8 And Not Variable8_prev And Variable8_next) Then
+            If (Not Variable8_prev And Variable8_next) Then
 
                 ChgFlg2 = False
 
@@ -2048,7 +2028,7 @@ Public Class F_SCI_EfeS_Sec
 
             End If
 
-            If (LocalFlg5 And Not Variable5_prev And Variable5_next) Then
+            If (Not Variable5_prev And Variable5_next) Then
 
                 ChgFlg2 = False
 
@@ -2074,7 +2054,7 @@ Public Class F_SCI_EfeS_Sec
 
             End If
 
-            If (LocalFlg6 And Not Variable6_prev And Variable6_next) Then
+            If (Not Variable6_prev And Variable6_next) Then
 
                 ChgFlg2 = False
 
@@ -2100,7 +2080,7 @@ Public Class F_SCI_EfeS_Sec
 
             End If
 
-            If (LocalFlg9 And Not Variable9_prev And Variable9_next) Then
+            If (Not Variable9_prev And Variable9_next) Then
 
                 ChgFlg2 = False
 
