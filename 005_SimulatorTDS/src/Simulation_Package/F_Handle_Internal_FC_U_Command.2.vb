@@ -258,9 +258,9 @@ Namespace Simulation_Package
             MaskInPorts(False)
             'Sample post-value (immediate)
             Dim postVal1 As Boolean = T33in_FC_U.GetLatchedValue()
-            ' A further request is sent only while ChgFlg1 is still set and the port shows a False
-            ' to True change between pre-value and post-value.
-            If (ChgFlg1 And postVal1 And Not preVal1) = True Then
+            ' A further request is sent whenever the port shows a False to True change between
+            ' pre-value and post-value.
+            If (postVal1 And Not preVal1) = True Then
                 ChgFlg1 = True
                 ' Cleared so SenseTrigger lets the state react again in this pass.
                 OperatedStates = ""
