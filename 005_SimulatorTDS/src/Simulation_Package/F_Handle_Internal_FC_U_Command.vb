@@ -42,9 +42,9 @@ Public Class F_Handle_Internal_FC_U_Command
 			If SenseTrigger(ChgFlg1,ChangeEventsActive,ThisState) Then
 				SimPrimitives.RtsNotify(Me,SimPrimitives.NotifyEnum.NotifyEnumTransition,"110ef124-f7ab-4343-9b37-d258db56853e",0,SimPrimitives.NullString)
 				p90out.SendEvent(New Request_FC_U(SourceOfCommand.Internal))
-				' Cleared right after sending, so the same edge cannot send a second request in
-				' this pass.
-				ChgFlg1 = False
+				' Marked as operated right after sending, so the same edge cannot send a second
+				' request in this pass.
+				OperatedStates = OperatedStates & ThisState & "|"
 				RetValue = True
 				Exit Sub
 			End If
