@@ -618,7 +618,7 @@ Public Class F_Perform_FC_P_Or_FC_P_A
 
     ''' <summary>
     ''' Entering SWEEPING_TRAIN_DETECTED starts two orthogonal regions: MONITOR_T_MIN in
-    ''' WAIITING_FOR_T_MIN and MONITOR_LAST_COUNTING_ACTION in OUTGOING. The parent is entered
+    ''' WAIITING_FOR_T_MIN and MONITOR_LAST_COUNTING_ACTION in INCOMING. The parent is entered
     ''' first, so the t_max timer starts before the t_min timer.
     ''' </summary>
     Private Sub RtsDefault_SWEEPING_TRAIN_DETECTED()
@@ -631,10 +631,10 @@ Public Class F_Perform_FC_P_Or_FC_P_A
         RtsNotify(Me, NotifyEnum.Entry, "40d79a73-e468-4352-a9f4-9f3c46984ae6")
         RtsNotify(Me, NotifyEnum.Exit, "40d79a73-e468-4352-a9f4-9f3c46984ae6")
         RtsNotify(Me, NotifyEnum.Transition, "e0e1d306-8855-4a12-8e52-20a52552b0b8", 0)
-        ' Counting starts in OUTGOING, so a Sweeping_Successful edge in any later pass is accepted
-        ' while OUTGOING holds. An In_Permitted_Wheel edge moves counting to INCOMING. From there
-        ' an Out_Permitted_Wheel edge must arrive before success is accepted again.
-        RtsEnter_OUTGOING()
+        ' Counting starts in INCOMING, since detection begins with an incoming wheel. An
+        ' Out_Permitted_Wheel edge must arrive before Sweeping_Successful is accepted. An
+        ' In_Permitted_Wheel edge moves counting back to INCOMING.
+        RtsEnter_INCOMING()
     End Sub
 
     Private Shared Sub RtsInjectEvent(ByRef RetValue As Integer, ByRef TheEvent As String, ByRef Params As SimStringArray, ByRef pInstance As F_Perform_FC_P_Or_FC_P_A)
@@ -1464,9 +1464,9 @@ Public Class F_Perform_FC_P_Or_FC_P_A
             ' OperatedStates holds every state entered or exited since the current change pass
             ' began. A state touched by an earlier transition in the same pass therefore cannot
             ' also take a change-triggered transition. Example: the In_Permitted_Wheel edge that
-            ' moves WAITING_FOR_SWEEPING_TRAIN into SWEEPING_TRAIN_DETECTED also sets ChgFlg9.
-            ' OUTGOING was just entered, so that same edge does not flip the counting region to
-            ' INCOMING.
+            ' moves WAITING_FOR_SWEEPING_TRAIN into SWEEPING_TRAIN_DETECTED enters INCOMING.
+            ' INCOMING was just entered, so no other edge in that same pass moves the counting
+            ' region out of it.
             If Not OperatedStates.Contains(ThisState + "|") Then
                 If ExprValue Then
                     SenseTrigger = True
