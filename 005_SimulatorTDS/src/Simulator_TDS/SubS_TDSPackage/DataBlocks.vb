@@ -111,7 +111,7 @@ Namespace Simulator_TDS.SubS_TDSPackage
         Public Overrides Sub Bind(ErrList As SySimFWK.OErrorList)
             Dim ownerCore As SySimFWK.OSimDeviceCore = Nothing
             ' Call parent
-            MyBase.UnBind()
+            MyBase.Bind(ErrList)
         End Sub
 
         Public Sub New(N As String, D As EULYNX_Profile.Controls.OutputIntegerBox.OutputIntegerBox)
@@ -223,7 +223,7 @@ Namespace Simulator_TDS.SubS_TDSPackage
         Public Overrides Sub Bind(ErrList As SySimFWK.OErrorList)
             Dim ownerCore As SySimFWK.OSimDeviceCore = Nothing
             ' Call parent
-            MyBase.UnBind()
+            MyBase.Bind(ErrList)
         End Sub
 
         Public Sub New(N As String, D As EULYNX_Profile.Controls.OutputTextBox.OutputTextBox)
@@ -328,7 +328,7 @@ Namespace Simulator_TDS.SubS_TDSPackage
         Public Overrides Sub Bind(ErrList As SySimFWK.OErrorList)
             Dim ownerCore As SySimFWK.OSimDeviceCore = Nothing
             ' Call parent
-            MyBase.UnBind()
+            MyBase.Bind(ErrList)
         End Sub
 
         Public Sub New(N As String, D As EULYNX_Profile.Controls.OutputTextBox.OutputTextBox)
@@ -430,7 +430,7 @@ Namespace Simulator_TDS.SubS_TDSPackage
         Public Overrides Sub Bind(ErrList As SySimFWK.OErrorList)
             Dim ownerCore As SySimFWK.OSimDeviceCore = Nothing
             ' Call parent
-            MyBase.UnBind()
+            MyBase.Bind(ErrList)
         End Sub
 
         Public Sub New(N As String, D As EULYNX_Profile.Controls.OutputTextBox.OutputTextBox)
@@ -532,7 +532,7 @@ Namespace Simulator_TDS.SubS_TDSPackage
         Public Overrides Sub Bind(ErrList As SySimFWK.OErrorList)
             Dim ownerCore As SySimFWK.OSimDeviceCore = Nothing
             ' Call parent
-            MyBase.UnBind()
+            MyBase.Bind(ErrList)
         End Sub
 
         Public Sub New(N As String, D As EULYNX_Profile.Controls.OutputTextBox.OutputTextBox)
@@ -634,7 +634,7 @@ Namespace Simulator_TDS.SubS_TDSPackage
         Public Overrides Sub Bind(ErrList As SySimFWK.OErrorList)
             Dim ownerCore As SySimFWK.OSimDeviceCore = Nothing
             ' Call parent
-            MyBase.UnBind()
+            MyBase.Bind(ErrList)
         End Sub
 
         Public Sub New(N As String, D As EULYNX_Profile.Controls.OutputTextBox.OutputTextBox)
