@@ -142,7 +142,7 @@ Public Class OExcelLogger
                     ' Only the first column, Time, is right-aligned and number-formatted. All
                     ' other columns are centred.
                     .Columns(C.GetColNum, Type.Missing).HorizontalAlignment = Microsoft.Office.Interop.Excel.XlHAlign.xlHAlignRight
-                    .Columns(C.GetColNum, Type.Missing).NumberFormat = "0,000"
+                    .Columns(C.GetColNum, Type.Missing).NumberFormat = "0.000"
                     IsFirst = False
                 Else
                     .Columns(C.GetColNum, Type.Missing).HorizontalAlignment = Microsoft.Office.Interop.Excel.XlHAlign.xlHAlignCenter
