@@ -14,8 +14,8 @@ Public Class Controller : Inherits PictureBox
 	Protected InFeedback As OInputPort(Of OSingleValue)
 
 	Public Sub OnAdvanceTo(ByVal Tm As TimeSpan) Handles SimCore.OnAdvanceTo
-		Dim Kp As Single = 12
-		Dim Ki As Single = 0.1
+		Dim Kp As Single = Me.Kp()
+		Dim Ki As Single = Me.Ki()
 
 		Dim RefI As Single = InSet.GetLatchedValue
 		Dim measuredI As Single = InFeedback.GetLatchedValue
