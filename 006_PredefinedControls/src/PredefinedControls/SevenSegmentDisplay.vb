@@ -26,7 +26,7 @@ Public Class SevenSegmentDisplay
             If fmt = "" Then
                 s = Inp.GetLatchedValue().ToString
             Else
-                s = FormatNumber(Inp.GetLatchedValue(), fmt)
+                s = FormatNumber(Inp.GetLatchedValue(), fmt, GroupDigits:=TriState.False)
             End If
             ' Either decimal separator becomes a dot, so its position can be found.
             s = s.Replace(",", ".")
