@@ -566,9 +566,10 @@ Namespace SySimFWK
         End Function
         Public Sub SetValue(ByVal V As TData)
             UserValue = V
+            OutputSetCount += 1
         End Sub
         Public Function HasValue() As Boolean
-            Return (Value IsNot Nothing)
+            Return (Value.GetFirst IsNot Nothing)
         End Function
         Friend Overrides Sub Publish() 'invoked after publisher so that the receiving port can transfer the data
             ' Event messages are published by the base first, then the data.
