@@ -135,7 +135,7 @@ Public MustInherit Class TSimRoleAccessorManyBase
 
         ' The lookup is Contains or ContainsValue, depending on the subclass.
         If Not ContainsMember.Invoke(Member.GetValue(Subject), {Inst}) Then
-            AddMember.Invoke(Member.GetValue(Subject), {Inst})
+            AddInstance(Inst)
         End If
     End Sub
 
@@ -180,6 +180,9 @@ Public Class TSimRoleAccessorManyQual
         Dim Key As Object
         SetMembers()
 
+        If KeyMember Is Nothing OrElse KeyMember.ReflectedType IsNot Inst.GetType() Then
+            KeyMember = Inst.GetType().GetMethod(KeyMethodName, BindingFlags.IgnoreCase Or BindingFlags.Instance Or BindingFlags.Public)
+        End If
         Key = KeyMember.Invoke(Inst, Nothing)
 
         ' Called as Add(key, value), as on a dictionary.
@@ -192,9 +195,6 @@ Public Class TSimRoleAccessorManyQual
         If ContainsMember Is Nothing Then
             ' The duplicate check is by stored instance, not by key.
             ContainsMember = Member.FieldType.GetMethod("ContainsValue", BindingFlags.IgnoreCase Or BindingFlags.Instance Or BindingFlags.Public)
-        End If
-        If KeyMember Is Nothing Then
-            KeyMember = Member.FieldType.GetMethod(KeyMethodName, BindingFlags.IgnoreCase Or BindingFlags.Instance Or BindingFlags.Public)
         End If
     End Sub
 End Class
