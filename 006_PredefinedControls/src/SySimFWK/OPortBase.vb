@@ -12,7 +12,7 @@ Namespace SySimFWK
     ''' <summary>
     ''' The pipes around each name make a "|Name|" lookup match whole names only.
     ''' </summary>
-    Private Const NumericTypes As String = "|Integer|Long|Decimal|Single|Double|Boolean|"
+    Private Const NumericTypes As String = "|Int32|Int64|Decimal|Single|Double|Boolean|"
     Private PortOwner As SMQueued
     Private MsgCarrier As New SMMessageCarrier
     Private InBoundMsgCarrier As New SMMessageCarrier
