@@ -104,7 +104,7 @@ Namespace SySimFWK
 
     ''' <summary>
     ''' SortedList.Add throws on a sender name that is already present. GetCreateFor checks first
-    ''' and CopyFrom clears first, but SetValues does not.
+    ''' and CopyFrom clears first, while SetValues sets or replaces the entry by key.
     ''' </summary>
     Private Sub AddValues(ByVal P As OPortValue)
       If (P IsNot Nothing) Then
@@ -112,7 +112,9 @@ Namespace SySimFWK
       End If
     End Sub
     Sub SetValues(ByVal P As OPortValue)
-      AddValues(P)
+      If (P IsNot Nothing) Then
+        Values.Item(P.SenderName) = P
+      End If
     End Sub
 
   End Class
