@@ -75,7 +75,9 @@ Namespace SySimFWK
                     ' than the minimum, the result is zero or negative and nothing is created or
                     ' removed.
                     Dim MissingInst As Integer = Min - NowCrInst
-                    If MissingInst > 0 Then
+                    If MissingInst > 0 AndAlso DfC Is Nothing Then
+                        Errors.AddErrors(New OError("Missing " & MissingInst.ToString & " instance(s) of '" & FPn & "' in simulation, and no default candidate class for role '" & RC.GetName() & "' in block '" & GetUserTypeName() & "'", OError.ELevel.LError))
+                    ElseIf MissingInst > 0 Then
                         Dim Created As Object = Nothing
                         ' A Control is placed on the master form and hidden. One warning covers
                         ' all missing instances of this role.
