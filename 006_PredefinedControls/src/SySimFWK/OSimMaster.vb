@@ -164,6 +164,7 @@ Public Class OSimMaster
         TheErrorForm.ErrorText.SelectionStart = 0
         TheErrorForm.ErrorText.SelectionLength = 0
         TheErrorForm.ShowDialog()
+        TheErrorForm.Dispose()
     End Sub
     '
     Public Sub EnterRunOrSuspend(ByVal AndSuspend As Boolean)
