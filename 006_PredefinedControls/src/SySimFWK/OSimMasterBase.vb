@@ -71,17 +71,20 @@ Public Class OSimMasterBase
             TheControlBar.SetButtonStatus(TheControlBar.OCPause, True, False, 0)
             TheControlBar.SetButtonStatus(TheControlBar.OCStep, False, False, 0)
         End If
-        ' Outside a run, the errors button reflects check results: level 2 when any error exists,
-        ' level 1 for warnings only. During a run it reflects runtime entries only.
+        ' Outside a run, the errors button reflects check and start-gate results: level 2 when any
+        ' error exists, level 1 for warnings only. During a run it reflects runtime entries only.
         If Not IsRunningOrSuspended() Then
             If Errored Then
-                If ErrorList.HasErrors() Then
+                If ErrorList.HasErrors() OrElse SimGateErrorList.HasErrors() Then
                     TheControlBar.SetButtonStatus(TheControlBar.OCErrors, True, True, 2)
                 Else   'only Warnings
                     TheControlBar.SetButtonStatus(TheControlBar.OCErrors, True, True, 1)
                 End If
                 'Finally, let's set the tooltip text
-                TheControlBar.OCErrors.ToolTipText = ErrorList.Format(-1)
+                ' As in the Errors dialog, gate errors come above check errors.
+                Dim Tip As String = SimGateErrorList.Format(-1)
+                If Tip <> String.Empty Then Tip &= ControlChars.NewLine
+                TheControlBar.OCErrors.ToolTipText = Tip & ErrorList.Format(-1)
             Else
                 TheControlBar.SetButtonStatus(TheControlBar.OCErrors, False, False, 0)
             End If
