@@ -22,7 +22,7 @@ Public Class OValueBox(Of TValueType)
         Dim OVB As OValueBox(Of TValueType)
         Dim Res As Boolean = False
         If POrigin IsNot Nothing Then
-            OVB = POrigin
+            OVB = TryCast(POrigin, OValueBox(Of TValueType))
             If OVB IsNot Nothing Then
                 ' Assigns and returns True only when the value actually differs, so the result
                 ' tells the caller whether anything changed.
