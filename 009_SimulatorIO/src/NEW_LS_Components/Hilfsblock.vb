@@ -420,6 +420,18 @@ Namespace NEW_LS_Components
 
         ChgFlg3 = EvalTrigger(LocalHilfMDM_Reboot_Required, ChgFlgLast3)
 
+        ' Snapshot of this step's edges, taken before the passes below, because the passes and
+        ' the checks in the loop clear the flags; the loop must test the values of this step.
+        Dim LocalChgFlg1 As Boolean = ChgFlg1
+
+        Dim LocalChgFlg5 As Boolean = ChgFlg5
+
+        Dim LocalChgFlg2 As Boolean = ChgFlg2
+
+        Dim LocalChgFlg4 As Boolean = ChgFlg4
+
+        Dim LocalChgFlg3 As Boolean = ChgFlg3
+
         ' Cleared so that triggers in Atomic_State are not blocked by an entry recorded in an
         ' earlier pass.
         OperatedStates = ""
@@ -476,18 +488,6 @@ Namespace NEW_LS_Components
             Dim LocalUNMasked_HilfMDM_Triggered_Reset As Boolean = HilfMDM_Triggered_Reset.GetLatchedValue
 
             Dim LocalUNMasked_HilfMDM_Reboot_Required As Boolean = HilfMDM_Reboot_Required.GetLatchedValue
-
-            ' Snapshot taken before the checks below, because each check clears the other four
-            ' flags; later checks must test the values from the start of the iteration.
-            Dim LocalChgFlg1 As Boolean = ChgFlg1
-
-            Dim LocalChgFlg5 As Boolean = ChgFlg5
-
-            Dim LocalChgFlg2 As Boolean = ChgFlg2
-
-            Dim LocalChgFlg4 As Boolean = ChgFlg4
-
-            Dim LocalChgFlg3 As Boolean = ChgFlg3
 
             ' Input N is replayed only if ChgFlgN was set, its latched value is True unmasked and
             ' False masked. Only its own flag is left set, so the call sends just that one event.
