@@ -321,6 +321,16 @@ Public Class S_SCI_IO_Command
 		ChgFlg1 = EvalTrigger(CurExpr7, ChgFlgLast1)
 		Dim CurExpr8 as Boolean = CBool(T30in_New_Output_Channel_State_Required.GetLatchedValue)
 		ChgFlg3 = EvalTrigger(CurExpr8, ChgFlgLast3)
+		' The edges of this step, kept for the replay below: each pass clears the flag it fires.
+		Dim Current0 = ChgFlg8
+		Dim Current1 = ChgFlg2
+		Dim Current2 = ChgFlg6
+		Dim Current3 = ChgFlg9
+		Dim Current4 = ChgFlg7
+		Dim Current5 = ChgFlg4
+		Dim Current6 = ChgFlg5
+		Dim Current7 = ChgFlg1
+		Dim Current8 = ChgFlg3
 		' Cleared before the runs, so that a state entered or exited in an earlier step does not
 		' make SenseTrigger ignore this step's edges.
 		OperatedStates = ""
@@ -373,15 +383,6 @@ Public Class S_SCI_IO_Command
 			Dim NewValue6 = CBool(T30in_New_Output_Channel_State_Required.GetLatchedValue)
 			Dim NewValue7 = CBool(T30in_New_Output_Channel_State_Required.GetLatchedValue)
 			Dim NewValue8 = CBool(T30in_New_Output_Channel_State_Required.GetLatchedValue)
-			Dim Current0 = ChgFlg8
-			Dim Current1 = ChgFlg2
-			Dim Current2 = ChgFlg6
-			Dim Current3 = ChgFlg9
-			Dim Current4 = ChgFlg7
-			Dim Current5 = ChgFlg4
-			Dim Current6 = ChgFlg5
-			Dim Current7 = ChgFlg1
-			Dim Current8 = ChgFlg3
 			' Each branch sets exactly one flag and clears the other eight, so the following run
 			' can fire only the transition tied to that flag. The Current values are captured
 			' before any branch runs, so a branch clearing flags does not stop the later branches
