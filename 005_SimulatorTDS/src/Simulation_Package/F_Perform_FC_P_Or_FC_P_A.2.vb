@@ -262,8 +262,6 @@ Inherits SMSupport.SMQueued
             ' PATH: Models//Behavior Diagrams//States/PERFORM_FC_P_OR_FC_P_A::SWEEPING_TRAIN_DETECTED::MONITOR_LAST_COUNTING_ACTION::OUTGOING --> Models//Behavior Diagrams//States/PERFORM_FC_P_OR_FC_P_A::SWEEPING_TRAIN_DETECTED::MONITOR_LAST_COUNTING_ACTION::INCOMING
 
             ThisState = "950a6c27-7308-4b30-86f4-0ba75c02d8e7" ' state: Models//Behavior Diagrams//States/PERFORM_FC_P_OR_FC_P_A::SWEEPING_TRAIN_DETECTED::MONITOR_LAST_COUNTING_ACTION::OUTGOING
-            ' The incoming-wheel edge that caused detection cannot also fire here. Entering
-            ' OUTGOING put its id into OperatedStates in that same pass.
             If SenseTrigger(ChgFlg9, ChangeEventsActive, ThisState) Then
                 '*** RTS: Begin of state exit code ********************************
 
@@ -289,7 +287,7 @@ Inherits SMSupport.SMQueued
             ' PATH: Models//Behavior Diagrams//States/PERFORM_FC_P_OR_FC_P_A::WAITING_FOR_SWEEPING_TRAIN --> Models//Behavior Diagrams//States/PERFORM_FC_P_OR_FC_P_A::SWEEPING_TRAIN_DETECTED
 
             ThisState = "46407491-1416-40db-821d-912eb56358dd" ' state: Models//Behavior Diagrams//States/PERFORM_FC_P_OR_FC_P_A::WAITING_FOR_SWEEPING_TRAIN
-            ' Detection starts t_max and t_min and puts the counting region into OUTGOING.
+            ' Detection starts t_max and t_min and puts the counting region into INCOMING.
             If SenseTrigger(ChgFlg4, ChangeEventsActive, ThisState) Then
                 '*** RTS: Begin of state exit code ********************************
 
@@ -1058,8 +1056,8 @@ Inherits SMSupport.SMQueued
     End Sub
 
     ''' <summary>
-    ''' The counting region starts in OUTGOING. The success input is therefore accepted right after
-    ''' detection, until another incoming wheel moves the region to INCOMING.
+    ''' The counting region starts in INCOMING, since detection begins with an incoming wheel. The
+    ''' success input is accepted only after an outgoing wheel has moved the region to OUTGOING.
     ''' </summary>
     Private Sub RtsDefault_MONITOR_LAST_COUNTING_ACTION()
 
@@ -1069,11 +1067,11 @@ Inherits SMSupport.SMQueued
         ' C++ Trace to console: string, / StdOut:000ms Exit deep history with Name: MONITOR_LAST_COUNTING_ACTION 
         SimSupport.SimPrimitives.RtsNotify(Me, SimSupport.SimPrimitives.NotifyEnum.Exit, "40d79a73-e468-4352-a9f4-9f3c46984ae6", 0, SimSupport.SimPrimitives.NullString)
 
-        ' C++ Trace to console: string, / StdOut:000ms Enter Default State with Name: OUTGOING 
+        ' C++ Trace to console: string, / StdOut:000ms Enter Default State with Name: INCOMING 
         SimSupport.SimPrimitives.RtsNotify(Me, SimSupport.SimPrimitives.NotifyEnum.Transition, "e0e1d306-8855-4a12-8e52-20a52552b0b8", 0, SimSupport.SimPrimitives.NullString)
 
         ' execute enter action(s) of default state. 
-        RtsEnter_OUTGOING()
+        RtsEnter_INCOMING()
     End Sub
 
     #End Region
