@@ -1166,18 +1166,9 @@ Namespace Simulation_Package
 			Dim T10in_SCP_Connection_Terminated_MV7 As Boolean = T10in_SCP_Connection_Terminated.GetLatchedValue
 			Dim T5in_SCP_Connection_Established_MV4 As Boolean = T5in_SCP_Connection_Established.GetLatchedValue
 			Dim T10in_SCP_Connection_Terminated_MV8 As Boolean = T10in_SCP_Connection_Terminated.GetLatchedValue
-			Dim G2 As Boolean = ChgFlg2
-			Dim G4 As Boolean = ChgFlg4
-			Dim G7 As Boolean = ChgFlg7
-			Dim G1 As Boolean = ChgFlg1
-			Dim G3 As Boolean = ChgFlg3
-			Dim G8 As Boolean = ChgFlg8
-			Dim G5 As Boolean = ChgFlg5
-			Dim G6 As Boolean = ChgFlg6
-			Dim G9 As Boolean = ChgFlg9
-			' Re-fires a flag only if it already rose this step and the port reads True unmasked
-			' but False masked.
-			If (G2 And T20in_Protocol_Error_MV2 And (Not T20in_Protocol_Error_MV)) Then
+			' Re-fires a flag whenever the port reads True unmasked but False masked, that is for
+			' each further pulse queued in this step.
+			If (T20in_Protocol_Error_MV2 And (Not T20in_Protocol_Error_MV)) Then
 				ChgFlg2 = True
 				ChgFlg4 = False
 				ChgFlg7 = False
@@ -1190,7 +1181,7 @@ Namespace Simulation_Package
 				OperatedStates = ""
 				RtsRunToCompletion(RetValue, True)
 			End If
-			If (G4 And T22in_Content_Telegram_Error_MV2 And (Not T22in_Content_Telegram_Error_MV)) Then
+			If (T22in_Content_Telegram_Error_MV2 And (Not T22in_Content_Telegram_Error_MV)) Then
 				ChgFlg2 = False
 				ChgFlg4 = True
 				ChgFlg7 = False
@@ -1203,7 +1194,7 @@ Namespace Simulation_Package
 				OperatedStates = ""
 				RtsRunToCompletion(RetValue, True)
 			End If
-			If (G7 And T10in_SCP_Connection_Terminated_MV5 And (Not T10in_SCP_Connection_Terminated_MV)) Then
+			If (T10in_SCP_Connection_Terminated_MV5 And (Not T10in_SCP_Connection_Terminated_MV)) Then
 				ChgFlg2 = False
 				ChgFlg4 = False
 				ChgFlg7 = True
@@ -1216,7 +1207,7 @@ Namespace Simulation_Package
 				OperatedStates = ""
 				RtsRunToCompletion(RetValue, True)
 			End If
-			If (G1 And T10in_SCP_Connection_Terminated_MV6 And (Not T10in_SCP_Connection_Terminated_MV2)) Then
+			If (T10in_SCP_Connection_Terminated_MV6 And (Not T10in_SCP_Connection_Terminated_MV2)) Then
 				ChgFlg2 = False
 				ChgFlg4 = False
 				ChgFlg7 = False
@@ -1229,7 +1220,7 @@ Namespace Simulation_Package
 				OperatedStates = ""
 				RtsRunToCompletion(RetValue, True)
 			End If
-			If (G3 And T21in_Formal_Telegram_Error_MV2 And (Not T21in_Formal_Telegram_Error_MV)) Then
+			If (T21in_Formal_Telegram_Error_MV2 And (Not T21in_Formal_Telegram_Error_MV)) Then
 				ChgFlg2 = False
 				ChgFlg4 = False
 				ChgFlg7 = False
@@ -1242,7 +1233,7 @@ Namespace Simulation_Package
 				OperatedStates = ""
 				RtsRunToCompletion(RetValue, True)
 			End If
-			If (G8 And T5in_SCP_Connection_Established_MV3 And (Not T5in_SCP_Connection_Established_MV)) Then
+			If (T5in_SCP_Connection_Established_MV3 And (Not T5in_SCP_Connection_Established_MV)) Then
 				ChgFlg2 = False
 				ChgFlg4 = False
 				ChgFlg7 = False
@@ -1255,7 +1246,7 @@ Namespace Simulation_Package
 				OperatedStates = ""
 				RtsRunToCompletion(RetValue, True)
 			End If
-			If (G5 And T10in_SCP_Connection_Terminated_MV7 And (Not T10in_SCP_Connection_Terminated_MV3)) Then
+			If (T10in_SCP_Connection_Terminated_MV7 And (Not T10in_SCP_Connection_Terminated_MV3)) Then
 				ChgFlg2 = False
 				ChgFlg4 = False
 				ChgFlg7 = False
@@ -1268,7 +1259,7 @@ Namespace Simulation_Package
 				OperatedStates = ""
 				RtsRunToCompletion(RetValue, True)
 			End If
-			If (G6 And T5in_SCP_Connection_Established_MV4 And (Not T5in_SCP_Connection_Established_MV2)) Then
+			If (T5in_SCP_Connection_Established_MV4 And (Not T5in_SCP_Connection_Established_MV2)) Then
 				ChgFlg2 = False
 				ChgFlg4 = False
 				ChgFlg7 = False
@@ -1281,7 +1272,7 @@ Namespace Simulation_Package
 				OperatedStates = ""
 				RtsRunToCompletion(RetValue, True)
 			End If
-			If (G9 And T10in_SCP_Connection_Terminated_MV8 And (Not T10in_SCP_Connection_Terminated_MV4)) Then
+			If (T10in_SCP_Connection_Terminated_MV8 And (Not T10in_SCP_Connection_Terminated_MV4)) Then
 				ChgFlg2 = False
 				ChgFlg4 = False
 				ChgFlg7 = False
