@@ -1633,8 +1633,8 @@ Public Class F_SCI_EfeS_Sec
         ChgFlgLast6 = old_ChgFlgLast6
         ' Repeats while any in-port's Decrement returns True. Each round reads every watched input
         ' twice: the read with Mask(True) is taken as the old value and the read with Mask(False)
-        ' as the new one. A transition can fire only for a flag that is still set and whose input
-        ' rose between the two reads.
+        ' as the new one. A transition can fire for each input that rose between the two reads,
+        ' that is for each further pulse queued in this step.
         While DecrementInPorts()
             MaskInPorts(True)
             Dim old_T20in_Protocol_Error As Boolean = CBool(T20in_Protocol_Error.GetLatchedValue())
@@ -1656,23 +1656,9 @@ Public Class F_SCI_EfeS_Sec
             Dim new_T21in_Formal_Telegram_Error As Boolean = CBool(T21in_Formal_Telegram_Error.GetLatchedValue())
             Dim new_T5in_SCP_Connection_Established As Boolean = CBool(T5in_SCP_Connection_Established.GetLatchedValue())
             Dim new1_T5in_SCP_Connection_Established As Boolean = CBool(T5in_SCP_Connection_Established.GetLatchedValue())
-            ' Flag values are captured before any branch runs, because each branch clears all the
-            ' other flags. Later branches in the same round therefore still test the value from
-            ' the start of the round. In the next round only the flag of the last branch taken can
-            ' still be set. Example: flags 2 and 5 are set and both inputs rise. Branch 2 and then
-            ' branch 5 each run one step, and the next round can fire only ChgFlg5.
-            Dim old_ChgFlg2 As Boolean = ChgFlg2
-            Dim old_ChgFlg5 As Boolean = ChgFlg5
-            Dim old_ChgFlg9 As Boolean = ChgFlg9
-            Dim old_ChgFlg1 As Boolean = ChgFlg1
-            Dim old_ChgFlg7 As Boolean = ChgFlg7
-            Dim old_ChgFlg4 As Boolean = ChgFlg4
-            Dim old_ChgFlg3 As Boolean = ChgFlg3
-            Dim old_ChgFlg8 As Boolean = ChgFlg8
-            Dim old_ChgFlg6 As Boolean = ChgFlg6
             ' Each branch leaves only its own flag set and clears OperatedStates. The single
             ' RtsRunToCompletion call can then take only that flag's transition.
-            If (old_ChgFlg2 And new_T20in_Protocol_Error And Not old_T20in_Protocol_Error) Then
+            If (new_T20in_Protocol_Error And Not old_T20in_Protocol_Error) Then
                 ChgFlg2 = True
                 ChgFlg5 = False
                 ChgFlg9 = False
@@ -1685,7 +1671,7 @@ Public Class F_SCI_EfeS_Sec
                 OperatedStates = ""
                 RtsRunToCompletion(RetValue, ChangeEventsActive)
             End If
-            If (old_ChgFlg5 And new_T10in_SCP_Connection_Terminated And Not old_T10in_SCP_Connection_Terminated) Then
+            If (new_T10in_SCP_Connection_Terminated And Not old_T10in_SCP_Connection_Terminated) Then
                 ChgFlg2 = False
                 ChgFlg5 = True
                 ChgFlg9 = False
@@ -1698,7 +1684,7 @@ Public Class F_SCI_EfeS_Sec
                 OperatedStates = ""
                 RtsRunToCompletion(RetValue, ChangeEventsActive)
             End If
-            If (old_ChgFlg9 And new1_T10in_SCP_Connection_Terminated And Not old1_T10in_SCP_Connection_Terminated) Then
+            If (new1_T10in_SCP_Connection_Terminated And Not old1_T10in_SCP_Connection_Terminated) Then
                 ChgFlg2 = False
                 ChgFlg5 = False
                 ChgFlg9 = True
@@ -1711,7 +1697,7 @@ Public Class F_SCI_EfeS_Sec
                 OperatedStates = ""
                 RtsRunToCompletion(RetValue, ChangeEventsActive)
             End If
-            If (old_ChgFlg1 And new2_T10in_SCP_Connection_Terminated And Not old2_T10in_SCP_Connection_Terminated) Then
+            If (new2_T10in_SCP_Connection_Terminated And Not old2_T10in_SCP_Connection_Terminated) Then
                 ChgFlg2 = False
                 ChgFlg5 = False
                 ChgFlg9 = False
@@ -1724,7 +1710,7 @@ Public Class F_SCI_EfeS_Sec
                 OperatedStates = ""
                 RtsRunToCompletion(RetValue, ChangeEventsActive)
             End If
-            If (old_ChgFlg7 And new3_T10in_SCP_Connection_Terminated And Not old3_T10in_SCP_Connection_Terminated) Then
+            If (new3_T10in_SCP_Connection_Terminated And Not old3_T10in_SCP_Connection_Terminated) Then
                 ChgFlg2 = False
                 ChgFlg5 = False
                 ChgFlg9 = False
@@ -1737,7 +1723,7 @@ Public Class F_SCI_EfeS_Sec
                 OperatedStates = ""
                 RtsRunToCompletion(RetValue, ChangeEventsActive)
             End If
-            If (old_ChgFlg4 And new_T22in_Content_Telegram_Error And Not old_T22in_Content_Telegram_Error) Then
+            If (new_T22in_Content_Telegram_Error And Not old_T22in_Content_Telegram_Error) Then
                 ChgFlg2 = False
                 ChgFlg5 = False
                 ChgFlg9 = False
@@ -1750,7 +1736,7 @@ Public Class F_SCI_EfeS_Sec
                 OperatedStates = ""
                 RtsRunToCompletion(RetValue, ChangeEventsActive)
             End If
-            If (old_ChgFlg3 And new_T21in_Formal_Telegram_Error And Not old_T21in_Formal_Telegram_Error) Then
+            If (new_T21in_Formal_Telegram_Error And Not old_T21in_Formal_Telegram_Error) Then
                 ChgFlg2 = False
                 ChgFlg5 = False
                 ChgFlg9 = False
@@ -1763,7 +1749,7 @@ Public Class F_SCI_EfeS_Sec
                 OperatedStates = ""
                 RtsRunToCompletion(RetValue, ChangeEventsActive)
             End If
-            If (old_ChgFlg8 And new_T5in_SCP_Connection_Established And Not old_T5in_SCP_Connection_Established) Then
+            If (new_T5in_SCP_Connection_Established And Not old_T5in_SCP_Connection_Established) Then
                 ChgFlg2 = False
                 ChgFlg5 = False
                 ChgFlg9 = False
@@ -1776,7 +1762,7 @@ Public Class F_SCI_EfeS_Sec
                 OperatedStates = ""
                 RtsRunToCompletion(RetValue, ChangeEventsActive)
             End If
-            If (old_ChgFlg6 And new1_T5in_SCP_Connection_Established And Not old1_T5in_SCP_Connection_Established) Then
+            If (new1_T5in_SCP_Connection_Established And Not old1_T5in_SCP_Connection_Established) Then
                 ChgFlg2 = False
                 ChgFlg5 = False
                 ChgFlg9 = False
