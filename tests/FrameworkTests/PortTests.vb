@@ -34,6 +34,18 @@ Public Class PortTests
     End Sub
 
     <Fact>
+    Public Sub IntegerOutputBoundToADoubleInputPassesTheCheckAndCarriesTheValue()
+        Dim InD As New OInputPort(Of Double)("InD", F.Dst.GetSimCore, F.Dst)
+        Dim E As New OErrorList
+        F.Src.GetSimCore.BindPort(F.Dst.GetSimCore, "Out", "InD", E)
+        F.Src.GetSimCore.Check(E)
+        Assert.Equal("", E.Format())
+        F.Src.SendValue = 42
+        RunSteps(1)
+        Assert.Equal(42.0, InD.GetLatchedValue())
+    End Sub
+
+    <Fact>
     Public Sub EventReachesTheOwnerQueueWithItsSender()
         RunSteps(0)
         Dim M As New TestMsg("EV", SMMessageType.Event_)
