@@ -1,4 +1,5 @@
-' The Errors button opens the dialog listing start-gate errors, then check errors.
+' The Errors button opens the dialog listing start-gate errors, then check errors; its icon level
+' and tooltip follow both lists.
 Public Class ErrorsDialogTests
     Implements IDisposable
     ' Dst does not drive Src's input: Check warns about it.
@@ -22,5 +23,19 @@ Public Class ErrorsDialogTests
             Assert.InRange(Gate, 0, Integer.MaxValue)
             Assert.InRange(Check, Gate + 1, Integer.MaxValue)
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub GateErrorsShowTheButtonAtErrorLevelAndHeadItsTooltip()
+        F.Dst.Ready = False
+        F.StartGate()
+        ' The gate polls every 0.1 s; the button shows what the last poll found.
+        Dim Until = Date.Now.AddSeconds(3)
+        While Not F.Bar.OCErrors.ToolTipText.Contains("Dst not ready") AndAlso Date.Now < Until
+            Application.DoEvents()
+        End While
+        Assert.Equal("IOCErrorsActiveEnabled2.ico", F.Bar.OCErrors.ImageKey)
+        Assert.StartsWith("Error:Dst not ready", F.Bar.OCErrors.ToolTipText)
+        Assert.Contains("Warning:No driving output ports connected", F.Bar.OCErrors.ToolTipText)
     End Sub
 End Class
