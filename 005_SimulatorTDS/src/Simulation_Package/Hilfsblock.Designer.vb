@@ -238,6 +238,12 @@ Partial Public Class Hilfsblock
         Dim F_SMIGen_Reboot_Required As Boolean = CBool(HilfMDM_Reboot_Required.GetLatchedValue)
         Me.ChgFlg3 = EvalTrigger(F_SMIGen_Reboot_Required, Me.ChgFlgLast3)
 
+        ' The edges of this step, kept for the replay below: each pass clears the flag it fires.
+        Dim Fc1 As Boolean = ChgFlg1
+        Dim Fc5 As Boolean = ChgFlg5
+        Dim Fc2 As Boolean = ChgFlg2
+        Dim Fc4 As Boolean = ChgFlg4
+        Dim Fc3 As Boolean = ChgFlg3
 
         OperatedStates = ""
         RtsRunToCompletion(RetValue, True)
@@ -269,11 +275,6 @@ Partial Public Class Hilfsblock
             Dim D_SMIGen_Maintenance_Commanded As Boolean = CBool(HilfMDM_Maintenance_Commanded.GetLatchedValue)
             Dim D_HilfMDM_Triggered_Reset As Boolean = CBool(HilfMDM_Triggered_Reset.GetLatchedValue)
             Dim D_SMIGen_Reboot_Required As Boolean = CBool(HilfMDM_Reboot_Required.GetLatchedValue)
-            Dim Fc1 As Boolean = ChgFlg1
-            Dim Fc5 As Boolean = ChgFlg5
-            Dim Fc2 As Boolean = ChgFlg2
-            Dim Fc4 As Boolean = ChgFlg4
-            Dim Fc3 As Boolean = ChgFlg3
             If Fc1 And D_HilfFinished_Data_Update And Not F_HilfFinished_Data_Update1 Then
                 Me.ChgFlg1 = True
                 Me.ChgFlg5 = False
