@@ -158,4 +158,28 @@ Public Class GenericAdjacentSystemJobsTests
         ' The Prim side retries at once: a new version check brings both sides back.
         AssertStates("RECEIVING_SEC_STATUS", "SENDING_SEC_STATUS")
     End Sub
+
+    ''' <summary>
+    ''' The pulses that reach Help1's status-report input in one step (as from an upstream port that
+    ''' pulses twice) are each forwarded once: counted where Adj_Sec receives them, one step later.
+    ''' </summary>
+    <Fact>
+    Public Sub EachStatusReportPulseIsForwardedOnce()
+        StartSuspended()
+        EstablishScp()
+        Press("T1in_Sec_Status_Report_Completed1", 2)
+        Assert.Equal(1, SecStatusReportsSent())
+        Dim Burst As New EULYNX_Profile.Data_Types.PulsedOut
+        Burst.CopyObject(True)
+        Burst.CopyObject(True)
+        Dim Button = CType(Ctl("T1in_Sec_Status_Report_Completed1"), SySimFWK.OISimDevice).GetSimCore()
+        CType(Button.GetOutPorts("outp"), SySimFWK.OOutputPort(Of EULYNX_Profile.Data_Types.PulsedOut)).ForceValue(Burst)
+        Steps(2)
+        Assert.Equal(2, SecStatusReportsSent())
+    End Sub
+
+    Private Function SecStatusReportsSent() As Integer
+        Dim Port = Master.GetAllSimCoreNamed("GenericAdjacentSystem.Adj_Sec").Single().GetInOutPorts("p2inout")
+        Return Port.GetInBoundMsgCarrier().GetMsgs().FindAll(Function(M) M.GetType().Name = "Sec_Status_Report_Completed").Count
+    End Function
 End Class
