@@ -96,4 +96,20 @@ Public Class ChannelTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Each pulse of a step on T30 sends one output command: one press one, two pulses two (counted
+    ''' where Block12 receives them).
+    ''' </summary>
+    <Fact>
+    Public Sub EachCommandPulseSendsOneCommand()
+        Using S As New SimDriver()
+            S.Establish()
+            S.SetText("In_BL1_DT300_11", "Switched_On")
+            S.Press("In_BL1_T3001", 2)
+            Assert.Equal(1, S.Received("SubS_IO_SR.Block12", "p10in", "Cd_Set_Output_Channels"))
+            S.PulseTwice("In_BL1_T3001", 2)
+            Assert.Equal(2, S.Received("SubS_IO_SR.Block12", "p10in", "Cd_Set_Output_Channels"))
+        End Using
+    End Sub
+
 End Class

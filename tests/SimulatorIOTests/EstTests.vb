@@ -73,4 +73,20 @@ Public Class EstTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' SMI_IO forwards each maintenance pulse of a step once: one press one event, two pulses two
+    ''' (counted where IO_EST receives them).
+    ''' </summary>
+    <Fact>
+    Public Sub EachMaintenancePulseIsForwardedOnce()
+        Using S As New SimDriver()
+            S.StartPaused()
+            S.Steps(2)
+            S.Press("SmI_T7X1", 2)
+            Assert.Equal(1, S.Received("SubS_IO_SR.IO_EST", "p3inout", "MDM_Commanded_Maintenance"))
+            S.PulseTwice("SmI_T7X1", 2)
+            Assert.Equal(2, S.Received("SubS_IO_SR.IO_EST", "p3inout", "MDM_Commanded_Maintenance"))
+        End Using
+    End Sub
+
 End Class
