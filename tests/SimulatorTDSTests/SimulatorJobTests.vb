@@ -38,6 +38,21 @@ Public Class SimulatorJobTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' H1 forwards each maintenance pulse of a step once: one press one event, two pulses two
+    ''' (counted where F2gen receives them).
+    ''' </summary>
+    <Fact>
+    Public Sub EachMaintenancePulseIsForwardedOnce()
+        Using S As New Sim()
+            S.Steps(1)
+            S.Press("Gen_Maintenance1", 2)
+            Assert.Equal(1, S.Received("SubS_TDS.F2gen", "p3inout", "MDM_Commanded_Maintenance"))
+            S.PulseTwice("Gen_Maintenance1", 2)
+            Assert.Equal(2, S.Received("SubS_TDS.F2gen", "p3inout", "MDM_Commanded_Maintenance"))
+        End Using
+    End Sub
+
     <Fact>
     Public Sub ConnectingThePdiEstablishesItAndReportsTheStatus()
         Using S As New Sim()
