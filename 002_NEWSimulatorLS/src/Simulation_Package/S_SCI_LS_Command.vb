@@ -313,6 +313,12 @@ Public Class S_SCI_LS_Command
 
         Dim ChgValue4 As Boolean = CBool(t25in_Luminosity.GetLatchedValue)
         ChgFlg4 = EvalTrigger(ChgValue4, ChgFlgLast4)
+        ' The edges of this step, kept for the replay below: each pass clears the flag it fires.
+        Dim ChgFlg1NoRun As Boolean = ChgFlg1
+        Dim ChgFlg3NoRun As Boolean = ChgFlg3
+        Dim ChgFlg2NoRun As Boolean = ChgFlg2
+        Dim ChgFlg5NoRun As Boolean = ChgFlg5
+        Dim ChgFlg4NoRun As Boolean = ChgFlg4
 
         'Runs Run to completion until everything stabilizes
         OperatedStates = ""
@@ -352,17 +358,9 @@ Public Class S_SCI_LS_Command
             Dim t23in_Signal_AspectVar3Off0On01 As Boolean = CBool(t23in_Signal_Aspect.GetLatchedValue)
             Dim t25in_LuminosityVar As Boolean = CBool(t25in_Luminosity.GetLatchedValue)
             Dim t25in_LuminosityVar2Off0On10 As Boolean = CBool(t25in_Luminosity.GetLatchedValue)
-            ' The flags are copied before any branch runs, because each branch overwrites all
-            ' five. Without the copies, an earlier branch would cancel the later ones in the same
-            ' iteration.
-            Dim ChgFlg1NoRun As Boolean = ChgFlg1
-            Dim ChgFlg3NoRun As Boolean = ChgFlg3
-            Dim ChgFlg2NoRun As Boolean = ChgFlg2
-            Dim ChgFlg5NoRun As Boolean = ChgFlg5
-            Dim ChgFlg4NoRun As Boolean = ChgFlg4
-            ' A branch reruns only while its flag is still set, meaning its transition has not
-            ' fired yet. The port must also read False while masked and True while unmasked. Only
-            ' that one flag is raised, so the run can fire only its own transition.
+            ' A branch reruns for an edge of this step when the port reads False while masked and
+            ' True while unmasked, that is for each further pulse. Only that one flag is raised, so
+            ' the run can fire only its own transition.
             If ChgFlg1NoRun = True And t23in_Signal_AspectVar = True And t23in_Signal_AspectConst = False Then
                 ChgFlg1 = True
                 ChgFlg3 = False
