@@ -320,6 +320,15 @@ Implements SMQueued
         ChgFlg7 = EvalTrigger(_t4in_Cd_Isolate_LC, ChgFlgLast7)
         Dim _t4in_Cd_Isolate_LC_ As Boolean = t4in_Cd_Isolate_LC.GetLatchedValue
         ChgFlg8 = EvalTrigger(_t4in_Cd_Isolate_LC_, ChgFlgLast8)
+        ' The edges of this step, kept for the replay below: each pass clears the flag it fires.
+        Dim _Flg2 As Boolean = ChgFlg2
+        Dim _Flg5 As Boolean = ChgFlg5
+        Dim _Flg6 As Boolean = ChgFlg6
+        Dim _Flg4 As Boolean = ChgFlg4
+        Dim _Flg3 As Boolean = ChgFlg3
+        Dim _Flg1 As Boolean = ChgFlg1
+        Dim _Flg7 As Boolean = ChgFlg7
+        Dim _Flg8 As Boolean = ChgFlg8
         ' The state id is added to OperatedStates when SENDING_COMMANDS is entered. Clearing it
         ' here keeps SenseTrigger from blocking every transition of that state in this run.
         OperatedStates = ""
@@ -368,16 +377,6 @@ Implements SMQueued
             Dim _c1in_Cd_Activation_ As Boolean = t1in_Cd_Activation.GetLatchedValue
             Dim _c4in_Cd_Isolate_LC As Boolean = t4in_Cd_Isolate_LC.GetLatchedValue
             Dim _c4in_Cd_Isolate_LC_ As Boolean = t4in_Cd_Isolate_LC.GetLatchedValue
-            ' Flags are copied before the blocks below, because each block overwrites all eight
-            ' flags. The later tests must still see the values from before this pass.
-            Dim _Flg2 As Boolean = ChgFlg2
-            Dim _Flg5 As Boolean = ChgFlg5
-            Dim _Flg6 As Boolean = ChgFlg6
-            Dim _Flg4 As Boolean = ChgFlg4
-            Dim _Flg3 As Boolean = ChgFlg3
-            Dim _Flg1 As Boolean = ChgFlg1
-            Dim _Flg7 As Boolean = ChgFlg7
-            Dim _Flg8 As Boolean = ChgFlg8
             ' A flag is replayed only if its trigger reads False with the ports masked and True
             ' unmasked. All other flags are cleared first, so the single rerun can fire only this
             ' one transition.
