@@ -360,6 +360,15 @@ Namespace Simulation_Package
             ChgFlg4 = EvalTrigger(t70_FC4, ChgFlgLast4)
             Dim t70_FC3 As Boolean = t70in_FC.GetLatchedValue
             ChgFlg3 = EvalTrigger(t70_FC3, ChgFlgLast3)
+            ' The edges of this step, kept for the replay below: each pass clears the flag it fires.
+            Dim ChgFlg8_old As Boolean = ChgFlg8
+            Dim ChgFlg6_old As Boolean = ChgFlg6
+            Dim ChgFlg5_old As Boolean = ChgFlg5
+            Dim ChgFlg1_old As Boolean = ChgFlg1
+            Dim ChgFlg2_old As Boolean = ChgFlg2
+            Dim ChgFlg7_old As Boolean = ChgFlg7
+            Dim ChgFlg4_old As Boolean = ChgFlg4
+            Dim ChgFlg3_old As Boolean = ChgFlg3
             ' The startup entry leaves the SENDING_COMMANDS id in OperatedStates. Without clearing
             ' it, SenseTrigger would block every command.
             OperatedStates = ""
@@ -412,20 +421,9 @@ Namespace Simulation_Package
                 Dim t70_FC4_old As Boolean = t70in_FC.GetLatchedValue
                 Dim t70_FC3_old As Boolean = t70in_FC.GetLatchedValue
 
-                ' This snapshot is taken before any branch below runs, because each branch clears
-                ' the other flags. Later checks still see the flags as they were.
-                Dim ChgFlg8_old As Boolean = ChgFlg8
-                Dim ChgFlg6_old As Boolean = ChgFlg6
-                Dim ChgFlg5_old As Boolean = ChgFlg5
-                Dim ChgFlg1_old As Boolean = ChgFlg1
-                Dim ChgFlg2_old As Boolean = ChgFlg2
-                Dim ChgFlg7_old As Boolean = ChgFlg7
-                Dim ChgFlg4_old As Boolean = ChgFlg4
-                Dim ChgFlg3_old As Boolean = ChgFlg3
-
-                ' A flag that is still set means its rise was not consumed. If that input's old
-                ' value is high and its new value low, only that flag is re-armed and one more run
-                ' is tried.
+                ' A flag kept from this step's edges is replayed while that input's old value is
+                ' high and its new value low, that is for each further pulse: only that flag is
+                ' re-armed and one more run is tried.
                 If ChgFlg8_old And t74_DRFC_old And Not t74_DRFC_new Then
                     ChgFlg8 = True
                     ChgFlg6 = False
