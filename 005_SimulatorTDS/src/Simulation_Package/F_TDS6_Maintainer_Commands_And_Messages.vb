@@ -355,6 +355,11 @@ Partial Public Class F_TDS6_Maintainer_Commands_And_Messages : Implements SMQueu
         ChgFlg1 = EvalTrigger(Port1, ChgFlgLast1)
         Dim Port4 As Boolean = T41in_Visual_Sweeping_Confirmed.GetLatchedValue()
         ChgFlg4 = EvalTrigger(Port4, ChgFlgLast4)
+        ' The edges of this step, kept for the replay below: each pass clears the flag it fires.
+        Dim Port3trig As Boolean = ChgFlg3 'firedtrigger
+        Dim Port2trig As Boolean = ChgFlg2 'firedtrigger
+        Dim Port1trig As Boolean = ChgFlg1 'firedtrigger
+        Dim Port4trig As Boolean = ChgFlg4 'firedtrigger
         ' Clearing the operated states lets the state's triggers fire again in this step.
         OperatedStates = ""
         'Run run to completion until no more triggers enabled
@@ -389,11 +394,6 @@ Partial Public Class F_TDS6_Maintainer_Commands_And_Messages : Implements SMQueu
             Dim Port2n As Boolean = T35in_FC.GetLatchedValue()
             Dim Port1n As Boolean = T34in_DRFC.GetLatchedValue()
             Dim Port4n As Boolean = T41in_Visual_Sweeping_Confirmed.GetLatchedValue()
-
-            Dim Port3trig As Boolean = ChgFlg3 'firedtrigger
-            Dim Port2trig As Boolean = ChgFlg2 'firedtrigger
-            Dim Port1trig As Boolean = ChgFlg1 'firedtrigger
-            Dim Port4trig As Boolean = ChgFlg4 'firedtrigger
             ' Each branch sets only its own flag and clears the rest, so the run that follows can
             ' take just that one transition. Branches 3 and 2 read the same port and may both fire
             ' in one pass; the mode still limits the request to one kind.
