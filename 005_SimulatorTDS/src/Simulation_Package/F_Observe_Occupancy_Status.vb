@@ -1186,6 +1186,36 @@ Public Class F_Observe_Occupancy_Status
         ' The value is inverted, so the edge fires when the critical failure clears.
         Dim Var_D32in_Critical_Failure_TVPS1 As Boolean = (Not D32in_Critical_Failure_TVPS.GetLatchedValue)
         ChgFlg27 = EvalTrigger(Var_D32in_Critical_Failure_TVPS1, ChgFlgLast27)
+        ' The edges of this step, kept for the replay below: each branch there overwrites all
+        ' ChgFlg values, and a self-transition of the batch clears its own flag.
+        Dim Evt3 As Boolean = ChgFlg3
+        Dim Evt14 As Boolean = ChgFlg14
+        Dim Evt20 As Boolean = ChgFlg20
+        Dim Evt4 As Boolean = ChgFlg4
+        Dim Evt17 As Boolean = ChgFlg17
+        Dim Evt8 As Boolean = ChgFlg8
+        Dim Evt18 As Boolean = ChgFlg18
+        Dim Evt15 As Boolean = ChgFlg15
+        Dim Evt26 As Boolean = ChgFlg26
+        Dim Evt28 As Boolean = ChgFlg28
+        Dim Evt23 As Boolean = ChgFlg23
+        Dim Evt12 As Boolean = ChgFlg12
+        Dim Evt25 As Boolean = ChgFlg25
+        Dim Evt5 As Boolean = ChgFlg5
+        Dim Evt16 As Boolean = ChgFlg16
+        Dim Evt21 As Boolean = ChgFlg21
+        Dim Evt11 As Boolean = ChgFlg11
+        Dim Evt22 As Boolean = ChgFlg22
+        Dim Evt10 As Boolean = ChgFlg10
+        Dim Evt7 As Boolean = ChgFlg7
+        Dim Evt9 As Boolean = ChgFlg9
+        Dim Evt13 As Boolean = ChgFlg13
+        Dim Evt6 As Boolean = ChgFlg6
+        Dim Evt2 As Boolean = ChgFlg2
+        Dim Evt1 As Boolean = ChgFlg1
+        Dim Evt24 As Boolean = ChgFlg24
+        Dim Evt19 As Boolean = ChgFlg19
+        Dim Evt27 As Boolean = ChgFlg27
 
         ' OperatedStates is cleared once for the whole batch below, not before each call. Every
         ' state entered or exited during the batch stays listed, so SenseTrigger refuses further
@@ -1337,40 +1367,6 @@ Public Class F_Observe_Occupancy_Status
             Dim Cur_T38in_Wheel_Out6 As Boolean = CType(T38in_Wheel_Out.GetLatchedValue, Boolean)
             Dim Cur_Mem_Difference1 As Boolean = (Mem_Difference = 0)
             Dim Cur_D32in_Critical_Failure_TVPS1 As Boolean = (Not D32in_Critical_Failure_TVPS.GetLatchedValue)
-
-            ' The Evt values are a snapshot taken before any branch below runs. Each branch
-            ' overwrites all ChgFlg values, so later branches must test this snapshot rather than
-            ' the flags. A branch also needs its Evt, which is the flag as the batch above left
-            ' it. A self-transition that consumed and cleared its flag there cannot fire again
-            ' here.
-            Dim Evt3 As Boolean = ChgFlg3
-            Dim Evt14 As Boolean = ChgFlg14
-            Dim Evt20 As Boolean = ChgFlg20
-            Dim Evt4 As Boolean = ChgFlg4
-            Dim Evt17 As Boolean = ChgFlg17
-            Dim Evt8 As Boolean = ChgFlg8
-            Dim Evt18 As Boolean = ChgFlg18
-            Dim Evt15 As Boolean = ChgFlg15
-            Dim Evt26 As Boolean = ChgFlg26
-            Dim Evt28 As Boolean = ChgFlg28
-            Dim Evt23 As Boolean = ChgFlg23
-            Dim Evt12 As Boolean = ChgFlg12
-            Dim Evt25 As Boolean = ChgFlg25
-            Dim Evt5 As Boolean = ChgFlg5
-            Dim Evt16 As Boolean = ChgFlg16
-            Dim Evt21 As Boolean = ChgFlg21
-            Dim Evt11 As Boolean = ChgFlg11
-            Dim Evt22 As Boolean = ChgFlg22
-            Dim Evt10 As Boolean = ChgFlg10
-            Dim Evt7 As Boolean = ChgFlg7
-            Dim Evt9 As Boolean = ChgFlg9
-            Dim Evt13 As Boolean = ChgFlg13
-            Dim Evt6 As Boolean = ChgFlg6
-            Dim Evt2 As Boolean = ChgFlg2
-            Dim Evt1 As Boolean = ChgFlg1
-            Dim Evt24 As Boolean = ChgFlg24
-            Dim Evt19 As Boolean = ChgFlg19
-            Dim Evt27 As Boolean = ChgFlg27
 
             ' Each branch leaves only its own flag True before calling RtsRunToCompletion, so that
             ' call can fire only transitions on this trigger. Clearing OperatedStates first keeps
