@@ -110,6 +110,24 @@ Public Class SimulatorJobTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Two wheel-in pulses of one step count two axles: the section stays occupied after the
+    ''' first wheel-out and is vacant after the second.
+    ''' </summary>
+    <Fact>
+    Public Sub TwoWheelsInOneStepCountTwoAxles()
+        Using S As New Sim()
+            S.Connect()
+            S.ClearSection()
+            S.PulseTwice("T371", 1)
+            Assert.True(S.Until(Function() S.Text("D751") = "Occupied"))
+            S.Press("T381", 1)
+            Assert.False(S.Until(Function() S.Text("D751") = "Vacant"), "one wheel-out emptied a section that two wheels entered")
+            S.Press("T381", 1)
+            Assert.True(S.Until(Function() S.Text("D751") = "Vacant"))
+        End Using
+    End Sub
+
     <Fact>
     Public Sub FcUFromTheEilClearsTheSection()
         Using S As New Sim()
