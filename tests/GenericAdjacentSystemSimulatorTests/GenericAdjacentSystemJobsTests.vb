@@ -168,18 +168,8 @@ Public Class GenericAdjacentSystemJobsTests
         StartSuspended()
         EstablishScp()
         Press("T1in_Sec_Status_Report_Completed1", 2)
-        Assert.Equal(1, SecStatusReportsSent())
-        Dim Burst As New EULYNX_Profile.Data_Types.PulsedOut
-        Burst.CopyObject(True)
-        Burst.CopyObject(True)
-        Dim Button = CType(Ctl("T1in_Sec_Status_Report_Completed1"), SySimFWK.OISimDevice).GetSimCore()
-        CType(Button.GetOutPorts("outp"), SySimFWK.OOutputPort(Of EULYNX_Profile.Data_Types.PulsedOut)).ForceValue(Burst)
-        Steps(2)
-        Assert.Equal(2, SecStatusReportsSent())
+        Assert.Equal(1, Received("GenericAdjacentSystem.Adj_Sec", "p2inout", "Sec_Status_Report_Completed"))
+        PulseTwice("T1in_Sec_Status_Report_Completed1", 2)
+        Assert.Equal(2, Received("GenericAdjacentSystem.Adj_Sec", "p2inout", "Sec_Status_Report_Completed"))
     End Sub
-
-    Private Function SecStatusReportsSent() As Integer
-        Dim Port = Master.GetAllSimCoreNamed("GenericAdjacentSystem.Adj_Sec").Single().GetInOutPorts("p2inout")
-        Return Port.GetInBoundMsgCarrier().GetMsgs().FindAll(Function(M) M.GetType().Name = "Sec_Status_Report_Completed").Count
-    End Function
 End Class

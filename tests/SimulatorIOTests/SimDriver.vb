@@ -21,23 +21,4 @@ Public Class SimDriver
         Next
         Steps(20)
     End Sub
-
-    ''' <summary>
-    ''' Sends two pulses from a pulse button's port in one step, as an upstream port that pulses twice
-    ''' does, and lets them travel N steps.
-    ''' </summary>
-    Public Sub PulseTwice(Name As String, N As Integer)
-        Dim Two As New EULYNX_Profile.Data_Types.PulsedOut
-        Two.CopyObject(True)
-        Two.CopyObject(True)
-        Dim Button = CType(Ctl(Name), OISimDevice).GetSimCore()
-        CType(Button.GetOutPorts("outp"), OOutputPort(Of EULYNX_Profile.Data_Types.PulsedOut)).ForceValue(Two)
-        Steps(N)
-    End Sub
-
-    ''' <summary>How many messages of class Msg the port of the core received in the last step.</summary>
-    Public Function Received(Core As String, Port As String, Msg As String) As Integer
-        Dim Carrier = Master.GetAllSimCoreNamed(Core).Single().GetInOutPorts(Port).GetInBoundMsgCarrier()
-        Return Carrier.GetMsgs().FindAll(Function(M) M.GetType().Name = Msg).Count
-    End Function
 End Class
