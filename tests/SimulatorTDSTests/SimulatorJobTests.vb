@@ -198,28 +198,13 @@ Public Class SimulatorJobTests
             S.Press("T371", 1)
             Assert.True(S.Until(Function() S.Text("D751") = "Sweeping train detected"))
             S.Steps(50)
-            S.Press("T381")
-            S.Press("T40", 1)
-            Assert.True(S.Until(Function() S.Text("D751") = "Waiting for acknowledgement"))
-            S.Command("Acknowledgement after FC-P-A command", "T701")
-            Assert.True(S.Until(Function() S.Text("D751") = "Vacant"))
-        End Using
-    End Sub
-
-    <Fact>
-    Public Sub FcPClearsTheSectionOnlyAfterTheSweepingTrainHasLeft()
-        Using S As New Sim()
-            S.Connect()
-            S.SetSlider("D221", 1)
-            S.Command("FC-P", "T701")
-            Assert.True(S.Until(Function() S.Text("D751") = "Waiting for sweeping train"))
-            S.Press("T371", 1)
-            Assert.True(S.Until(Function() S.Text("D751") = "Sweeping train detected"))
-            S.Steps(50)
+            ' Sweeping is successful only after a wheel has left again.
             S.Press("T40", 1)
             Assert.False(S.Until(Function() S.Text("D751") <> "Sweeping train detected", 15), "swept while the last wheel went in")
             S.Press("T381")
             S.Press("T40", 1)
+            Assert.True(S.Until(Function() S.Text("D751") = "Waiting for acknowledgement"))
+            S.Command("Acknowledgement after FC-P-A command", "T701")
             Assert.True(S.Until(Function() S.Text("D751") = "Vacant"))
         End Using
     End Sub
