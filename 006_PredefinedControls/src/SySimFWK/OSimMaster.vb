@@ -154,9 +154,7 @@ Public Class OSimMaster
         ' Outside a run, gate errors are listed above check errors. During a run, only runtime
         ' entries are shown.
         If Not IsRunningOrSuspended() Then
-            ErrStr = SimGateErrorList.Format(-1)
-            If ErrStr <> String.Empty Then ErrStr &= ControlChars.NewLine
-            ErrStr &= ErrorList.Format(-1)
+            ErrStr = GateAndCheckErrors()
         Else
             ErrStr = RunTimeErrorList.Format(500)
         End If

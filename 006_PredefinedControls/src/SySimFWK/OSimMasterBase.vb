@@ -81,10 +81,7 @@ Public Class OSimMasterBase
                     TheControlBar.SetButtonStatus(TheControlBar.OCErrors, True, True, 1)
                 End If
                 'Finally, let's set the tooltip text
-                ' As in the Errors dialog, gate errors come above check errors.
-                Dim Tip As String = SimGateErrorList.Format(-1)
-                If Tip <> String.Empty Then Tip &= ControlChars.NewLine
-                TheControlBar.OCErrors.ToolTipText = Tip & ErrorList.Format(-1)
+                TheControlBar.OCErrors.ToolTipText = GateAndCheckErrors()
             Else
                 TheControlBar.SetButtonStatus(TheControlBar.OCErrors, False, False, 0)
             End If
@@ -107,6 +104,16 @@ Public Class OSimMasterBase
             TheControlBar.SetButtonStatus(TheControlBar.OCLog, True, False, 0)
         End If
     End Sub
+    ''' <summary>
+    ''' Gate errors above check errors, as the Errors dialog and the Errors button's tooltip list
+    ''' them outside a run.
+    ''' </summary>
+    Protected Function GateAndCheckErrors() As String
+        Dim Text As String = SimGateErrorList.Format(-1)
+        If Text <> String.Empty Then Text &= ControlChars.NewLine
+        Return Text & ErrorList.Format(-1)
+    End Function
+
     ''' <summary>
     ''' Suspended is not tested here, so a paused run still counts as running.
     ''' </summary>
