@@ -25,7 +25,7 @@ Public Class SCI_D3X_InputTextBox_In_GenericFieldElementSubsystemNew
     Call MyBase.UnBind()
     ' Binds outp to every core with this name. With none, outp stays unbound.
     For Each DestCore In GetSimMaster().GetAllSimCoreNamed("GenericFieldElementSubsystemNew.SCI_Sec_NEU")
-      Call BindPort(DestCore, "outp", "D4in_Con_Checksum_Data", ErrList)
+      Call BindPort(DestCore, "outp", "D3in_Con_PDI_Version", ErrList)
     Next
   End Sub
 

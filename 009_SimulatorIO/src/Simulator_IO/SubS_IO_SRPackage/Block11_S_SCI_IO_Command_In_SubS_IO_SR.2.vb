@@ -76,10 +76,10 @@ Public Class Block11_S_SCI_IO_Command_In_SubS_IO_SR
         Inherits OInputOutputPort(Of NEW_LS_Components.SCI_IO_1)
         Public Sub New(ByVal N As String, ByVal Core As OSimDeviceCore, ByVal PortOwner As Block11)
             MyBase.New(N, Core, PortOwner)
-            ' Marks this end as not conjugated and requests a conjugation check when the port is
+            ' Marks this end as conjugated and requests a conjugation check when the port is
             ' bound.
             Me.SetNeedsConjugatedCheck(True)
-            SetConjugated(False)
+            SetConjugated(True)
 
         End Sub
     End Class
